@@ -418,7 +418,7 @@ Public Class Client
     Private Sub UpdateLogfile(ByVal JobID As String, ByVal StartTime As String, ByVal EndTime As String, ByVal Duration As String, ByVal Result As String, ByVal LogFile As String)
         Dim Table As New DataTable
         Dim LogSummary As String = AppDomain.CurrentDomain.BaseDirectory & "LogSummary.txt"
-        Dim dm As New DataManager
+        Dim dm As New DataMgr
 
         Try
             ' The loaded table must have at least six columns for the assignments below.
