@@ -283,7 +283,7 @@ Public Class DalneNexScheduler
     Private Function LicenseStatus() As String
         Dim status = "Expired"
         Dim licenseFile As String = (AppDomain.CurrentDomain.BaseDirectory & "License.xml")
-        Dim salt As String = "LICENSE_SALT_PLACEHOLDER"
+        Dim salt As String = "LICENSE_FILE_KEY_PLACEHOLDER"
         Dim xmlLicense As New DataSet()
         Try
             xmlLicense.ReadXml(licenseFile)
@@ -558,7 +558,7 @@ Public Class DalneNexScheduler
 
                 If shadowErrorCheck = "AlphaVSS" Then
                     Dim deleteCmd2 As Process = New Process()
-                    command = "delete /sid=" & shadowID
+                    command = "delete /sid:" & shadowID
                     deleteCmd2.StartInfo.FileName = "alphashadow"
                     deleteCmd2.StartInfo.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
                     deleteCmd2.StartInfo.Arguments = (command)

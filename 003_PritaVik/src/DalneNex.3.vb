@@ -21,7 +21,7 @@ Partial Public Class DalneNex
         Dim licenseState As String = "Expired"
         Dim licensePath As String = AppDomain.CurrentDomain.BaseDirectory & "License.xml"
 
-        Dim cryptoKey As String = "LICENSE_KEY_PLACEHOLDER"
+        Dim cryptoKey As String = "LICENSE_FILE_KEY_PLACEHOLDER"
         Dim ds As New DataSet()
         Dim currentDate As String = ""
 

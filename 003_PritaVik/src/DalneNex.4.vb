@@ -208,7 +208,7 @@ Partial Public Class DalneNex
         Dim tdateA, tdateB As Date
         Dim tdate As String
         Dim xLS As String = System.AppDomain.CurrentDomain.BaseDirectory & "License.xml"
-        Dim keyPW As String = "LICENSE_KEY_PLACEHOLDER"
+        Dim keyPW As String = "LICENSE_FILE_KEY_PLACEHOLDER"
         ' Any failure here is shown to the user in full. This includes a missing License.xml or
         ' fewer than three '#' fields after decryption.
         Try

@@ -322,7 +322,7 @@ Module DalneNexStartup
                     shadowDrive = (AppDomain.CurrentDomain.BaseDirectory & "shadow" & sha)
                     ' Cygwin form of the mount folder: "C:\Sync\shadow7" becomes
                     ' "/cygdrive/C/Sync/shadow7". The letter keeps its case.
-                    shadowResult = ("/cygdrive/" & shadowDrive.Substring(0, 1) & convertSlash(shadowDrive.Substring(2)))
+                    shadowResult = ("/cygdrive/" & shadowDrive.Substring(0, 1) & convertSlash(shadowDrive.Substring(Path.GetPathRoot(shadowDrive).Length - 1)))
 
                     shadowResponse = New Process
                     OSver = Environment.OSVersion
@@ -407,12 +407,12 @@ Module DalneNexStartup
                                 shadowResponse.Close()
                                 shadowResponse.StartInfo.FileName = ("alphashadow")
                                 shadowResponse.StartInfo.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
-                                shadowResponse.StartInfo.Arguments = ("expose /sid:" & shadowID & """/mountpoint:" & shadowDrive & """")
+                                shadowResponse.StartInfo.Arguments = ("expose /sid:" & shadowID & " ""/mountpoint:" & shadowDrive & """")
                                 shadowResponse.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
                                 shadowResponse.StartInfo.UseShellExecute = False
                                 shadowResponse.StartInfo.RedirectStandardOutput = True
                                 shadowResponse.Start()
-                                shadowResponse.Close()
+                                shadowResponse.WaitForExit()
                             End If
                         Loop
                         shadowTextFile.Close()

@@ -11,7 +11,7 @@ Public Class Licensing
     Private Lic_CompanyID As String
     Dim Lic_ComputerID As String
     Private DS_License As New DataSet 'Update from Server
-    Dim SpecialKey As String = "LICENSE_ENCRYPTION_KEY_PLACEHOLDER"
+    Dim SpecialKey As String = "LICENSE_FILE_KEY_PLACEHOLDER"
     Private strAWCServer As String
     Private ConfigFile As String = AppDomain.CurrentDomain.BaseDirectory & "admin.config"
 
