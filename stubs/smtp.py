@@ -60,7 +60,7 @@ class Handler(socketserver.StreamRequestHandler):
                             break
                         body.append(l[1:] if l.startswith("..") else l)
                     os.makedirs(MAIL, exist_ok=True)
-                    name = os.path.join(MAIL, "%s-%d.eml" % (time.strftime("%Y%m%d-%H%M%S"), next(COUNT)))
+                    name = os.path.join(MAIL, "%s-%d-%d.eml" % (time.strftime("%Y%m%d-%H%M%S"), os.getpid(), next(COUNT)))
                     with open(name, "w", encoding="utf-8") as f:
                         f.write("X-Envelope-From: %s\nX-Envelope-To: %s\nX-Helo: %s\n" % (sender, ", ".join(rcpts), helo))
                         f.write("\n".join(body) + "\n")
@@ -73,7 +73,7 @@ class Handler(socketserver.StreamRequestHandler):
                     self.say("250 OK")
                 else:
                     self.say("502 not implemented")
-        except EOFError:
+        except (EOFError, OSError):  # the client hung up
             pass
 
 

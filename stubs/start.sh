@@ -8,10 +8,8 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 names="cloud.example cloud.backup.example cloud.remoteadmin.example cloud.backupservice.example"
-for cfg in ../install/admin.config ../Tests/bin/admin.config; do
-    awc=$(sed -n 's/^AWCServer=\([^:]*\).*/\1/p' "$cfg" 2>/dev/null | tr -d '\r ' || true)
-    [[ $awc =~ ^[A-Za-z][A-Za-z0-9.-]*$ && $awc != localhost && " $names " != *" $awc "* ]] && names="$names $awc"
-done
+awc=$(sed -n 's/^AWCServer=\([^:]*\).*/\1/p' ../install/admin.config 2>/dev/null | tr -d '\r ' || true)
+[[ $awc =~ ^[A-Za-z][A-Za-z0-9.-]*$ && $awc != localhost && " $names " != *" $awc "* ]] && names="$names $awc"
 names="$names${*:+ $*}"
 mailhosts="mail.contoso.example"
 
@@ -41,15 +39,14 @@ if ! cmp -s "$tls/ca.crt" /usr/local/share/ca-certificates/dalnenex-stub-ca.crt;
     cert-sync /etc/ssl/certs/ca-certificates.crt >/dev/null 2>&1 || true
 fi
 
-# 3) servers (a pid file per server; a running one is kept, the web server restarted for a new cert)
-start() {  # name, script, ports to wait for
+# 3) servers (pid files in server/run; the web server is restarted for a new certificate)
+start() {  # name, script, ports to wait for; a server answering on its port is kept
     local pid=server/run/$1.pid name=$1 script=$2
     shift 2
-    if [ -f "$pid" ] && kill -0 "$(cat "$pid")" 2>/dev/null; then
-        [ "$name" = web ] && [ -n "${restart:-}" ] || return 0
-        kill "$(cat "$pid")"; sleep 1
+    if [ "$name" = web ] && [ -n "${restart:-}" ] && [ -f "$pid" ] && kill "$(cat "$pid")" 2>/dev/null; then
+        sleep 1
     elif (echo > "/dev/tcp/localhost/$1") 2>/dev/null; then
-        echo "port $1 is taken (a stand-in started elsewhere?): kept it"; return 0
+        return 0
     fi
     setsid python3 "$script" > "server/run/$name.log" 2>&1 < /dev/null &
     echo $! > "$pid"

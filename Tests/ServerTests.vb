@@ -1,0 +1,121 @@
+Imports System.IO
+Imports Xunit
+
+''' <summary>
+''' The agent (client.exe) against the server stand-in started by stubs/start.sh, as admin.config
+''' points it: company DEMO (stubs/server/data/DEMO) at cloud.backup.example. Each test is a new
+''' computer, so the server holds its state apart.
+''' </summary>
+Public Class ServerTests
+    Private ReadOnly Data As String = Path.GetFullPath(Path.Combine(Dir, "..", "..", "stubs", "server", "data"))
+    Private ReadOnly Pc As String = "T" & Guid.NewGuid().ToString("N")
+
+    Public Sub New()
+        Net.ServicePointManager.DefaultConnectionLimit = 100 ' one test process makes the requests of many client runs
+    End Sub
+
+    Private Sub Config(ByVal company As String)
+        WriteLines("admin.config", "AppPW=", "AppUser=", "AppLanguage=English", "CompanyID=" & company, "ComputerID=" & Pc, "AWCServer=cloud.backup.example", "Mode=Cloud")
+    End Sub
+
+    Private Sub Client(ByVal ParamArray args() As String)
+        ClientModule.ClientModule.Main(args)
+    End Sub
+
+    Private Function Held(ByVal name As String) As String
+        Return File.ReadAllText(Path.Combine(Data, "DEMO", "computers", Pc, name))
+    End Function
+
+    Private Function Plain(ByVal text As String) As String
+        Return ClientModule.Crypto.Decrypt(text, Environment.MachineName)
+    End Function
+
+    <Fact>
+    Public Sub CheckUpdateBringsJobsMailPasswordRsyncAndUpdate()
+        Config("DEMO")
+        For Each f As String In {"Jobs.txt", "email.config", "etc/rsyncd.conf", "etc/rsyncd.secrets"}
+            File.Delete(Path.Combine(Dir, f))
+        Next
+        If Directory.Exists(Path.Combine(Dir, "update")) Then Directory.Delete(Path.Combine(Dir, "update"), True)
+        For i As Integer = 1 To 3 ' one group a run: 1001 jobs and mail, 1002 password, 1003 rsync
+            Client("CHECKUPDATE")
+        Next
+
+        Dim jobs() As String = ReadLines("Jobs.txt")
+        Assert.Equal(2, jobs.Length)
+        Assert.Equal(19, Split(jobs(0), "|").Length)
+        Assert.Equal("demo-rsync-pass", Plain(Split(jobs(0), "|")(11)))
+        Assert.Equal("demo-share-pass", Plain(Split(jobs(1), "|")(11)))
+        Dim mail() As String = ReadLines("email.config").Select(AddressOf Plain).ToArray
+        Assert.Equal("2D3l1m1t3rbackup@contoso.exampleD3l1m1t3rit@contoso.example;boss@contoso.exampleD3l1m1t3rmail.contoso.exampleD3l1m1t3r25D3l1m1t3rmailerD3l1m1t3rmailer-pass", mail(1))
+        Assert.Equal("demo-app-pass", Plain(Mid(ReadLines("admin.config")(0), 7)))
+        Assert.Contains("[documents]", ReadLines("etc/rsyncd.conf"))
+        Assert.Contains("    auth users = backupuser", ReadLines("etc/rsyncd.conf"))
+        Assert.Equal({"backupuser:demo-rsync-pass"}, ReadLines("etc/rsyncd.secrets"))
+        Assert.Equal("9.9.0.0", File.ReadAllText(Path.Combine(Dir, "update", "VersionUpdate.txt")))
+        Assert.Equal(File.ReadAllText(Path.Combine(Data, "DEMO", "update", "files", "ReleaseNotes.txt")), File.ReadAllText(Path.Combine(Dir, "update", "ReleaseNotes.txt")))
+
+        File.WriteAllText(Path.Combine(Dir, "Jobs.txt"), "kept")
+        Client("CHECKUPDATE") ' 0000: nothing changed since
+        Assert.Equal("kept", File.ReadAllText(Path.Combine(Dir, "Jobs.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub LogReachesServerWithResultAndCounts()
+        Config("DEMO")
+        Directory.CreateDirectory(Path.Combine(Dir, "Logs"))
+        File.WriteAllLines(Path.Combine(Dir, "Logs", "job7.log"), {"Number of files: 3", "Number of created files: 2", "Number of deleted files: 0",
+            "Number of regular files transferred: 2", "Total file size: 1,024 bytes", "Total transferred file size: 1,024 bytes", "",
+            "sent 1,200 bytes  received 60 bytes  2,520.00 bytes/sec", "total size is 1,024  speedup is 0.81"})
+        Client("LOG", "7|15/12/2026 02:00:00|15/12/2026 02:01:00|00:01:00|job7.log")
+        Dim sent As String = Held("logs.xml")
+        Assert.Contains("<JobID>7</JobID>", sent)
+        Assert.Contains("<Duration>00:01:00</Duration>", sent)
+        Assert.Contains("<JobResult>Successful</JobResult>", sent)
+        Assert.Contains("<LogResults>3{0}2{0}0{0}2{0}1,024 bytes{0}1,024 bytes</LogResults>", sent)
+    End Sub
+
+    <Fact>
+    Public Sub VersionUpdateIsHeldAndStopsFurtherDownloads()
+        Config("DEMO")
+        Client("VERSIONUPDATE", "9.9.0.0")
+        Assert.Equal("9.9.0.0", Held("version.txt"))
+        If Directory.Exists(Path.Combine(Dir, "update")) Then Directory.Delete(Path.Combine(Dir, "update"), True)
+        Client("VERSION")
+        Assert.False(Directory.Exists(Path.Combine(Dir, "update")))
+    End Sub
+
+    <Fact>
+    Public Sub LicenceStaysRefused()
+        Config("DEMO")
+        File.Delete(Path.Combine(Dir, "License.xml"))
+        Client("LICENSE")
+        Assert.Contains("<CompanyID>DEMO</CompanyID>", Held("license.xml"))
+        Dim ds As New DataSet
+        ds.ReadXml(Path.Combine(Dir, "License.xml"))
+        Assert.Equal("", ds.Tables("License").Rows(0)("Key").ToString)
+        Assert.Equal("", ds.Tables("License").Rows(0)("ExpiryDate").ToString)
+    End Sub
+
+    <Fact>
+    Public Sub UnknownCompanyIsNotFoundAndGetsNothing()
+        Config("NOPE")
+        Assert.Equal("NotFound", New JalreZa.Client().VerifyCompanyID())
+        File.WriteAllText(Path.Combine(Dir, "Jobs.txt"), "kept")
+        Client("CHECKUPDATE")
+        Assert.Equal("kept", File.ReadAllText(Path.Combine(Dir, "Jobs.txt")))
+        Config("DEMO")
+        Assert.Equal("Exist", New JalreZa.Client().VerifyCompanyID())
+    End Sub
+
+    <Fact>
+    Public Sub TestMailIsDeliveredToTheMailHost()
+        Dim mail As String = Path.GetFullPath(Path.Combine(Dir, "..", "..", "stubs", "smtp", "mail"))
+        Dim before As Integer = If(Directory.Exists(mail), Directory.GetFiles(mail).Length, 0)
+        Assert.True(New PritaVik.Email().testmail("backup@contoso.example", "it@contoso.example", "mail.contoso.example", 25))
+        Dim kept As String = Directory.GetFiles(mail).OrderBy(Function(f) File.GetLastWriteTimeUtc(f)).Last
+        Assert.Equal(before + 1, Directory.GetFiles(mail).Length)
+        Assert.Contains("X-Envelope-To: <it@contoso.example>", File.ReadAllText(kept))
+        Assert.Contains("Subject: Test Email", File.ReadAllText(kept))
+    End Sub
+End Class
