@@ -26,6 +26,10 @@ Public Class ServerTests
         Return File.ReadAllText(Path.Combine(Data, "DEMO", "computers", Pc, name))
     End Function
 
+    Private Sub RemoveFolder(ByVal name As String)
+        If Directory.Exists(Path.Combine(Dir, name)) Then Directory.Delete(Path.Combine(Dir, name), True)
+    End Sub
+
     Private Function Plain(ByVal text As String) As String
         Return ClientModule.Crypto.Decrypt(text, Environment.MachineName)
     End Function
@@ -33,10 +37,10 @@ Public Class ServerTests
     <Fact>
     Public Sub CheckUpdateBringsJobsMailPasswordRsyncAndUpdate()
         Config("DEMO")
-        For Each f As String In {"Jobs.txt", "email.config", "etc/rsyncd.conf", "etc/rsyncd.secrets"}
-            File.Delete(Path.Combine(Dir, f))
-        Next
-        If Directory.Exists(Path.Combine(Dir, "update")) Then Directory.Delete(Path.Combine(Dir, "update"), True)
+        File.Delete(Path.Combine(Dir, "Jobs.txt"))
+        File.Delete(Path.Combine(Dir, "email.config"))
+        RemoveFolder("etc")
+        RemoveFolder("update")
         For i As Integer = 1 To 3 ' one group a run: 1001 jobs and mail, 1002 password, 1003 rsync
             Client("CHECKUPDATE")
         Next
@@ -61,6 +65,16 @@ Public Class ServerTests
     End Sub
 
     <Fact>
+    Public Sub ComputerDetailsReachServer()
+        Config("DEMO")
+        Client("COMPUTER")
+        Dim sent As String = Held("details.xml")
+        Assert.Contains("<Computername>" & Environment.MachineName & "</Computername>", sent)
+        Assert.Matches("<OS>[^<]+</OS>", sent)
+        Assert.Equal(GetType(ClientModule.Client).Assembly.GetName().Version.ToString, Held("version.txt"))
+    End Sub
+
+    <Fact>
     Public Sub LogReachesServerWithResultAndCounts()
         Config("DEMO")
         Directory.CreateDirectory(Path.Combine(Dir, "Logs"))
@@ -80,7 +94,7 @@ Public Class ServerTests
         Config("DEMO")
         Client("VERSIONUPDATE", "9.9.0.0")
         Assert.Equal("9.9.0.0", Held("version.txt"))
-        If Directory.Exists(Path.Combine(Dir, "update")) Then Directory.Delete(Path.Combine(Dir, "update"), True)
+        RemoveFolder("update")
         Client("VERSION")
         Assert.False(Directory.Exists(Path.Combine(Dir, "update")))
     End Sub

@@ -6,6 +6,7 @@
 #    CA that Mono trusts (update-ca-certificates -> cert-sync); 3) both servers start, unless running.
 # Safe to run again. Logs: stubs/server/run/*.log. Data: stubs/server/data/, mail: stubs/smtp/mail/.
 set -euo pipefail
+export PATH="$PATH:/usr/sbin:/sbin"
 cd "$(dirname "$0")"
 names="cloud.example cloud.backup.example cloud.remoteadmin.example cloud.backupservice.example"
 awc=$(sed -n 's/^AWCServer=\([^:]*\).*/\1/p' ../install/admin.config 2>/dev/null | tr -d '\r ' || true)
