@@ -1,0 +1,81 @@
+Imports System.IO
+Imports System.Reflection
+Imports Xunit
+
+''' <summary>
+''' A job run as the scheduler (002) starts it once the licence check has passed: setupProcess writes
+''' sync/directory for the job and starts DalneNexStartup (007), which snapshots the source through the
+''' shadow stand-ins, runs rsync (stubs/win/rsync), moves the log into logs\ and starts client Log (011);
+''' readProcessID then marks the job Idle and mails the result. Jobs keep Windows paths: C: is the
+''' install folder's link to this machine's /. Mail lands where the SMTP stand-in keeps it (STUB_MAIL).
+''' </summary>
+Public Class SchedulerTests
+    Implements IDisposable
+
+    Private ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "dn6-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Mark As String = "file-" & Guid.NewGuid().ToString("N") & ".txt"
+    Private ReadOnly Scheduler As New DalneNexScheduler.DalneNexScheduler
+    Private ReadOnly Recipients As String = "it@contoso.example;boss@contoso.example"
+    Private Daemon As Process
+
+    Public Sub New()
+        Environment.CurrentDirectory = Dir
+        Directory.CreateDirectory(Path.Combine(Work, "src", "docs"))
+        Directory.CreateDirectory(Path.Combine(Work, "dst"))
+        File.WriteAllText(Path.Combine(Work, "src", "docs", Mark), "alpha")
+        WriteLines("admin.config", "AppPW=", "AppUser=", "AppLanguage=English", "CompanyID=DEMO", "ComputerID=S" & Guid.NewGuid().ToString("N"), "AWCServer=cloud.backup.example", "Mode=Cloud")
+        For Each name As String In {"pid.txt", "LogSummary.xml", "email.config"}
+            File.Delete(Path.Combine(Dir, name))
+        Next
+        File.WriteAllText(Path.Combine(Dir, "email.config"), "")
+        Call New DalneNexScheduler.Email(1, "backup@contoso.example", Recipients, "mail.contoso.example", 25).saveConfig()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Daemon IsNot Nothing Then Daemon.Kill()
+        Directory.Delete(Work, True)
+    End Sub
+
+    Private Function Invoke(ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return GetType(DalneNexScheduler.DalneNexScheduler).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(Scheduler, args)
+    End Function
+
+    Private Function Job(ByVal destination As String, ByVal type As String, ByVal vss As String, Optional ByVal user As String = "", Optional ByVal password As String = "") As String
+        Return "1|Docs|00:00:00|01/01/2020|C:" & Path.Combine(Work, "src").Replace("/", "\") & "|" & destination & "|Continuous|Idle||" & type & "|" & user & "|" & password & "|Idle|Enabled|0%|False|" & vss & "||"
+    End Function
+
+    ''' <summary>Runs the job as Working does behind the licence check and returns the mail sent.</summary>
+    Private Function Run(ByVal line As String) As String
+        WriteLines("Jobs.txt", line)
+        Dim pid As String = Invoke("setupProcess", Invoke("extractToArray", line, "|"))
+        File.WriteAllText(Path.Combine(Dir, "pid.txt"), "1 " & pid & vbCrLf)
+        Dim waited As Integer = 0
+        While (Process.GetProcessesByName("DalneNexStartup").Length + Process.GetProcessesByName("client").Length > 0 OrElse Not File.Exists(Path.Combine(Dir, "LogSummary.xml"))) And waited < 600
+            Threading.Thread.Sleep(100)
+            waited += 1
+        End While
+        Invoke("readProcessID")
+        Dim mailDir As String = If(Environment.GetEnvironmentVariable("STUB_MAIL"), Path.Combine(Dir, "..", "..", "stubs", "smtp", "mail"))
+        Return Directory.GetFiles(mailDir).Select(AddressOf File.ReadAllText).FirstOrDefault(Function(m) m.Contains(Mark))
+    End Function
+
+    Private Sub AssertRan(ByVal mail As String, ByVal arrived As String)
+        Assert.Equal("alpha", File.ReadAllText(Path.Combine(arrived, "docs", Mark)))
+        Dim row As DataRow = New ClientModule.DataManager().LogsToDataSet.Tables("Log").Rows(0)
+        Assert.Equal({"1", "Successful"}, {row(0).ToString, row(4).ToString})
+        Assert.True(File.Exists(Path.Combine(Dir, "logs", row(5).ToString)))
+        Assert.Equal("Idle", Split(ReadLines("Jobs.txt")(0), "|")(7))
+        Assert.NotNull(mail)
+        Assert.Contains("To: it@contoso.example, boss@contoso.example", mail)
+        Assert.Contains("Job #1 DalneNex backup completed successfully on " & Environment.MachineName, mail)
+        Assert.False(Directory.Exists(Path.Combine(Dir, "shadow1")))
+    End Sub
+
+    <Theory>
+    <InlineData("AlphaVSS")>
+    <InlineData("MicrosoftVSS")>
+    Public Sub LocalFolderJobBacksUpLogsAndMails(ByVal vss As String)
+        Dim mail As String = Run(Job("C:" & Path.Combine(Work, "dst").Replace("/", "\"), "Local Folder", vss))
+        AssertRan(mail, Path.Combine(Work, "dst", "src"))
+    End Sub
+End Class
