@@ -16,6 +16,7 @@ Public Class SchedulerTests
     Private ReadOnly Mark As String = "file-" & Guid.NewGuid().ToString("N") & ".txt"
     Private ReadOnly Scheduler As New DalneNexScheduler.DalneNexScheduler
     Private ReadOnly Recipients As String = "it@contoso.example;boss@contoso.example"
+    Private ReadOnly Pc As String = "S" & Guid.NewGuid().ToString("N")
     Private Daemon As Process
 
     Public Sub New()
@@ -23,7 +24,7 @@ Public Class SchedulerTests
         Directory.CreateDirectory(Path.Combine(Work, "src", "docs"))
         Directory.CreateDirectory(Path.Combine(Work, "dst"))
         File.WriteAllText(Path.Combine(Work, "src", "docs", Mark), "alpha")
-        WriteLines("admin.config", "AppPW=", "AppUser=", "AppLanguage=English", "CompanyID=DEMO", "ComputerID=S" & Guid.NewGuid().ToString("N"), "AWCServer=cloud.backup.example", "Mode=Cloud")
+        WriteLines("admin.config", "AppPW=", "AppUser=", "AppLanguage=English", "CompanyID=DEMO", "ComputerID=" & Pc, "AWCServer=cloud.backup.example", "Mode=Cloud")
         For Each name As String In {"pid.txt", "LogSummary.xml", "email.config"}
             File.Delete(Path.Combine(Dir, name))
         Next
@@ -50,13 +51,25 @@ Public Class SchedulerTests
         Dim pid As String = Invoke("setupProcess", Invoke("extractToArray", line, "|"))
         File.WriteAllText(Path.Combine(Dir, "pid.txt"), "1 " & pid & vbCrLf)
         Dim waited As Integer = 0
-        While (Process.GetProcessesByName("DalneNexStartup").Length + Process.GetProcessesByName("client").Length > 0 OrElse Not File.Exists(Path.Combine(Dir, "LogSummary.xml"))) And waited < 600
+        While (Running("DalneNexStartup") OrElse Running("client")) And waited < 600
             Threading.Thread.Sleep(100)
             waited += 1
         End While
         Invoke("readProcessID")
-        Dim mailDir As String = If(Environment.GetEnvironmentVariable("STUB_MAIL"), Path.Combine(Dir, "..", "..", "stubs", "smtp", "mail"))
-        Return Directory.GetFiles(mailDir).Select(AddressOf File.ReadAllText).FirstOrDefault(Function(m) m.Contains(Mark))
+        Return Directory.GetFiles(Held("STUB_MAIL", "smtp", "mail")).Select(AddressOf File.ReadAllText).FirstOrDefault(Function(m) m.Contains(Mark))
+    End Function
+
+''' <summary>A folder of the server or SMTP stand-in: its setting, else its place in stubs/.</summary>
+    Private Function Held(ByVal setting As String, ByVal ParamArray parts() As String) As String
+        Return If(Environment.GetEnvironmentVariable(setting), Path.Combine({Dir, "..", "..", "stubs"}.Concat(parts).ToArray))
+    End Function
+
+    Private Function Running(ByVal name As String) As Boolean
+        Try
+            Return Process.GetProcessesByName(name).Length > 0
+        Catch ex As InvalidOperationException ' one of them ended while they were listed
+            Return True
+        End Try
     End Function
 
     Private Sub AssertRan(ByVal mail As String, ByVal arrived As String)
@@ -64,6 +77,8 @@ Public Class SchedulerTests
         Dim row As DataRow = New ClientModule.DataManager().LogsToDataSet.Tables("Log").Rows(0)
         Assert.Equal({"1", "Successful"}, {row(0).ToString, row(4).ToString})
         Assert.True(File.Exists(Path.Combine(Dir, "logs", row(5).ToString)))
+        Dim posted As String = File.ReadAllText(Path.Combine(Held("STUB_DATA", "server", "data"), "DEMO", "computers", Pc, "logs.xml"))
+        Assert.Contains("<LogFile>" & row(5).ToString & "</LogFile>", posted)
         Assert.Equal("Idle", Split(ReadLines("Jobs.txt")(0), "|")(7))
         Assert.NotNull(mail)
         Assert.Contains("To: it@contoso.example, boss@contoso.example", mail)
@@ -77,5 +92,25 @@ Public Class SchedulerTests
     Public Sub LocalFolderJobBacksUpLogsAndMails(ByVal vss As String)
         Dim mail As String = Run(Job("C:" & Path.Combine(Work, "dst").Replace("/", "\"), "Local Folder", vss))
         AssertRan(mail, Path.Combine(Work, "dst", "src"))
+    End Sub
+
+    ''' <summary>
+    ''' The password is the one the main window (003) encrypts into Jobs.txt; the scheduler decrypts it
+    ''' into the password file; a local rsync daemon is the server.
+    ''' </summary>
+    <Theory>
+    <InlineData("AlphaVSS")>
+    <InlineData("MicrosoftVSS")>
+    Public Sub RsyncServerJobBacksUpWithThePasswordFromJobs(ByVal vss As String)
+        Dim port As Integer = 20000 + New Random().Next(20000)
+        File.WriteAllLines(Path.Combine(Work, "rsyncd.conf"), {"use chroot = no", "uid = root", "gid = root", "[backup]", "path = " & Path.Combine(Work, "dst"),
+                                                                "read only = false", "auth users = backupuser", "secrets file = " & Path.Combine(Work, "secrets")})
+        File.WriteAllText(Path.Combine(Work, "secrets"), "backupuser:s3cret pass" & vbLf)
+        Process.Start(New ProcessStartInfo("chmod", "600 " & Path.Combine(Work, "secrets")) With {.UseShellExecute = False}).WaitForExit()
+        Daemon = Process.Start(New ProcessStartInfo("rsync", "--daemon --no-detach --port=" & port & " --config=" & Path.Combine(Work, "rsyncd.conf")) With {.UseShellExecute = False})
+        Threading.Thread.Sleep(500)
+        Dim mail As String = Run(Job("localhost:" & port & "\backup", "Rsync Server", vss, "backupuser", PritaVik.Crypto.Encrypt("s3cret pass", Environment.MachineName)))
+        AssertRan(mail, Path.Combine(Work, "dst", "src"))
+        Assert.False(File.Exists(Path.Combine(Dir, "DalneNex1")))
     End Sub
 End Class
