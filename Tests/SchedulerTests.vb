@@ -9,6 +9,13 @@ Imports Xunit
 ''' readProcessID then marks the job Idle and mails the result. Jobs keep Windows paths: C: is the
 ''' install folder's link to this machine's /. Mail lands where the SMTP stand-in keeps it (STUB_MAIL).
 ''' </summary>
+Module StandIns
+    ''' <summary>A folder of the server or SMTP stand-in: its setting, else its place in stubs/.</summary>
+    Public Function StandIn(ByVal setting As String, ByVal ParamArray parts() As String) As String
+        Return If(Environment.GetEnvironmentVariable(setting), Path.Combine({Dir, "..", "..", "stubs"}.Concat(parts).ToArray))
+    End Function
+End Module
+
 Public Class SchedulerTests
     Implements IDisposable
 
@@ -56,12 +63,7 @@ Public Class SchedulerTests
             waited += 1
         End While
         Invoke("readProcessID")
-        Return Directory.GetFiles(Held("STUB_MAIL", "smtp", "mail")).Select(AddressOf File.ReadAllText).FirstOrDefault(Function(m) m.Contains(Mark))
-    End Function
-
-''' <summary>A folder of the server or SMTP stand-in: its setting, else its place in stubs/.</summary>
-    Private Function Held(ByVal setting As String, ByVal ParamArray parts() As String) As String
-        Return If(Environment.GetEnvironmentVariable(setting), Path.Combine({Dir, "..", "..", "stubs"}.Concat(parts).ToArray))
+        Return Directory.GetFiles(StandIn("STUB_MAIL", "smtp", "mail")).Select(AddressOf File.ReadAllText).FirstOrDefault(Function(m) m.Contains(Mark))
     End Function
 
     Private Function Running(ByVal name As String) As Boolean
@@ -77,7 +79,7 @@ Public Class SchedulerTests
         Dim row As DataRow = New ClientModule.DataManager().LogsToDataSet.Tables("Log").Rows(0)
         Assert.Equal({"1", "Successful"}, {row(0).ToString, row(4).ToString})
         Assert.True(File.Exists(Path.Combine(Dir, "logs", row(5).ToString)))
-        Dim posted As String = File.ReadAllText(Path.Combine(Held("STUB_DATA", "server", "data"), "DEMO", "computers", Pc, "logs.xml"))
+        Dim posted As String = File.ReadAllText(Path.Combine(StandIn("STUB_DATA", "server", "data"), "DEMO", "computers", Pc, "logs.xml"))
         Assert.Contains("<LogFile>" & row(5).ToString & "</LogFile>", posted)
         Assert.Equal("Idle", Split(ReadLines("Jobs.txt")(0), "|")(7))
         Assert.NotNull(mail)
@@ -112,5 +114,50 @@ Public Class SchedulerTests
         Dim mail As String = Run(Job("localhost:" & port & "\backup", "Rsync Server", vss, "backupuser", PritaVik.Crypto.Encrypt("s3cret pass", Environment.MachineName)))
         AssertRan(mail, Path.Combine(Work, "dst", "src"))
         Assert.False(File.Exists(Path.Combine(Dir, "DalneNex1")))
+    End Sub
+
+    <Fact>
+    Public Sub StartUpRunsItsPartsTicksAndStartsNoJobWithoutLicence()
+        Dim fileUpdate As String = Path.Combine(Work, "FileUpdate.exe")
+        File.Copy(Path.Combine(Dir, "FileUpdate.exe"), fileUpdate)
+        File.WriteAllText(Path.Combine(Dir, "cygz.dll"), "old")
+        File.WriteAllText(Path.Combine(Dir, "job #4 old.txt"), "old log")
+        File.Delete(Path.Combine(Dir, "ReleaseNotes.txt"))
+        Invoke("OnStart", New Object() {New String() {}})
+        Try
+            Assert.True(File.Exists(Path.Combine(StandIn("STUB_DATA", "server", "data"), "DEMO", "computers", Pc, "details.xml")))
+            Assert.False(File.Exists(Path.Combine(Dir, "FileUpdate.exe")))
+            Assert.False(File.Exists(Path.Combine(Dir, "cygz.dll")))
+            Assert.Equal("old log", File.ReadAllText(Path.Combine(Dir, "logs", "job #4 old.txt")))
+            WriteLines("Jobs.txt", Job("C:" & Path.Combine(Work, "dst").Replace("/", "\"), "Local Folder", "AlphaVSS"))
+            Threading.Thread.Sleep(10000)
+            Assert.True(File.Exists(Path.Combine(Dir, "ReleaseNotes.txt"))) ' DalneNexUpdate installed update\
+            Assert.NotEqual("Active", Invoke("LicenseStatus"))
+            Assert.False(File.Exists(Path.Combine(Dir, "sync1")))
+            Assert.Equal("", File.ReadAllText(Path.Combine(Dir, "pid.txt")))
+            Assert.Equal("Idle", Split(ReadLines("Jobs.txt")(0), "|")(7))
+        Finally
+            Invoke("OnStop")
+            File.Copy(fileUpdate, Path.Combine(Dir, "FileUpdate.exe"), True)
+        End Try
+    End Sub
+End Class
+
+''' <summary>The updater (008) as the scheduler starts it: "DalneNexUpdate update".</summary>
+Public Class UpdateTests
+    <Fact>
+    Public Sub UpdateInstallsTheFilesInUpdateAndReportsTheVersion()
+        Environment.CurrentDirectory = Dir
+        Dim pc As String = "U" & Guid.NewGuid().ToString("N")
+        WriteLines("admin.config", "AppPW=", "AppUser=", "AppLanguage=English", "CompanyID=DEMO", "ComputerID=" & pc, "AWCServer=cloud.backup.example", "Mode=Cloud")
+        Dim update As String = Path.Combine(Dir, "update")
+        Directory.CreateDirectory(update)
+        File.WriteAllText(Path.Combine(update, "Notes6.txt"), "notes")
+        File.WriteAllText(Path.Combine(update, "VersionUpdate.txt"), "9.8.7.6")
+        DalneNexUpdate.DalneNexUpdate.Main({"update"})
+        Assert.Equal("notes", File.ReadAllText(Path.Combine(Dir, "Notes6.txt")))
+        Assert.Empty(Directory.GetFiles(update))
+        Assert.Equal("9.8.7.6", Microsoft.Win32.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\", "DisplayVersion", Nothing))
+        Assert.Equal("9.8.7.6", File.ReadAllText(Path.Combine(StandIn("STUB_DATA", "server", "data"), "DEMO", "computers", pc, "version.txt")))
     End Sub
 End Class

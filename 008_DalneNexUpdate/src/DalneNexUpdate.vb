@@ -156,10 +156,10 @@ Module DalneNexUpdate
                         myProcess.WaitForExit()
 
                         'delete file
-                        If My.Computer.FileSystem.FileExists(System.AppDomain.CurrentDomain.BaseDirectory() + "update\versionupdate.txt") Then
+                        If My.Computer.FileSystem.FileExists(System.AppDomain.CurrentDomain.BaseDirectory() + "update\VersionUpdate.txt") Then
                             ' The version file is deleted only after the registry and client
                             ' steps. An exception before this point leaves it for the next run.
-                            My.Computer.FileSystem.DeleteFile(System.AppDomain.CurrentDomain.BaseDirectory() + "update\versionupdate.txt")
+                            My.Computer.FileSystem.DeleteFile(System.AppDomain.CurrentDomain.BaseDirectory() + "update\VersionUpdate.txt")
                         End If
 
                         'delete file
