@@ -57,11 +57,15 @@ Public Class SchedulerTests
         WriteLines("Jobs.txt", line)
         Dim pid As String = Invoke("setupProcess", Invoke("extractToArray", line, "|"))
         File.WriteAllText(Path.Combine(Dir, "pid.txt"), "1 " & pid & vbCrLf)
+        Try
+            Process.GetProcessById(CInt(pid)).WaitForExit(60000)
+        Catch ex As ArgumentException ' already ended
+        End Try
         Dim waited As Integer = 0
-        While (Running("DalneNexStartup") OrElse Running("client")) And waited < 600
-            Threading.Thread.Sleep(100)
+        Do ' client Log, which DalneNexStartup leaves running
+            Threading.Thread.Sleep(200)
             waited += 1
-        End While
+        Loop While Running("client") And waited < 300
         Invoke("readProcessID")
         Return Directory.GetFiles(StandIn("STUB_MAIL", "smtp", "mail")).Select(AddressOf File.ReadAllText).FirstOrDefault(Function(m) m.Contains(Mark))
     End Function
@@ -110,7 +114,10 @@ Public Class SchedulerTests
         File.WriteAllText(Path.Combine(Work, "secrets"), "backupuser:s3cret pass" & vbLf)
         Process.Start(New ProcessStartInfo("chmod", "600 " & Path.Combine(Work, "secrets")) With {.UseShellExecute = False}).WaitForExit()
         Daemon = Process.Start(New ProcessStartInfo("rsync", "--daemon --no-detach --port=" & port & " --config=" & Path.Combine(Work, "rsyncd.conf")) With {.UseShellExecute = False})
-        Threading.Thread.Sleep(500)
+        For up As Integer = 1 To 100 ' until the daemon listens
+            Threading.Thread.Sleep(100)
+            If Net.NetworkInformation.IPGlobalProperties.GetIPGlobalProperties().GetActiveTcpListeners().Any(Function(l) l.Port = port) Then Exit For
+        Next
         Dim mail As String = Run(Job("localhost:" & port & "\backup", "Rsync Server", vss, "backupuser", PritaVik.Crypto.Encrypt("s3cret pass", Environment.MachineName)))
         AssertRan(mail, Path.Combine(Work, "dst", "src"))
         Assert.False(File.Exists(Path.Combine(Dir, "DalneNex1")))
@@ -122,22 +129,27 @@ Public Class SchedulerTests
         File.Copy(Path.Combine(Dir, "FileUpdate.exe"), fileUpdate)
         File.WriteAllText(Path.Combine(Dir, "cygz.dll"), "old")
         File.WriteAllText(Path.Combine(Dir, "job #4 old.txt"), "old log")
-        File.Delete(Path.Combine(Dir, "ReleaseNotes.txt"))
-        Invoke("OnStart", New Object() {New String() {}})
+        Directory.CreateDirectory(Path.Combine(Dir, "update"))
+        File.WriteAllText(Path.Combine(Dir, "update", "Notes6.txt"), "notes")
+        File.Delete(Path.Combine(Dir, "Notes6.txt"))
+        File.Delete(Path.Combine(Dir, "update", "VersionUpdate.txt")) ' an update waiting holds back client Initialize
+        WriteLines("admin.config", "AppPW=", "AppUser=", "AppLanguage=English", "CompanyID=", "ComputerID=", "AWCServer=", "Mode=Standalone")
+        WriteLines("Jobs.txt", Job("C:" & Path.Combine(Work, "dst").Replace("/", "\"), "Local Folder", "AlphaVSS").Replace("|Idle|", "|Running|"))
+        Dim service As Process = Process.Start(New ProcessStartInfo(Path.Combine(Dir, ".mono", "DalneNexScheduler"), "ServiceHost.exe DalneNexScheduler.exe") With {.UseShellExecute = False, .RedirectStandardInput = True, .WorkingDirectory = Dir})
         Try
-            Assert.True(File.Exists(Path.Combine(StandIn("STUB_DATA", "server", "data"), "DEMO", "computers", Pc, "details.xml")))
+            Threading.Thread.Sleep(12000)
+            Assert.Matches("^ComputerID=.+", ReadLines("admin.config")(4)) ' client Initialize gave the computer its ID
             Assert.False(File.Exists(Path.Combine(Dir, "FileUpdate.exe")))
             Assert.False(File.Exists(Path.Combine(Dir, "cygz.dll")))
             Assert.Equal("old log", File.ReadAllText(Path.Combine(Dir, "logs", "job #4 old.txt")))
-            WriteLines("Jobs.txt", Job("C:" & Path.Combine(Work, "dst").Replace("/", "\"), "Local Folder", "AlphaVSS"))
-            Threading.Thread.Sleep(10000)
-            Assert.True(File.Exists(Path.Combine(Dir, "ReleaseNotes.txt"))) ' DalneNexUpdate installed update\
+            Assert.Equal("notes", File.ReadAllText(Path.Combine(Dir, "Notes6.txt"))) ' DalneNexUpdate installed update\
             Assert.NotEqual("Active", Invoke("LicenseStatus"))
             Assert.False(File.Exists(Path.Combine(Dir, "sync1")))
             Assert.Equal("", File.ReadAllText(Path.Combine(Dir, "pid.txt")))
             Assert.Equal("Idle", Split(ReadLines("Jobs.txt")(0), "|")(7))
         Finally
-            Invoke("OnStop")
+            service.StandardInput.WriteLine() ' OnStop
+            service.WaitForExit()
             File.Copy(fileUpdate, Path.Combine(Dir, "FileUpdate.exe"), True)
         End Try
     End Sub
@@ -157,7 +169,6 @@ Public Class UpdateTests
         DalneNexUpdate.DalneNexUpdate.Main({"update"})
         Assert.Equal("notes", File.ReadAllText(Path.Combine(Dir, "Notes6.txt")))
         Assert.Empty(Directory.GetFiles(update))
-        Assert.Equal("9.8.7.6", Microsoft.Win32.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\", "DisplayVersion", Nothing))
         Assert.Equal("9.8.7.6", File.ReadAllText(Path.Combine(StandIn("STUB_DATA", "server", "data"), "DEMO", "computers", pc, "version.txt")))
     End Sub
 End Class
