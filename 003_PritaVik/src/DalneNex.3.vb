@@ -159,7 +159,7 @@ Partial Public Class DalneNex
             LoginRes = "Failed"
         End Try
 
-        If LoginRes = "Failed" Then
+        If LoginRes <> "Successful" Then
             Me.Close()
         End If
 
@@ -223,7 +223,7 @@ Partial Public Class DalneNex
         End Try
         'DELETE CORRUPTED JOBS THAT ARE MISSING ELEMENTS (SOURCE)
         If DTable.Rows.Count <> 0 Then
-            For i As Integer = 0 To DTable.Rows.Count - 1
+            For i As Integer = DTable.Rows.Count - 1 To 0 Step -1
                 If DTable.Rows(i).Item(0).ToString = "" Or DTable.Rows(i).Item(1).ToString = "" Then
                     DTable.Rows(i).Delete()
                 End If

@@ -344,8 +344,6 @@ Partial Public Class DalneNex
     ''' the grid is bound later in TimerDashBoard_Tick on the UI thread.
     ''' </summary>
     Sub PopulateDashBoard()
-        'Start the loading progress timer
-        TimerDashBoard.Start()
         Try
             DashTable = Dshbrd.GenerateSources()
             'Remove Already selected sources when repopulating
@@ -373,6 +371,8 @@ Partial Public Class DalneNex
     Sub UpdateGrid()
         Dim SchCol As New DataGridViewComboBoxColumn 'DataGridView Combobox for the schedule
         Dim btncol As New DataGridViewButtonColumn 'DataGridView Button
+        DBGrid_Dash_Suggest.Columns.Clear()
+        CBColumn.Items.Clear()
         DBGrid_Dash_Suggest.DataSource = DashTable 'Populate grid (Suggested list of Backup Jobs) with data
         DBGrid_Dash_Suggest.Columns.Item(0).Width = 180 'Format Grid 
         DBGrid_Dash_Suggest.Columns.Item(1).Width = 175 'Format Grid
@@ -572,6 +572,7 @@ PassMe:
                 ' load.
                 DBoard.IsBackground = True
                 DBoard.Start()
+                TimerDashBoard.Start()
             End If
         Catch ex As Exception
 

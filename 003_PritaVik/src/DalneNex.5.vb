@@ -232,9 +232,7 @@ Partial Public Class DalneNex
     '//////////////
     Private Sub BTN_JobView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTN_JobView.Click
         Properties.Def = "Summary"
-        For Each Tabs In Properties.Properties_TabControl.TabPages
-            Properties.Properties_TabControl.TabPages.Remove(Tabs)
-        Next
+        Properties.Properties_TabControl.TabPages.Clear()
         Properties.Location = New Point(Me.Location.X + 310, Me.Location.Y + 147)
         Properties.ShowDialog()
     End Sub
@@ -283,9 +281,7 @@ Partial Public Class DalneNex
             Exit Sub
         End If
         Properties.Def = "Properties"
-        For Each Tabs In Properties.Properties_TabControl.TabPages
-            Properties.Properties_TabControl.TabPages.Remove(Tabs)
-        Next
+        Properties.Properties_TabControl.TabPages.Clear()
         Properties.Location = New Point(Me.Location.X + 310, Me.Location.Y + 147)
         Properties.ShowDialog()
     End Sub
@@ -488,9 +484,8 @@ Partial Public Class DalneNex
     Private Sub BTN_UpdateCloud_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTN_UpdateCloud.Click
         Dim C As New Client
         Try
-            ' The confirmation appears only if UpdateJobs returns without throwing. Failures show
-            ' nothing.
-            C.UpdateJobs()
+            ' The confirmation appears only if UpdateJobs returns a reply. Failures show nothing.
+            If C.UpdateJobs() Is Nothing Then Exit Sub
             MsgBox("Updates has been sent to the cloud.", MsgBoxStyle.OkOnly + MsgBoxStyle.OkOnly)
         Catch ex As Exception
         End Try

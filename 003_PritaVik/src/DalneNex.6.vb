@@ -399,7 +399,6 @@ Partial Public Class DalneNex
                         lbl_Email_Message.Text = "Invalid recipient address."
                         Exit Sub
                     End If
-                    JobID = 0
                     EmailSender = txt_Set_defSender.Text
                     EmailRecipient = txt_Set_defRecipient.Text
                     SMTPServer = txt_Set_defSMTP.Text
@@ -411,12 +410,12 @@ Partial Public Class DalneNex
                     ' Without a user name, the constructor that takes no credentials is used, so
                     ' no password is stored.
                     If SMTPUserName = "" Then
-                        Dim saveDefMail As Email = New Email(JobID, EmailSender, EmailRecipient, SMTPServer, SMTPPort)
+                        Dim saveDefMail As Email = New Email(0, EmailSender, EmailRecipient, SMTPServer, SMTPPort)
                         saveDefMail.saveConfig()
                         lbl_Email_Message.Visible = True
                         lbl_Email_Message.Text = "Default e-mail notification has been saved."
                     Else
-                        Dim saveDefMail As Email = New Email(JobID, EmailSender, EmailRecipient, SMTPServer, SMTPPort, SMTPUserName, SMTPPassword)
+                        Dim saveDefMail As Email = New Email(0, EmailSender, EmailRecipient, SMTPServer, SMTPPort, SMTPUserName, SMTPPassword)
                         saveDefMail.saveConfig()
                         lbl_Email_Message.Visible = True
                         lbl_Email_Message.Text = "Default e-mail notification has been saved."

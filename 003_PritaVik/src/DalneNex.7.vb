@@ -504,6 +504,7 @@ Partial Public Class DalneNex
     End Sub
 
     Private Sub CheckForUpdateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckForUpdateToolStripMenuItem.Click
+        syncClient.CheckForUpdate()
     End Sub
 
 End Class

@@ -121,6 +121,7 @@ Public Class TripleDES
     Public Function Decrypt(ByVal Message As String) As String
         Dim Results() As Byte
         Dim UTF8 As New UTF8Encoding()
+        Try
         Using HashProvider As New MD5CryptoServiceProvider()
             Dim TDESKey() As Byte = bPassword
             Using TDESAlgorithm As New TripleDESCryptoServiceProvider()
@@ -141,6 +142,9 @@ Public Class TripleDES
         End Using
         'Return original decrypted message.
         Return UTF8.GetString(Results)
+        Catch e As Exception
+            Return "ERROR"
+        End Try
     End Function
     ' Decrypts Message Using Provided Password.
     Public Function Decrypt(ByVal Message As String, ByVal Password() As Byte) As String
