@@ -1,0 +1,134 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports PritaVik
+Imports Xunit
+
+''' <summary>
+''' The main window behind its licence check: each test creates the window (not shown, so Load and
+''' its Activation dialog do not run), gives it the jobs Load would read, and drives its handlers.
+''' </summary>
+Module MainWindow
+    Public Const Config As String = "AppPW=|AWC=|AppLanguage=English|CompanyID=|ComputerID=PC-TEST|AWCServer=|Mode=Standalone"
+
+    ''' <summary>A Jobs.txt row: ID, name, source and destination folder, status; the rest as a new job has them.</summary>
+    Public Function Job(ByVal id As String, ByVal name As String, ByVal src As String, ByVal des As String, Optional ByVal status As String = "Enabled") As String
+        Return String.Join("|", {id, name, "10:00:00", "01/01/2026", src, des, "Daily", "Idle", "NA", "Local Folder", "", "", "", status, "", "False", "AlphaVSS", "", ""})
+    End Function
+
+    Public Function Open(ByVal ParamArray jobs() As String) As DalneNex
+        WriteLines("admin.config", Config.Split("|"c))
+        WriteLines("Jobs.txt", jobs)
+        Dim w As New DalneNex()
+        w.txtDB = Dir & "Jobs.txt"
+        w.DTable = New DataManagement.DataMgr().TxtToDataTable(w.txtDB, "|"c)
+        w.BindingContext = New BindingContext()
+        w.DBGrid_Jobs.DataSource = w.DTable
+        w.TimerDashBoard.Stop()
+        Return w
+    End Function
+
+    ''' <summary>Raises Click on a control or menu item, as a user's click does.</summary>
+    Public Sub Click(ByVal target As Object)
+        target.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
+    End Sub
+
+    Public Sub Handler(ByVal w As Object, ByVal name As String, ByVal e As EventArgs)
+        w.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(w, {w, e})
+    End Sub
+
+    ''' <summary>Selects a row of the jobs grid the way a mouse click on it does.</summary>
+    Public Sub SelectJob(ByVal w As DalneNex, ByVal row As Integer)
+        w.DBGrid_Jobs.CurrentCell = w.DBGrid_Jobs.Rows(row).Cells(0)
+        Handler(w, "DBGrid_Jobs_CellMouseClick", New DataGridViewCellMouseEventArgs(0, row, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)))
+    End Sub
+
+    ''' <summary>
+    ''' Answers the dialogs that open while <paramref name="act"/> runs: clicks the button captioned
+    ''' <paramref name="button"/> (closes the dialog when none has that caption) and returns the
+    ''' captions of the dialogs seen.
+    ''' </summary>
+    Public Function Answer(ByVal button As String, ByVal act As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If Not f.Modal Then Continue For
+                                   seen.Add(f.Text)
+                                   Dim b As Button = Controls(f).OfType(Of Button).FirstOrDefault(Function(c) c.Text.Replace("&", "") = button)
+                                   If b Is Nothing Then f.Close() Else b.PerformClick()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            act()
+        Finally
+            t.Stop()
+        End Try
+        Return seen
+    End Function
+
+    Public Function Controls(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Controls(c)))
+    End Function
+End Module
+
+Public Class DashboardPanelTests
+    Private ReadOnly Home As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "dalnenex-test-" & Guid.NewGuid.ToString("N"))
+
+    Private Function Database(ByVal name As String) As String
+        Dim folder As String = Path.Combine(Home, name)
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, name & ".db"), "")
+        Return folder
+    End Function
+
+    <Fact>
+    Public Sub ListsSuggestionsWithoutSourcesThatHaveAJobAndCreatesAJobFromOne()
+        Try
+            Dim taken As String = Database("Taken"), free As String = Database("Free")
+            Dim w As DalneNex = Open(Job("1", "Old", taken, "/backup"))
+            Dim loaded As New Threading.Thread(Sub() Return)
+            loaded.Start()
+            loaded.Join()
+            GetType(DalneNex).GetField("DBoard", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(w, loaded)
+            For refresh As Integer = 1 To 2
+                Click(w.lbl_Dash_Refresh)
+                Dim limit As Date = Now.AddSeconds(60)
+                Do While w.TimerDashBoard.Enabled And Now < limit
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(50)
+                Loop
+            Next
+            Dim sources = w.DashTable.Rows.Cast(Of DataRow).Select(Function(r) r(1).ToString).ToList()
+            Assert.Contains(free, sources)
+            Assert.DoesNotContain(taken, sources)
+            Assert.Equal(5, w.DBGrid_Dash_Suggest.Columns.Count)
+            Assert.Equal({"Local Folder|/backup", "<Create New>"}, w.CBColumn.Items.Cast(Of String))
+            Dim row As Integer = sources.IndexOf(free)
+            w.DBGrid_Dash_Suggest.Rows(row).Cells(2).Value = "Local Folder|/backup"
+            w.DBGrid_Dash_Suggest.Rows(row).Cells(3).Value = "Weekly"
+            Handler(w, "DBGrid_Dash_Suggest_CellClick", New DataGridViewCellEventArgs(4, row))
+            Dim saved As String = ReadLines("Jobs.txt").Last
+            Assert.StartsWith("2|Database Free|", saved)
+            Assert.Contains("|" & free & "|/backup|Weekly|Idle|NA|Local Folder|", saved)
+        Finally
+            Directory.Delete(Home, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CreateNewOpensTheDestinationWizard()
+        Dim w As DalneNex = Open(Job("1", "Old", "/srv", "/backup"))
+        w.DashTable = New DataTable()
+        w.DashTable.Columns.Add("Suggested Backup")
+        w.DashTable.Columns.Add("Source")
+        w.DashTable.Rows.Add("Docs", "/srv/docs")
+        w.UpdateGrid()
+        w.DBGrid_Dash_Suggest.Rows(0).Cells(2).Value = "<Create New>"
+        w.DBGrid_Dash_Suggest.Rows(0).Cells(3).Value = "Daily"
+        Dim seen = Answer("", Sub() Handler(w, "DBGrid_Dash_Suggest_CellClick", New DataGridViewCellEventArgs(4, 0)))
+        Assert.Equal(1, seen.Count)
+        Assert.Single(ReadLines("Jobs.txt"))
+    End Sub
+End Class
