@@ -19,7 +19,9 @@ Module MainWindow
     Public Function Open(ByVal ParamArray jobs() As String) As DalneNex
         WriteLines("admin.config", Config.Split("|"c))
         WriteLines("Jobs.txt", jobs)
-        Dim w As New DalneNex()
+        ' The window is the program's default instance, which its dialogs (Login, Properties) reach by type name.
+        PritaVik.My.MyProject.Forms.DalneNex = Nothing
+        Dim w As DalneNex = PritaVik.My.MyProject.Forms.DalneNex
         w.txtDB = Dir & "Jobs.txt"
         w.DTable = New DataManagement.DataMgr().TxtToDataTable(w.txtDB, "|"c)
         w.BindingContext = New BindingContext()
@@ -44,17 +46,19 @@ Module MainWindow
     End Sub
 
     ''' <summary>
-    ''' Answers the dialogs that open while <paramref name="act"/> runs: clicks the button captioned
-    ''' <paramref name="button"/> (closes the dialog when none has that caption) and returns the
-    ''' captions of the dialogs seen.
+    ''' Answers the dialogs that open while <paramref name="act"/> runs: picks <paramref name="folder"/>
+    ''' in a folder browser, clicks the button captioned <paramref name="button"/> (closes the dialog
+    ''' when none has that caption) and returns the captions of the dialogs seen.
     ''' </summary>
-    Public Function Answer(ByVal button As String, ByVal act As Action) As List(Of String)
+    Public Function Answer(ByVal button As String, ByVal act As Action, Optional ByVal folder As String = Nothing) As List(Of String)
         Dim seen As New List(Of String)
         Dim t As New Timer With {.Interval = 300}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                    If Not f.Modal Then Continue For
                                    seen.Add(f.Text)
+                                   Dim owner As Object = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f)
+                                   If TypeOf owner Is FolderBrowserDialog Then CType(owner, FolderBrowserDialog).SelectedPath = folder
                                    Dim b As Button = Controls(f).OfType(Of Button).FirstOrDefault(Function(c) c.Text.Replace("&", "") = button)
                                    If b Is Nothing Then f.Close() Else b.PerformClick()
                                Next
@@ -130,5 +134,110 @@ Public Class DashboardPanelTests
         Dim seen = Answer("", Sub() Handler(w, "DBGrid_Dash_Suggest_CellClick", New DataGridViewCellEventArgs(4, 0)))
         Assert.Equal(1, seen.Count)
         Assert.Single(ReadLines("Jobs.txt"))
+    End Sub
+End Class
+
+Public Class BackupPanelTests
+    <Fact>
+    Public Sub ListsViewsRunsDisablesEnablesAndDeletesJobs()
+        Dim w As DalneNex = Open(Job("1", "Docs", "/srv/docs", "/backup"), Job("2", "Mail", "/srv/mail", "/backup"))
+        Click(w.LBL_Backup)
+        Assert.Equal(2, w.DBGrid_Jobs.Rows.Count)
+        SelectJob(w, 1)
+        Assert.Equal("2", w.JobID)
+
+        Assert.Single(Answer("", Sub() Click(w.BTN_JobView)))
+        Assert.Equal({"TP_Summary"}, PritaVik.My.MyProject.Forms.Properties.Properties_TabControl.TabPages.Cast(Of TabPage).Select(Function(t) t.Name))
+        Assert.Equal("Mail", PritaVik.My.MyProject.Forms.Properties.Txt_Sum_JobName.Text)
+
+        Assert.Equal({"Run Now"}, Answer("OK", Sub() Click(w.BTN_JobRunNow)))
+        Dim run() As String = ReadLines("Jobs.txt")(1).Split("|"c)
+        Assert.Equal({"2", "Mail", Today.ToString("dd/MM/yyyy")}, {run(0), run(1), run(3)})
+        Assert.NotEqual("10:00:00", run(2))
+
+        SelectJob(w, 1)
+        Click(w.BTN_JobDisable)
+        Assert.Equal("Disabled", ReadLines("Jobs.txt")(1).Split("|"c)(13))
+        SelectJob(w, 1)
+        Click(w.BTN_JobEnable)
+        Assert.Equal("Enabled", ReadLines("Jobs.txt")(1).Split("|"c)(13))
+
+        SelectJob(w, 0)
+        Answer("No", Sub() Click(w.BTN_JobDel))
+        Assert.Equal(2, ReadLines("Jobs.txt").Length)
+        Answer("Yes", Sub() Click(w.BTN_JobDel))
+        Assert.Equal({"2"}, ReadLines("Jobs.txt").Select(Function(l) l.Split("|"c)(0)))
+    End Sub
+End Class
+
+Public Class LogsPanelTests
+    <Fact>
+    Public Sub ListsLogSummaryFiltersItAndOpensALog()
+        WriteLines("LogSummary.xml", "<LogSummary>",
+                   "<Log><JobID>1</JobID><StartTime>1</StartTime><EndTime>2</EndTime><Duration>1</Duration><Result>Successful</Result><LogFile>1_01012026.log</LogFile></Log>",
+                   "<Log><JobID>2</JobID><StartTime>3</StartTime><EndTime>4</EndTime><Duration>1</Duration><Result>Failed</Result><LogFile>2_02012026.log</LogFile></Log>",
+                   "</LogSummary>")
+        Dim w As DalneNex = Open(Job("1", "Docs", "/srv/docs", "/backup"), Job("2", "Mail", "/srv/mail", "/backup"))
+        Click(w.LBL_Logs)
+        Assert.Equal(2, w.DBGrid_Logs.Rows.Count)
+        w.RB_Logs_Result.Checked = True
+        w.CB_Logs_Filter.SelectedItem = "Failed"
+        Click(w.BTN_Logs_ApplyFilter)
+        Assert.Equal({"2"}, CType(w.DBGrid_Logs.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
+        w.RB_Logs_Date.Checked = True
+        w.DTPicker_LogSort.Value = New Date(2026, 1, 1)
+        Click(w.BTN_Logs_ApplyFilter)
+        Assert.Equal({"1"}, CType(w.DBGrid_Logs.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
+        Click(w.BTN_Logs_ClearFilter)
+        Assert.Equal(2, w.DBGrid_Logs.Rows.Count)
+    End Sub
+End Class
+
+Public Class SettingsPanelTests
+    <Fact>
+    Public Sub SavesTheDefaultEmailWithoutTouchingTheSelectedJob()
+        File.WriteAllText(Dir & "email.config", "")
+        Dim w As DalneNex = Open(Job("1", "Docs", "/srv/docs", "/backup"), Job("2", "Mail", "/srv/mail", "/backup"))
+        SelectJob(w, 1)
+        Click(w.BTN_Set_DefEmail)
+        w.RB_Set_defEnable.Checked = True
+        Click(w.BTN_Set_defSave)
+        Assert.Equal("Please fill the required details.", w.lbl_Email_Message.Text)
+        w.txt_Set_defSender.Text = "backup@example.com"
+        w.txt_Set_defRecipient.Text = "admin@example.com"
+        w.txt_Set_defSMTP.Text = "localhost"
+        Click(w.BTN_Set_defSave)
+        Assert.Equal("Default e-mail notification has been saved.", w.lbl_Email_Message.Text)
+        Assert.Equal("2", w.JobID)
+        Dim saved As New Email()
+        saved.readConfig(0)
+        Assert.Equal("admin@example.com", saved.readRecipient())
+    End Sub
+
+    <Fact>
+    Public Sub BacksUpExportsAndRestoresJobs()
+        Dim folder As String = Path.Combine(Dir, "JobBackups")
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        Directory.CreateDirectory(folder)
+        Dim w As DalneNex = Open(Job("1", "Docs", "/srv/docs", "/backup"), Job("2", "Mail", "/srv/mail", "/backup"))
+        Click(w.BTN_Set_BR)
+        Answer("OK", Sub() Click(w.BTN_Set_BackupAll), folder)
+        Assert.Equal("Backup plans has been saved", w.lbl_BR_Message.Text)
+        Dim all As String = Directory.GetFiles(folder).Single
+        w.LB_Set_Backup.SelectedIndex = 1
+        Answer("OK", Sub() Click(w.BTN_Set_BackupSelected), folder)
+        Dim one As String = Directory.GetFiles(folder, "Jobs_Mail_*").Single
+
+        w.txt_Set_Restore.Text = one
+        Click(w.BTN_Set_Restore)
+        Assert.Equal("Job has been restored.", w.lbl_BR_Message.Text)
+        Assert.StartsWith("3|Mail|", ReadLines("Jobs.txt").Last)
+        w.txt_Set_Restore.Text = all
+        Click(w.BTN_Set_Restore)
+        Assert.Equal("Jobs has been restored.", w.lbl_BR_Message.Text)
+        Assert.Equal({"1", "2"}, ReadLines("Jobs.txt").Select(Function(l) l.Split("|"c)(0)))
+        w.txt_Set_Restore.Text = Path.Combine(folder, "other.txt")
+        Click(w.BTN_Set_Restore)
+        Assert.Equal("Invalid filename!", w.lbl_BR_Message.Text)
     End Sub
 End Class
