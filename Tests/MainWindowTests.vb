@@ -55,7 +55,7 @@ Module MainWindow
         Dim t As New Timer With {.Interval = 300}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If Not f.Modal Then Continue For
+                                   If Not (f.Modal And f.Visible) Then Continue For
                                    seen.Add(f.Text)
                                    Dim owner As Object = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f)
                                    If TypeOf owner Is FolderBrowserDialog Then CType(owner, FolderBrowserDialog).SelectedPath = folder
