@@ -23,6 +23,7 @@ Module MainWindow
         PritaVik.My.MyProject.Forms.DalneNex = Nothing
         Dim w As DalneNex = PritaVik.My.MyProject.Forms.DalneNex
         w.txtDB = Dir & "Jobs.txt"
+        w.UniqueKey = Environment.MachineName
         w.DTable = New DataManagement.DataMgr().TxtToDataTable(w.txtDB, "|"c)
         w.BindingContext = New BindingContext()
         w.DBGrid_Jobs.DataSource = w.DTable
@@ -239,5 +240,103 @@ Public Class SettingsPanelTests
         w.txt_Set_Restore.Text = Path.Combine(folder, "other.txt")
         Click(w.BTN_Set_Restore)
         Assert.Equal("Invalid filename!", w.lbl_BR_Message.Text)
+    End Sub
+End Class
+
+Public Class SettingsAccessTests
+    Private Function ConfigLine(ByVal index As Integer) As String
+        Return ReadLines("admin.config")(index)
+    End Function
+
+    <Fact>
+    Public Sub SetsAndChangesTheAppPasswordThatLoginAsksFor()
+        Dim w As DalneNex = Open(Job("1", "Docs", "/srv/docs", "/backup"))
+        Click(w.BTN_Set_AppPass)
+        w.CHK_Set_EnPassword.Checked = True
+        Assert.Equal("SET", w.BTN_Set_AdmPW.Text)
+        w.txt_Set_AdminPW.Text = "first"
+        Click(w.BTN_Set_AdmPW)
+        Assert.Equal("first", Crypto.Decrypt(Mid(ConfigLine(0), 7), Environment.MachineName))
+        Click(w.BTN_Set_AdmPW)
+        Assert.Equal("SAVE", w.BTN_Set_AdmPW.Text)
+        w.txt_Set_AdminNewPW.Text = "second"
+        w.txt_Set_AdminVerify.Text = "other"
+        Click(w.BTN_Set_AdmPW)
+        Assert.Equal("first", Crypto.Decrypt(Mid(ConfigLine(0), 7), Environment.MachineName))
+        w.txt_Set_AdminVerify.Text = "second"
+        Click(w.BTN_Set_AdmPW)
+        Assert.Equal("Application password has been saved.", w.lbl_AppPass_Message.Text)
+        Dim saved As String = Crypto.Decrypt(Mid(ConfigLine(0), 7), Environment.MachineName)
+        Assert.Equal("second", saved)
+        Assert.Equal("Mode=Standalone", ConfigLine(6))
+
+        PritaVik.My.MyProject.Forms.Login.PasswordStr = saved
+        PritaVik.My.MyProject.Forms.Login.Txt_Password.Text = "first"
+        Click(PritaVik.My.MyProject.Forms.Login.BTN_OK)
+        Assert.Equal("Password Incorrect!", PritaVik.My.MyProject.Forms.Login.Lbl_Message.Text)
+        Assert.Null(w.LoginRes)
+        PritaVik.My.MyProject.Forms.Login.Txt_Password.Text = "second"
+        Click(PritaVik.My.MyProject.Forms.Login.BTN_OK)
+        Assert.Equal("Successful", w.LoginRes)
+    End Sub
+
+    <Fact>
+    Public Sub SwitchesRemoteAdminBetweenLocalCloudAndStandalone()
+        Dim w As DalneNex = Open(Job("1", "Docs", "/srv/docs", "/backup"))
+        Click(w.BTN_Set_RemoteAdmin)
+        Assert.Equal("Standalone", w.lbl_RA_Status_Value.Text)
+        w.CHK_Set_RemoteAdmin.Checked = True
+        Click(w.BTN_Set_RemoteAdmin_Apply)
+        Assert.Equal("Mode=Standalone", ConfigLine(6))
+        w.txt_Set_RA_Local.Text = "awc.local"
+        w.txt_Set_RA_LocalPort.Text = "8443"
+        Click(w.BTN_Set_RemoteAdmin_Apply)
+        Assert.Equal({"CompanyID=Default", "AWCServer=awc.local:8443", "Mode=Local"}, {ConfigLine(3), ConfigLine(5), ConfigLine(6)})
+        Assert.Equal("ComputerID=" & New JalreZa.ComputerInfo().MachineID, ConfigLine(4))
+        w.RB_Set_RemoteAdmin_Cloud.Checked = True
+        w.txt_Set_RA_Cloud.Text = "ACME"
+        Click(w.BTN_Set_RemoteAdmin_Apply)
+        Assert.Equal({"CompanyID=ACME", "AWCServer=cloud.remoteadmin.example", "Mode=Cloud"}, {ConfigLine(3), ConfigLine(5), ConfigLine(6)})
+        Assert.Equal("Cloud AWC", w.lbl_RA_Status_Value.Text)
+        w.CHK_Set_RemoteAdmin.Checked = False
+        Click(w.BTN_Set_RemoteAdmin_Apply)
+        Assert.Equal({"CompanyID=", "AWCServer=", "Mode=Standalone"}, {ConfigLine(3), ConfigLine(5), ConfigLine(6)})
+        Assert.StartsWith("Remote Admin has been disabled.", w.lbl_RA_Message.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ChineseCaptionsComeFromTheirResources()
+        Dim w As DalneNex = Open(Job("1", "Docs", "/srv/docs", "/backup"))
+        Dim simplified As New Lang("zh-Hans")
+        Assert.Equal({"仪表板", "设置", "确定"}, {w.LBL_Dashboard.Text, w.LBL_Settings.Text, PritaVik.My.MyProject.Forms.Login.BTN_OK.Text})
+        Dim traditional As New Lang("zh-Hant")
+        Assert.Equal({"儀表板", "設定", "確定"}, {w.LBL_Dashboard.Text, w.LBL_Settings.Text, PritaVik.My.MyProject.Forms.Login.BTN_OK.Text})
+    End Sub
+End Class
+
+Public Class MenuAndCloudTests
+    <Fact>
+    Public Sub HelpShowsAboutAndUpdateCloudStaysSilentWithoutAReply()
+        Dim w As DalneNex = Open(Job("1", "Docs", "/srv/docs", "/backup"))
+        Assert.Equal({"About PritaVik"}, Answer("OK", Sub() Click(w.AboutDalneNexToolStripMenuItem)))
+        Assert.Empty(Answer("OK", Sub() Click(w.BTN_UpdateCloud)))
+    End Sub
+End Class
+
+Public Class ActivationTests
+    <Fact>
+    Public Sub ManualActivationShowsTheComputerAndRefusesAWrongKey()
+        WriteLines("admin.config", Config.Split("|"c))
+        File.Delete(Dir & "License.xml")
+        Dim a As New Activation With {.LicError = "Manual Activation"}
+        Handler(a, "Activation_Load", EventArgs.Empty)
+        Assert.Equal("TRIAL ACTIVATION", a.Label_ManualActivation.Text)
+        Assert.Equal("PC-TEST", a.Label_Manual_ID_Value.Text)
+        Click(a.BTN_MAW_Activate)
+        Assert.Equal("Invalid License Key", a.Label_Manual_Message.Text)
+        a.TXT_Manual_LKey_Value.Text = "not-a-key"
+        Click(a.BTN_MAW_Activate)
+        Assert.Equal("Failed to activate. Invalid license key.", a.Label_Manual_Message.Text)
+        Assert.False(File.Exists(Dir & "License.xml"))
     End Sub
 End Class
