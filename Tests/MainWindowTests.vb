@@ -305,6 +305,20 @@ Public Class SettingsAccessTests
     End Sub
 
     <Fact>
+    Public Sub SavesServiceCredentialsThroughDalneNexSetup()
+        Dim w As DalneNex = Open(Job("1", "Docs", "/srv/docs", "/backup"))
+        Click(w.BTN_Set_ServCred)
+        w.txt_Set_ServiceUN.Text = "backupuser"
+        Click(w.BTN_Set_ServiceApply)
+        Assert.Equal("Please fill-in username and password entries.", w.lbl_Credential_Message.Text)
+        Environment.CurrentDirectory = Dir
+        w.txt_Set_ServicePW.Text = "secret"
+        Click(w.BTN_Set_ServiceApply)
+        Assert.Equal("System has initiated the request..", w.lbl_Credential_Message.Text)
+        Assert.Equal("", w.txt_Set_ServicePW.Text)
+    End Sub
+
+    <Fact>
     Public Sub ChineseCaptionsComeFromTheirResources()
         Dim w As DalneNex = Open(Job("1", "Docs", "/srv/docs", "/backup"))
         Dim simplified As New Lang("zh-Hans")
