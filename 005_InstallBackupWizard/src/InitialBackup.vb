@@ -143,6 +143,7 @@ Public Class InitialBackup
             bdrive = SelDestString(1)
             bfolder = SelDestString(2)
             bname = SelDestString(3)
+            bpass = SelDestString(4)
             Try
                 Dim tpass As String = Crypto.Decrypt(SelDestString(4), Environment.MachineName)
                 If tpass = "" Then
@@ -161,7 +162,7 @@ Public Class InitialBackup
         End Try
 
         Dim lloop As Boolean = True
-        Do While lloop = True
+        Do While lloop = True And IO.File.Exists(JobFile)
             Try
                 Dim fs As New FileStream(JobFile, FileMode.Open)
                 lloop = False
@@ -175,7 +176,7 @@ Public Class InitialBackup
         Try
             DTable = DM.TxtToDataTable(JobFile, "|"c)
             If DTable.Rows.Count <> 0 Then
-                For r As Integer = 0 To DTable.Rows.Count - 1
+                For r As Integer = DTable.Rows.Count - 1 To 0 Step -1
                     If DTable.Rows(r)(0).ToString = "" Or DTable.Rows(r)(1).ToString = "" Then
                         DTable.Rows(r).Delete()
                     End If
