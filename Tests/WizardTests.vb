@@ -4,12 +4,14 @@ Imports Microsoft.Win32
 Imports Xunit
 Imports InstallBackupWizard
 
-' The first-backup wizard (005), created under Xvfb and driven through its own buttons.
+' The first-backup wizard (005), created under Xvfb and driven through its own buttons, against the server
+' stand-in (stubs/start.sh) as company DEMO; each test is a new computer.
 Public Class WizardTests
     Implements IDisposable
 
     Private Const Job As String = "|Docs|09:05:00|01/02/2026|/srv/docs|/backup|Daily|Idle|NA|Local Folder|||ok|Enabled||False|MicrosoftVSS||"
     Private ReadOnly Profiles As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\ProfileList")
+    Private ReadOnly Pc As String = "W" & Guid.NewGuid().ToString("N")
     Private Form As InitialBackup
 
     Shared Sub New()
@@ -18,7 +20,7 @@ Public Class WizardTests
     End Sub
 
     Public Sub New()
-        WriteLines("admin.config", "AppPW=", "Language=English", "x", "CompanyID=ACME", "ComputerID=PC1", "AWCServer=cloud.backup.example", "Mode=Cloud")
+        WriteLines("admin.config", "AppPW=", "Language=English", "x", "CompanyID=DEMO", "ComputerID=" & Pc, "AWCServer=cloud.backup.example", "Mode=Cloud")
         WriteLines("Jobs.txt", "1" & Job)
         Environment.SetEnvironmentVariable("UserProfile", "/home/owner")
     End Sub
@@ -35,16 +37,16 @@ Public Class WizardTests
         Form.Show()
     End Sub
 
-    ''' <summary>Creates the job for the current user with a destination entry (label|type|path|user|pass), or none.</summary>
-    Private Function Create(ByVal destination As String) As String()
+    ''' <summary>Creates the job for the current user with the listed destination at index, a destination entry added (label|type|path|user|pass), or none.</summary>
+    Private Function Create(ByVal destination As Object) As String()
         Open()
-        If destination IsNot Nothing Then Form.CB_Destination.SelectedIndex = Form.CB_Destination.Items.Add(destination)
+        If destination IsNot Nothing Then Form.CB_Destination.SelectedIndex = If(TypeOf destination Is Integer, destination, Form.CB_Destination.Items.Add(destination))
         Form.BTN_Create.PerformClick()
         Return Split(ReadLines("Jobs.txt").Last, "|")
     End Function
 
     <Fact>
-    Public Sub ListsProfilesOnceSkippingServiceAccounts()
+    Public Sub ListsProfilesOnceSkippingServiceAccountsAndTheCompanysDestinations()
         Dim paths As String() = {"/home/alice", "/home/owner", "/var/lib/systemprofile"}
         For i As Integer = 0 To 2
             Profiles.CreateSubKey("wiztest-" & (i + 1)).SetValue("ProfileImagePath", paths(i))
@@ -55,21 +57,24 @@ Public Class WizardTests
         Assert.True(Form.GroupBox1.Controls.OfType(Of RadioButton).First.Checked)
         Assert.Contains("alice | /home/alice", shown)
         Assert.DoesNotContain(shown, Function(s) s.Contains("systemprofile") Or s = "owner | /home/owner")
+        Assert.Equal({"Default", "Default|Rsync Server|documents|backupuser|demo-rsync-pass", "Office share|Network Folder|/mnt/share|shareuser|demo-share-pass"}, Form.CB_Destination.Items.Cast(Of String))
     End Sub
 
     <Fact>
-    Public Sub CreateAppendsEnabledJobWithPasswordTheSchedulerDecrypts()
-        Dim job As String() = Create("Office|Rsync Server|backup/pc1|bob|secret")
+    Public Sub CreateAppendsEnabledJobWithPasswordTheSchedulerDecryptsAndSendsTheJobs()
+        Dim job As String() = Create(1)
         Assert.Equal({"1", "2"}, ReadLines("Jobs.txt").Select(Function(l) l.Split("|"c)(0)))
-        Assert.Equal({"User Profile Backup", "/home/owner", "backup/pc1", "Rsync Server", "bob", "Enabled"}, {job(1), job(4), job(5), job(9), job(10), job(13)})
-        Assert.Equal("secret", DalneNexScheduler.Crypto.Decrypt(job(11), Environment.MachineName))
-        Assert.False(Form.BTN_Create.Enabled)
+        Assert.Equal({"User Profile Backup", "/home/owner", "documents", "Rsync Server", "backupuser", "Enabled"}, {job(1), job(4), job(5), job(9), job(10), job(13)})
+        Assert.Equal("demo-rsync-pass", DalneNexScheduler.Crypto.Decrypt(job(11), Environment.MachineName))
+        Assert.Equal("Backup entry created successfully", Form.Lbl_Message.Text)
+        Dim held As String = New Net.WebClient().UploadString("http://cloud.backupservice.example/Data/_Get_Jobs_V2.php", "<JobData><CompanyID>DEMO</CompanyID><ComputerID>" & Pc & "</ComputerID></JobData>")
+        Assert.Equal(ReadLines("Jobs.txt").Select(Function(l) l & "|"), Split(held, "[#]"))
     End Sub
 
     <Fact>
     Public Sub AlreadyEncryptedPasswordIsKept()
         Dim sealed As String = DalneNexScheduler.Crypto.Encrypt("secret", Environment.MachineName)
-        Assert.Equal(sealed, Create("Office|Rsync Server|backup/pc1|bob|" & sealed)(11))
+        Assert.Equal(sealed, Create("Office|Rsync Server|documents|backupuser|" & sealed)(11))
     End Sub
 
     <Fact>
