@@ -144,7 +144,7 @@ Public Class Activation
             Try
 
                 Dim proc As New Process
-                proc.StartInfo.FileName = "Client.exe"
+                proc.StartInfo.FileName = "client.exe"
                 proc.StartInfo.Arguments = " license"
                 proc.StartInfo.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
                 proc.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
