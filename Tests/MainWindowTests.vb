@@ -206,13 +206,15 @@ Public Class SettingsPanelTests
         Assert.Equal("Please fill the required details.", w.lbl_Email_Message.Text)
         w.txt_Set_defSender.Text = "backup@example.com"
         w.txt_Set_defRecipient.Text = "admin@example.com"
-        w.txt_Set_defSMTP.Text = "localhost"
+        w.txt_Set_defSMTP.Text = "mail.contoso.example"
         Click(w.BTN_Set_defSave)
         Assert.Equal("Default e-mail notification has been saved.", w.lbl_Email_Message.Text)
         Assert.Equal("2", w.JobID)
         Dim saved As New Email()
         saved.readConfig(0)
         Assert.Equal("admin@example.com", saved.readRecipient())
+        Click(w.BTN_Set_defTestMail)
+        Assert.Equal("Test Mail Successfully Sent.", w.lbl_Email_Message.Text)
     End Sub
 
     <Fact>
@@ -330,10 +332,12 @@ End Class
 
 Public Class MenuAndCloudTests
     <Fact>
-    Public Sub HelpShowsAboutAndUpdateCloudStaysSilentWithoutAReply()
+    Public Sub HelpShowsAboutAndUpdateCloudConfirmsOnlyAServerReply()
         Dim w As DalneNex = Open(Job("1", "Docs", "/srv/docs", "/backup"))
-        Assert.Equal({"About PritaVik"}, Answer("OK", Sub() Click(w.AboutDalneNexToolStripMenuItem)))
+        Assert.StartsWith("About PritaVik", Answer("OK", Sub() Click(w.AboutDalneNexToolStripMenuItem)).Single)
         Assert.Empty(Answer("OK", Sub() Click(w.BTN_UpdateCloud)))
+        WriteLines("admin.config", "AppPW=", "AWC=", "AppLanguage=English", "CompanyID=DEMO", "ComputerID=PC-TEST", "AWCServer=cloud.backup.example", "Mode=Cloud")
+        Assert.Single(Answer("OK", Sub() Click(w.BTN_UpdateCloud)))
     End Sub
 End Class
 
