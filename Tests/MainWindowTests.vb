@@ -332,12 +332,16 @@ End Class
 
 Public Class MenuAndCloudTests
     <Fact>
-    Public Sub HelpShowsAboutAndUpdateCloudConfirmsOnlyAServerReply()
+    Public Sub HelpShowsAboutAndChecksForUpdatesAndUpdateCloudConfirmsOnlyAServerReply()
         Dim w As DalneNex = Open(Job("1", "Docs", "/srv/docs", "/backup"))
         Assert.StartsWith("About PritaVik", Answer("OK", Sub() Click(w.AboutDalneNexToolStripMenuItem)).Single)
         Assert.Empty(Answer("OK", Sub() Click(w.BTN_UpdateCloud)))
         WriteLines("admin.config", "AppPW=", "AWC=", "AppLanguage=English", "CompanyID=DEMO", "ComputerID=PC-TEST", "AWCServer=cloud.backup.example", "Mode=Cloud")
         Assert.Single(Answer("OK", Sub() Click(w.BTN_UpdateCloud)))
+        WriteLines("admin.config", "AppPW=", "AWC=", "AppLanguage=English", "CompanyID=DEMO", "ComputerID=T" & Guid.NewGuid.ToString("N"), "AWCServer=cloud.backup.example", "Mode=Cloud")
+        GetType(DalneNex).GetField("syncClient", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(w, New JalreZa.Client())
+        Click(w.CheckForUpdateToolStripMenuItem)
+        Assert.StartsWith("1|Documents|", ReadLines("Jobs.txt")(0))
     End Sub
 End Class
 
