@@ -172,6 +172,15 @@ Public Class BackupPanelTests
 End Class
 
 Public Class LogsPanelTests
+    Private Function IsShowing(ByVal proc As String, ByVal file As String) As Boolean
+        Try
+            Dim cmd As String = IO.File.ReadAllText(proc & "/cmdline")
+            Return cmd.StartsWith("xmessage") And cmd.Contains(Dir & "Logs/" & file)
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
     <Fact>
     Public Sub ListsLogSummaryFiltersItAndOpensALog()
         WriteLines("LogSummary.xml", "<LogSummary>",
@@ -191,6 +200,19 @@ Public Class LogsPanelTests
         Assert.Equal({"1"}, CType(w.DBGrid_Logs.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
         Click(w.BTN_Logs_ClearFilter)
         Assert.Equal(2, w.DBGrid_Logs.Rows.Count)
+
+        Directory.CreateDirectory(Dir & "Logs")
+        File.WriteAllText(Dir & "Logs/2_02012026.log", "rsync: failed")
+        Environment.CurrentDirectory = Dir
+        w.DBGrid_Logs.CurrentCell = w.DBGrid_Logs.Rows(1).Cells(0)
+        Click(w.BTN_Log_View)
+        Dim shown As String = Nothing
+        For wait As Integer = 1 To 50
+            shown = Directory.GetDirectories("/proc").FirstOrDefault(Function(d) IsShowing(d, "2_02012026.log"))
+            If shown IsNot Nothing Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Process.GetProcessById(CInt(Path.GetFileName(shown))).Kill()
     End Sub
 End Class
 
