@@ -346,9 +346,10 @@ Public Class SettingsAccessTests
     Public Sub ChineseCaptionsComeFromTheirResources()
         Dim w As DalneNex = Open(Job("1", "Docs", "/srv/docs", "/backup"))
         Dim simplified As New Lang("zh-Hans")
-        Assert.Equal({"仪表板", "设置", "确定"}, {w.LBL_Dashboard.Text, w.LBL_Settings.Text, PritaVik.My.MyProject.Forms.Login.BTN_OK.Text})
+        Dim props As PritaVik.Properties = PritaVik.My.MyProject.Forms.Properties
+        Assert.Equal({"仪表板", "设置", "确定", "关闭"}, {w.LBL_Dashboard.Text, w.LBL_Settings.Text, PritaVik.My.MyProject.Forms.Login.BTN_OK.Text, props.BTN_Cancel.Text})
         Dim traditional As New Lang("zh-Hant")
-        Assert.Equal({"儀表板", "設定", "確定"}, {w.LBL_Dashboard.Text, w.LBL_Settings.Text, PritaVik.My.MyProject.Forms.Login.BTN_OK.Text})
+        Assert.Equal({"儀表板", "設定", "確定", "關閉"}, {w.LBL_Dashboard.Text, w.LBL_Settings.Text, PritaVik.My.MyProject.Forms.Login.BTN_OK.Text, props.BTN_Cancel.Text})
     End Sub
 End Class
 
