@@ -63,15 +63,15 @@ Public Class DestinationWizard
                 If CB_USB_Drive.SelectedItem = "" Then
                     Exit Sub
                 End If
-                If CB_USB_Folder.SelectedItem = "" And Chk_USB_NewFolder.Checked = False Then
+                If CB_USB_Folder.SelectedItem Is Nothing And Chk_USB_NewFolder.Checked = False Then
                     Exit Sub
                 End If
                 ' The folder combo is disabled exactly when the checkbox is checked, so this picks
                 ' the typed new folder name. The folder is not created here.
                 If CB_USB_Folder.Enabled = False And Chk_USB_NewFolder.Checked = True Then
-                    newDestNameType = "Removable Storage|" & CB_USB_Drive.SelectedItem.ToString & "\" & Txt_USB_NewFolder.Text
+                    newDestNameType = "Removable Storage|" & CB_USB_Drive.SelectedItem.ToString & Txt_USB_NewFolder.Text
                 Else
-                    newDestNameType = "Removable Storage|" & CB_USB_Drive.SelectedItem.ToString & "\" & CB_USB_Folder.SelectedItem.ToString
+                    newDestNameType = "Removable Storage|" & CB_USB_Drive.SelectedItem.ToString & CB_USB_Folder.SelectedItem.ToString
                 End If
 
         End Select

@@ -200,6 +200,13 @@ Partial Public Class Properties
          Txt_SrcLF_Path.Text = fb.SelectedPath
       End If
    End Sub
+
+   Private Sub BTN_SrcFile_Change_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTN_SrcFile_Change.Click
+      Dim fd As New OpenFileDialog
+      If fd.ShowDialog() = Windows.Forms.DialogResult.OK Then
+         Txt_SrcFile_Filename.Text = fd.FileName
+      End If
+   End Sub
 #End Region
 
 #Region "Destination Sections"
@@ -358,7 +365,7 @@ Partial Public Class Properties
          Txt_DesNF_PW.Text = DalneNex.JobUserPW
       End If
 
-      If CB_DesType.Text = "USB Drive" Then
+      If CB_DesType.Text = "Removable Storage" Then
          Panel_DesLF.Visible = False
          Panel_DesRS.Visible = False
          Panel_DesNF.Visible = False
