@@ -232,9 +232,7 @@ Partial Public Class DalneNex
     '//////////////
     Private Sub BTN_JobView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTN_JobView.Click
         Properties.Def = "Summary"
-        For Each Tabs In Properties.Properties_TabControl.TabPages
-            Properties.Properties_TabControl.TabPages.Remove(Tabs)
-        Next
+        Properties.Properties_TabControl.TabPages.Clear()
         Properties.Location = New Point(Me.Location.X + 310, Me.Location.Y + 147)
         Properties.ShowDialog()
     End Sub
@@ -283,9 +281,7 @@ Partial Public Class DalneNex
             Exit Sub
         End If
         Properties.Def = "Properties"
-        For Each Tabs In Properties.Properties_TabControl.TabPages
-            Properties.Properties_TabControl.TabPages.Remove(Tabs)
-        Next
+        Properties.Properties_TabControl.TabPages.Clear()
         Properties.Location = New Point(Me.Location.X + 310, Me.Location.Y + 147)
         Properties.ShowDialog()
     End Sub

@@ -1,0 +1,286 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+Imports PritaVik
+
+''' <summary>
+''' The job dialogs of the main window, opened by its own buttons as a user would. The main
+''' window's Load sits behind the licence check, so the tests set what it sets (job list, key,
+''' grid) and start from there.
+''' </summary>
+Public Class JobDialogTests
+    Private ReadOnly Main As DalneNex
+    Private ReadOnly Usb As String = Path.Combine(Dir, "usb") & Path.DirectorySeparatorChar
+
+    Public Sub New()
+        WriteLines("admin.config", "AppPW=", "AppLanguage=English", "x", "CompanyID=", "ComputerID=PC1", "AWCServer=", "Mode=Standalone")
+        WriteLines("Jobs.txt", "1|Docs|10:00:00|01/02/2030|" & Dir & "|" & Dir & "out|Hourly|Idle|NA|Local Folder||||Enabled||False|AlphaVSS||",
+                   "2|Mail|10:00:00|01/02/2030|" & Dir & "|nas\backup|Daily|Idle|NA|Rsync Server|bob|" & Crypto.Encrypt("pw", Environment.MachineName) & "||Enabled||False|AlphaVSS|g|")
+        File.Delete(Path.Combine(Dir, "email.config"))
+        Directory.CreateDirectory(Usb)
+        Main = PritaVik.My.MyProject.Forms.DalneNex
+        Main.TimerDashBoard.Stop()
+        Main.TimerBackup.Stop()
+        Main.txtDB = Path.Combine(Dir, "Jobs.txt")
+        Main.UniqueKey = Environment.MachineName
+        Main.DTable = New DataManagement.DataMgr().TxtToDataTable(Main.txtDB, "|"c)
+        Main.DBGrid_Jobs.DataSource = Main.DTable
+    End Sub
+
+    ''' <summary>Runs a handler of the main window, as its button or grid would.</summary>
+    Private Sub Handle(ByVal name As String, Optional ByVal args As EventArgs = Nothing)
+        GetType(DalneNex).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, {Main, args})
+    End Sub
+
+    ''' <summary>Opens a dialog the program's way; once it shows, drives it, then closes it.</summary>
+    Private Sub Drive(ByVal dlg As Form, ByVal open As Action, ByVal act As Action)
+        Dim failure As Exception = Nothing
+        Dim run As Action = Sub()
+                                Try
+                                    act()
+                                Catch ex As Exception
+                                    failure = ex
+                                End Try
+                                dlg.Close()
+                            End Sub
+        Dim shown As EventHandler = Sub()
+                                        If dlg.Visible Then dlg.BeginInvoke(run)
+                                    End Sub
+        AddHandler dlg.VisibleChanged, shown
+        Try
+            open()
+        Finally
+            RemoveHandler dlg.VisibleChanged, shown
+            Main.TimerBackup.Stop()
+            Main.TimerDashBoard.Stop()
+        End Try
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    Private Sub SelectJob(ByVal row As Integer)
+        Main.DBGrid_Jobs.CurrentCell = Main.DBGrid_Jobs.Rows(row).Cells(1)
+        Handle("DBGrid_Jobs_CellMouseClick")
+    End Sub
+
+    Private Function Field(ByVal row As Integer, ByVal col As Integer) As String
+        Return ReadLines("Jobs.txt")(row).Split("|"c)(col)
+    End Function
+
+    <Fact>
+    Public Sub WizardCreatesJobsForEachDestinationAndSchedule()
+        Dim w As NewJobWizard = PritaVik.My.MyProject.Forms.NewJobWizard
+        Dim kinds() As Action = {
+            Sub()
+                w.BTN_Step3_LF.PerformClick()
+                w.Txt_Step3_LFPath.Text = Dir & "out"
+                w.RB_Step4_Hourly.Checked = True
+            End Sub,
+            Sub()
+                w.BTN_Step3_NF.PerformClick()
+                w.Txt_Step3_NFPath.Text = "\\srv\share"
+                w.Txt_Step3_NFDomain.Text = "dom"
+                w.Txt_Step3_NFUser.Text = "ann"
+                w.Txt_Step3_NFPW.Text = "nf-pw"
+                w.RB_Step4_Daily.Checked = True
+            End Sub,
+            Sub()
+                w.BTN_Step3_RS.PerformClick()
+                w.Txt_Step3_RSHost.Text = "nas"
+                w.Txt_Step3_RSDir.Text = "data"
+                w.Txt_Step3_RSUN.Text = "bob"
+                w.Txt_Step3_RSPW.Text = "rs-pw"
+                w.RB_Step4_Weekly.Checked = True
+            End Sub,
+            Sub()
+                ' DriveInfo under Mono lists no removable drive: the test folder stands in for one.
+                w.BTN_Step3_ED.PerformClick()
+                Assert.Equal("No Removable Storage Found!", w.Lbl_Message.Text)
+                w.CB_Step3_RDDrive.Items.Add(Usb)
+                w.CB_Step3_RDDrive.SelectedIndex = 0
+                w.Chk_Step3_RDNewFolder.Checked = True
+                w.Txt_Step3_RDNewFolder.Text = "Backup"
+                w.RB_Step4_Monthly.Checked = True
+            End Sub}
+        For Each kind As Action In kinds
+            Drive(w, Sub() Handle("BTN_NewJobWiz_Click"),
+                  Sub()
+                      w.BTN_Next.PerformClick()
+                      Assert.True(w.Panel1.Visible)              ' no name: stays on step 1
+                      w.Txt_Step1_Name.Text = "Job " & w.JobID
+                      w.BTN_Next.PerformClick()
+                      w.BTN_Step2_LF.PerformClick()
+                      w.Txt_Step2_LFPath.Text = Dir
+                      w.BTN_Next.PerformClick()
+                      w.BTN_Next.PerformClick()
+                      Assert.True(w.Panel3.Visible)              ' no destination: stays on step 3
+                      w.Txt_Step4_DD.Text = "04"
+                      w.Txt_Step4_MM.Text = "03"
+                      w.Txt_Step4_YYYY.Text = "2030"
+                      w.CB_Step4_hh.SelectedItem = "10"
+                      w.CB_Step4_mm.SelectedItem = "02"
+                      kind()
+                      w.BTN_Next.PerformClick()
+                      w.BTN_Next.PerformClick()
+                      w.BTN_Next.PerformClick()
+                      Assert.Equal("New Job Added!", w.Lbl_Message.Text)
+                  End Sub)
+        Next
+        Dim lines() As String = ReadLines("Jobs.txt")
+        Assert.Equal(6, lines.Length)
+        Assert.Equal(6, Main.DBGrid_Jobs.Rows.Count)
+        Assert.Equal({"3", "Job 3", "10:05:00", "04/03/2030", Dir, Dir & "out", "Hourly", "Idle", "NA", "Local Folder"}, lines(2).Split("|"c).Take(10))
+        Assert.Equal({"10:10:00", "\\srv\share", "Daily", "Network Folder", "dom\ann"}, {Field(3, 2), Field(3, 5), Field(3, 6), Field(3, 9), Field(3, 10)})
+        Assert.Equal({"10:15:00", "nas\data", "Weekly", "Rsync Server", "bob"}, {Field(4, 2), Field(4, 5), Field(4, 6), Field(4, 9), Field(4, 10)})
+        Assert.Equal("nf-pw", Crypto.Decrypt(Field(3, 11), Environment.MachineName))
+        Assert.Equal("rs-pw", Crypto.Decrypt(Field(4, 11), Environment.MachineName))
+        Assert.NotEqual("rs-pw", Field(4, 11))
+        Assert.Equal({"10:20:00", Usb & "Backup", "Monthly", "Removable Storage"}, {Field(5, 2), Field(5, 5), Field(5, 6), Field(5, 9)})
+        Assert.True(Directory.Exists(Usb & "Backup"))
+    End Sub
+
+    <Fact>
+    Public Sub WizardRefusesNetworkDestinationWithoutUncPath()
+        Dim w As NewJobWizard = PritaVik.My.MyProject.Forms.NewJobWizard
+        Drive(w, Sub() Handle("BTN_NewJobWiz_Click"),
+              Sub()
+                  w.Txt_Step1_Name.Text = "Share"
+                  w.BTN_Next.PerformClick()
+                  w.BTN_Step2_LF.PerformClick()
+                  w.Txt_Step2_LFPath.Text = Dir
+                  w.BTN_Next.PerformClick()
+                  w.BTN_Step3_NF.PerformClick()
+                  w.Txt_Step3_NFPath.Text = "srv\share"
+                  w.BTN_Next.PerformClick()
+                  Assert.Equal("Invalid destination format.", w.Lbl_Message.Text)
+                  Assert.True(w.Panel3.Visible)
+              End Sub)
+        Assert.Equal(2, ReadLines("Jobs.txt").Length)
+    End Sub
+
+    <Fact>
+    Public Sub SummaryShowsSelectedJob()
+        SelectJob(1)
+        Dim p As Properties = PritaVik.My.MyProject.Forms.Properties
+        Drive(p, Sub() Handle("BTN_JobView_Click"),
+              Sub()
+                  Assert.Equal({p.TP_Summary}, p.Properties_TabControl.TabPages.Cast(Of TabPage))
+                  Assert.Equal({"Mail", "Local Folder", Dir, "Rsync Server", "nas\backup", "Daily", "01/02/2030", "10:00:00"},
+                               {p.Txt_Sum_JobName.Text, p.Txt_Sum_SrcType.Text, p.Txt_Sum_Src.Text, p.Txt_Sum_DesType.Text, p.Txt_Sum_Des.Text, p.Txt_Sum_Occur.Text, p.Txt_Sum_STDate.Text, p.Txt_Sum_STTime.Text})
+                  Assert.False(p.BTN_Apply.Visible)
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PropertiesApplyWritesChangedJob()
+        File.WriteAllText(Dir & "notes.txt", "x")
+        SelectJob(1)
+        Dim p As Properties = PritaVik.My.MyProject.Forms.Properties
+        Drive(p, Sub() Handle("BTN_JobProp_Click"),
+              Sub()
+                  Assert.Equal({"nas", "backup", "bob", "pw"}, {p.Txt_DesRS_Host.Text, p.Txt_DesRS_Dir.Text, p.Txt_DesRS_UN.Text, p.Txt_DesRS_PW.Text})
+                  Assert.True(p.CHK_Group.Checked)
+                  p.Txt_JobName.Text = ""
+                  p.BTN_Apply.PerformClick()
+                  Assert.Equal(p.TP_JobName, p.Properties_TabControl.SelectedTab)   ' empty name: nothing saved
+                  p.Txt_JobName.Text = "Mail 2"
+                  p.CB_SrcType.SelectedItem = "File"
+                  p.Txt_SrcFile_Filename.Text = Dir & "notes.txt"    ' what the Change button's file dialog returns
+                  p.Txt_DesRS_Dir.Text = "mail"
+                  p.Txt_DesRS_PW.Text = "new-pw"
+                  p.RB_Sch_Weekly.Checked = True
+                  p.CB_Sch_hh.SelectedItem = "22"
+                  p.CB_Sch_mm.SelectedItem = "01"
+                  p.RB_VSSNone.Checked = True
+                  p.CHK_Group.Checked = False
+                  p.CHK_Owner.Checked = True
+                  p.CHK_Permission.Checked = True
+                  p.BTN_Apply.PerformClick()
+              End Sub)
+        Assert.Equal({"2", "Mail 2", "22:05:00", "01/02/2030", Dir & "notes.txt", "nas\mail", "Weekly"}, ReadLines("Jobs.txt")(1).Split("|"c).Take(7))
+        Assert.Equal({"Rsync Server", "bob", "None", "op"}, {Field(1, 9), Field(1, 10), Field(1, 16), Field(1, 17)})
+        Assert.Equal("new-pw", Crypto.Decrypt(Field(1, 11), Environment.MachineName))
+    End Sub
+
+    <Fact>
+    Public Sub PropertiesKeepsRemovableStorageDestination()
+        WriteLines("Jobs.txt", "1|Usb|10:00:00|01/02/2030|" & Dir & "|" & Usb & "Backup|Hourly|Idle|NA|Removable Storage||||Enabled||False|AlphaVSS||")
+        Main.DTable = New DataManagement.DataMgr().TxtToDataTable(Main.txtDB, "|"c)
+        Main.DBGrid_Jobs.DataSource = Main.DTable
+        SelectJob(0)
+        Dim p As Properties = PritaVik.My.MyProject.Forms.Properties
+        Drive(p, Sub() Handle("BTN_JobProp_Click"),
+              Sub()
+                  p.Properties_TabControl.SelectedTab = p.TP_Des
+                  ' The drive root is taken as the first three characters, as on Windows ("E:\").
+                  Assert.True(p.Panel_DesRD.Visible)
+                  Assert.Equal(Usb.Substring(0, 3), p.CB_DesRD_Drive.Text)
+                  Assert.Equal(Usb.Substring(3) & "Backup", p.CB_DesRD_Folders.Text)
+                  p.BTN_Apply.PerformClick()
+              End Sub)
+        Assert.Equal({Usb & "Backup", "Removable Storage"}, {Field(0, 5), Field(0, 9)})
+    End Sub
+
+    <Fact>
+    Public Sub JobEmailNotificationIsSavedAndDeleted()
+        Dim p As Properties = PritaVik.My.MyProject.Forms.Properties
+        File.WriteAllText(Path.Combine(Dir, "email.config"), "")
+        SelectJob(1)
+        Drive(p, Sub() Handle("BTN_JobProp_Click"),
+              Sub()
+                  p.Properties_TabControl.SelectedTab = p.TP_Notification
+                  Assert.True(p.RB_Not_Disable.Checked)
+                  p.RB_Not_Enable.Checked = True
+                  p.txt_Not_Sender.Text = "backup@example.org"
+                  p.txt_Not_Recipient.Text = "admin.example.org"
+                  p.txt_Not_SMTP.Text = "mail.example.org"
+                  p.BTN_Not_Save.PerformClick()
+                  Assert.Equal("Invalid recipient address.", p.lbl_Email_Message.Text)
+                  p.txt_Not_Recipient.Text = "admin@example.org"
+                  p.BTN_Not_Save.PerformClick()
+                  Assert.Equal("E-mail notification has been saved.", p.lbl_Email_Message.Text)
+              End Sub)
+        Dim saved As String = Crypto.Decrypt(ReadLines("email.config").Single, Environment.MachineName)
+        Assert.Equal("2D3l1m1t3rbackup@example.orgD3l1m1t3radmin@example.orgD3l1m1t3rmail.example.orgD3l1m1t3r25D3l1m1t3rD3l1m1t3r", saved)
+        Drive(p, Sub() Handle("BTN_JobProp_Click"),
+              Sub()
+                  p.Properties_TabControl.SelectedTab = p.TP_Notification
+                  Assert.True(p.RB_Not_Enable.Checked)
+                  Assert.Equal("admin@example.org", p.txt_Not_Recipient.Text)
+                  p.RB_Not_Disable.Checked = True
+                  p.BTN_Not_Save.PerformClick()
+                  Assert.Equal("E-mail notification has been deleted.", p.lbl_Email_Message.Text)
+              End Sub)
+        Assert.Empty(ReadLines("email.config"))
+    End Sub
+
+    <Fact>
+    Public Sub DestinationWizardAddsDestinationTheDashboardOffers()
+        Main.DashTable = New DataTable()
+        Main.DashTable.Columns.Add("Suggested Backup")
+        Main.DashTable.Columns.Add("Source")
+        Main.DashTable.Rows.Add("Documents", Dir)
+        Main.DBGrid_Dash_Suggest.Columns.Clear()
+        Main.CBColumn.Items.Clear()
+        Main.UpdateGrid()
+        Dim row As DataGridViewRow = Main.DBGrid_Dash_Suggest.Rows(0)
+        row.Cells(2).Value = "<Create New>"
+        row.Cells(3).Value = "Daily"
+        Dim d As DestinationWizard = PritaVik.My.MyProject.Forms.DestinationWizard
+        Drive(d, Sub() Handle("DBGrid_Dash_Suggest_CellClick", New DataGridViewCellEventArgs(4, 0)),
+              Sub()
+                  d.BTN_USB.PerformClick()
+                  d.CB_USB_Drive.Items.Add(Usb)                 ' stands in for a removable drive
+                  d.CB_USB_Drive.SelectedIndex = 0
+                  d.BTN_Create.PerformClick()                    ' no folder chosen: nothing added
+                  Assert.True(d.Visible)
+                  d.Chk_USB_NewFolder.Checked = True
+                  d.Txt_USB_NewFolder.Text = "Backup"
+                  d.BTN_Create.PerformClick()
+              End Sub)
+        Assert.Equal({"Local Folder|" & Dir & "out", "Rsync Server|nas\backup|bob|" & Field(1, 11), "Removable Storage|" & Usb & "Backup", "<Create New>"}, Main.CBColumn.Items.Cast(Of String))
+        row.Cells(2).Value = Main.CBColumn.Items(2)
+        Handle("DBGrid_Dash_Suggest_CellClick", New DataGridViewCellEventArgs(4, 0))
+        Assert.Equal({"3", "Documents", Dir, Usb & "Backup", "Daily", "Removable Storage"}, {Field(2, 0), Field(2, 1), Field(2, 4), Field(2, 5), Field(2, 6), Field(2, 9)})
+    End Sub
+End Class
