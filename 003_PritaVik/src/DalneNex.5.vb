@@ -484,9 +484,8 @@ Partial Public Class DalneNex
     Private Sub BTN_UpdateCloud_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTN_UpdateCloud.Click
         Dim C As New Client
         Try
-            ' The confirmation appears only if UpdateJobs returns without throwing. Failures show
-            ' nothing.
-            C.UpdateJobs()
+            ' The confirmation appears only if UpdateJobs returns a reply. Failures show nothing.
+            If C.UpdateJobs() Is Nothing Then Exit Sub
             MsgBox("Updates has been sent to the cloud.", MsgBoxStyle.OkOnly + MsgBoxStyle.OkOnly)
         Catch ex As Exception
         End Try
