@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 Imports PritaVik
@@ -10,27 +9,14 @@ Imports PritaVik
 ''' grid) and start from there.
 ''' </summary>
 Public Class JobDialogTests
-    Private ReadOnly Main As DalneNex
+    Private Main As DalneNex
     Private ReadOnly Usb As String = Path.Combine(Dir, "usb") & Path.DirectorySeparatorChar
 
     Public Sub New()
-        WriteLines("admin.config", "AppPW=", "AppLanguage=English", "x", "CompanyID=", "ComputerID=PC1", "AWCServer=", "Mode=Standalone")
-        WriteLines("Jobs.txt", "1|Docs|10:00:00|01/02/2030|" & Dir & "|" & Dir & "out|Hourly|Idle|NA|Local Folder||||Enabled||False|AlphaVSS||",
-                   "2|Mail|10:00:00|01/02/2030|" & Dir & "|nas\backup|Daily|Idle|NA|Rsync Server|bob|" & Crypto.Encrypt("pw", Environment.MachineName) & "||Enabled||False|AlphaVSS|g|")
-        File.Delete(Path.Combine(Dir, "email.config"))
         Directory.CreateDirectory(Usb)
-        Main = PritaVik.My.MyProject.Forms.DalneNex
-        Main.TimerDashBoard.Stop()
+        Main = Open("1|Docs|10:00:00|01/02/2030|" & Dir & "|" & Dir & "out|Hourly|Idle|NA|Local Folder||||Enabled||False|AlphaVSS||",
+                    "2|Mail|10:00:00|01/02/2030|" & Dir & "|nas\backup|Daily|Idle|NA|Rsync Server|bob|" & Crypto.Encrypt("pw", Environment.MachineName) & "||Enabled||False|AlphaVSS|g|")
         Main.TimerBackup.Stop()
-        Main.txtDB = Path.Combine(Dir, "Jobs.txt")
-        Main.UniqueKey = Environment.MachineName
-        Main.DTable = New DataManagement.DataMgr().TxtToDataTable(Main.txtDB, "|"c)
-        Main.DBGrid_Jobs.DataSource = Main.DTable
-    End Sub
-
-    ''' <summary>Runs a handler of the main window, as its button or grid would.</summary>
-    Private Sub Handle(ByVal name As String, Optional ByVal args As EventArgs = Nothing)
-        GetType(DalneNex).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, {Main, args})
     End Sub
 
     ''' <summary>Opens a dialog the program's way; once it shows, drives it, then closes it.</summary>
@@ -56,11 +42,6 @@ Public Class JobDialogTests
             Main.TimerDashBoard.Stop()
         End Try
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
-    End Sub
-
-    Private Sub SelectJob(ByVal row As Integer)
-        Main.DBGrid_Jobs.CurrentCell = Main.DBGrid_Jobs.Rows(row).Cells(1)
-        Handle("DBGrid_Jobs_CellMouseClick")
     End Sub
 
     Private Function Field(ByVal row As Integer, ByVal col As Integer) As String
@@ -103,7 +84,7 @@ Public Class JobDialogTests
                 w.RB_Step4_Monthly.Checked = True
             End Sub}
         For Each kind As Action In kinds
-            Drive(w, Sub() Handle("BTN_NewJobWiz_Click"),
+            Drive(w, Sub() Handler(Main, "BTN_NewJobWiz_Click", Nothing),
                   Sub()
                       w.BTN_Next.PerformClick()
                       Assert.True(w.Panel1.Visible)              ' no name: stays on step 1
@@ -142,7 +123,7 @@ Public Class JobDialogTests
     <Fact>
     Public Sub WizardRefusesNetworkDestinationWithoutUncPath()
         Dim w As NewJobWizard = PritaVik.My.MyProject.Forms.NewJobWizard
-        Drive(w, Sub() Handle("BTN_NewJobWiz_Click"),
+        Drive(w, Sub() Handler(Main, "BTN_NewJobWiz_Click", Nothing),
               Sub()
                   w.Txt_Step1_Name.Text = "Share"
                   w.BTN_Next.PerformClick()
@@ -160,9 +141,9 @@ Public Class JobDialogTests
 
     <Fact>
     Public Sub SummaryShowsSelectedJob()
-        SelectJob(1)
+        SelectJob(Main, 1)
         Dim p As Properties = PritaVik.My.MyProject.Forms.Properties
-        Drive(p, Sub() Handle("BTN_JobView_Click"),
+        Drive(p, Sub() Handler(Main, "BTN_JobView_Click", Nothing),
               Sub()
                   Assert.Equal({p.TP_Summary}, p.Properties_TabControl.TabPages.Cast(Of TabPage))
                   Assert.Equal({"Mail", "Local Folder", Dir, "Rsync Server", "nas\backup", "Daily", "01/02/2030", "10:00:00"},
@@ -174,9 +155,9 @@ Public Class JobDialogTests
     <Fact>
     Public Sub PropertiesApplyWritesChangedJob()
         File.WriteAllText(Dir & "notes.txt", "x")
-        SelectJob(1)
+        SelectJob(Main, 1)
         Dim p As Properties = PritaVik.My.MyProject.Forms.Properties
-        Drive(p, Sub() Handle("BTN_JobProp_Click"),
+        Drive(p, Sub() Handler(Main, "BTN_JobProp_Click", Nothing),
               Sub()
                   Assert.Equal({"nas", "backup", "bob", "pw"}, {p.Txt_DesRS_Host.Text, p.Txt_DesRS_Dir.Text, p.Txt_DesRS_UN.Text, p.Txt_DesRS_PW.Text})
                   Assert.True(p.CHK_Group.Checked)
@@ -204,12 +185,10 @@ Public Class JobDialogTests
 
     <Fact>
     Public Sub PropertiesKeepsRemovableStorageDestination()
-        WriteLines("Jobs.txt", "1|Usb|10:00:00|01/02/2030|" & Dir & "|" & Usb & "Backup|Hourly|Idle|NA|Removable Storage||||Enabled||False|AlphaVSS||")
-        Main.DTable = New DataManagement.DataMgr().TxtToDataTable(Main.txtDB, "|"c)
-        Main.DBGrid_Jobs.DataSource = Main.DTable
-        SelectJob(0)
+        Main = Open("1|Usb|10:00:00|01/02/2030|" & Dir & "|" & Usb & "Backup|Hourly|Idle|NA|Removable Storage||||Enabled||False|AlphaVSS||")
+        SelectJob(Main, 0)
         Dim p As Properties = PritaVik.My.MyProject.Forms.Properties
-        Drive(p, Sub() Handle("BTN_JobProp_Click"),
+        Drive(p, Sub() Handler(Main, "BTN_JobProp_Click", Nothing),
               Sub()
                   p.Properties_TabControl.SelectedTab = p.TP_Des
                   ' The drive root is taken as the first three characters, as on Windows ("E:\").
@@ -225,8 +204,8 @@ Public Class JobDialogTests
     Public Sub JobEmailNotificationIsSavedAndDeleted()
         Dim p As Properties = PritaVik.My.MyProject.Forms.Properties
         File.WriteAllText(Path.Combine(Dir, "email.config"), "")
-        SelectJob(1)
-        Drive(p, Sub() Handle("BTN_JobProp_Click"),
+        SelectJob(Main, 1)
+        Drive(p, Sub() Handler(Main, "BTN_JobProp_Click", Nothing),
               Sub()
                   p.Properties_TabControl.SelectedTab = p.TP_Notification
                   Assert.True(p.RB_Not_Disable.Checked)
@@ -242,7 +221,7 @@ Public Class JobDialogTests
               End Sub)
         Dim saved As String = Crypto.Decrypt(ReadLines("email.config").Single, Environment.MachineName)
         Assert.Equal("2D3l1m1t3rbackup@example.orgD3l1m1t3radmin@example.orgD3l1m1t3rmail.example.orgD3l1m1t3r25D3l1m1t3rD3l1m1t3r", saved)
-        Drive(p, Sub() Handle("BTN_JobProp_Click"),
+        Drive(p, Sub() Handler(Main, "BTN_JobProp_Click", Nothing),
               Sub()
                   p.Properties_TabControl.SelectedTab = p.TP_Notification
                   Assert.True(p.RB_Not_Enable.Checked)
@@ -260,14 +239,12 @@ Public Class JobDialogTests
         Main.DashTable.Columns.Add("Suggested Backup")
         Main.DashTable.Columns.Add("Source")
         Main.DashTable.Rows.Add("Documents", Dir)
-        Main.DBGrid_Dash_Suggest.Columns.Clear()
-        Main.CBColumn.Items.Clear()
         Main.UpdateGrid()
         Dim row As DataGridViewRow = Main.DBGrid_Dash_Suggest.Rows(0)
         row.Cells(2).Value = "<Create New>"
         row.Cells(3).Value = "Daily"
         Dim d As DestinationWizard = PritaVik.My.MyProject.Forms.DestinationWizard
-        Drive(d, Sub() Handle("DBGrid_Dash_Suggest_CellClick", New DataGridViewCellEventArgs(4, 0)),
+        Drive(d, Sub() Handler(Main, "DBGrid_Dash_Suggest_CellClick", New DataGridViewCellEventArgs(4, 0)),
               Sub()
                   d.BTN_USB.PerformClick()
                   d.CB_USB_Drive.Items.Add(Usb)                 ' stands in for a removable drive
@@ -280,7 +257,7 @@ Public Class JobDialogTests
               End Sub)
         Assert.Equal({"Local Folder|" & Dir & "out", "Rsync Server|nas\backup|bob|" & Field(1, 11), "Removable Storage|" & Usb & "Backup", "<Create New>"}, Main.CBColumn.Items.Cast(Of String))
         row.Cells(2).Value = Main.CBColumn.Items(2)
-        Handle("DBGrid_Dash_Suggest_CellClick", New DataGridViewCellEventArgs(4, 0))
+        Handler(Main, "DBGrid_Dash_Suggest_CellClick", New DataGridViewCellEventArgs(4, 0))
         Assert.Equal({"3", "Documents", Dir, Usb & "Backup", "Daily", "Removable Storage"}, {Field(2, 0), Field(2, 1), Field(2, 4), Field(2, 5), Field(2, 6), Field(2, 9)})
     End Sub
 End Class
