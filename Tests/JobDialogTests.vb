@@ -235,6 +235,7 @@ Public Class JobDialogTests
 
     <Fact>
     Public Sub DestinationWizardAddsDestinationTheDashboardOffers()
+        Directory.CreateDirectory(Usb & "old")
         Main.DashTable = New DataTable()
         Main.DashTable.Columns.Add("Suggested Backup")
         Main.DashTable.Columns.Add("Source")
@@ -251,6 +252,7 @@ Public Class JobDialogTests
                   d.CB_USB_Drive.SelectedIndex = 0
                   d.BTN_Create.PerformClick()                    ' no folder chosen: nothing added
                   Assert.True(d.Visible)
+                  d.CB_USB_Folder.SelectedIndex = 0             ' picks an existing folder, then a new one
                   d.Chk_USB_NewFolder.Checked = True
                   d.Txt_USB_NewFolder.Text = "Backup"
                   d.BTN_Create.PerformClick()
