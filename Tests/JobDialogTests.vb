@@ -165,8 +165,18 @@ Public Class JobDialogTests
                   p.BTN_Apply.PerformClick()
                   Assert.Equal(p.TP_JobName, p.Properties_TabControl.SelectedTab)   ' empty name: nothing saved
                   p.Txt_JobName.Text = "Mail 2"
+                  p.Properties_TabControl.SelectedTab = p.TP_Source
                   p.CB_SrcType.SelectedItem = "File"
-                  p.Txt_SrcFile_Filename.Text = Dir & "notes.txt"    ' what the Change button's file dialog returns
+                  Dim pick As New Timer With {.Interval = 300}     ' answers the file dialog that Change opens
+                  AddHandler pick.Tick, Sub()
+                                            Dim f As Form = Application.OpenForms.Cast(Of Form).Last()
+                                            If f Is p Then Return
+                                            pick.Stop()
+                                            Controls(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Dir & "notes.txt"
+                                            Controls(f).OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                                        End Sub
+                  pick.Start()
+                  p.BTN_SrcFile_Change.PerformClick()
                   p.Txt_DesRS_Dir.Text = "mail"
                   p.Txt_DesRS_PW.Text = "new-pw"
                   p.RB_Sch_Weekly.Checked = True
