@@ -172,3 +172,18 @@ Public Class UpdateTests
         Assert.Equal("9.8.7.6", File.ReadAllText(Path.Combine(StandIn("STUB_DATA", "server", "data"), "DEMO", "computers", pc, "version.txt")))
     End Sub
 End Class
+
+''' <summary>
+''' The service setup (009). Its first step starts Uninstallservice.bat, which no part writes and no .bat
+''' runs here, so it ends in its Catch; the outcome is then judged by a running DalneNexScheduler.
+''' </summary>
+Public Class SetupTests
+    <Fact>
+    Public Sub SetupLeavesNoScriptsAndReportsNoServiceRunning()
+        Environment.CurrentDirectory = Dir
+        Dim message As String = ""
+        Assert.True(DalneNexSetup.DalneNexSetup.serviceCreation("user", "pass", False, message))
+        Assert.StartsWith("There is a problem with the login credential.", message)
+        Assert.Empty(Directory.GetFiles(Dir, "Installservice*.bat").Concat(Directory.GetFiles(Dir, "setupServiceCredential.reg")))
+    End Sub
+End Class
