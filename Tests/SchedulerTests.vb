@@ -2,13 +2,6 @@ Imports System.IO
 Imports System.Reflection
 Imports Xunit
 
-''' <summary>
-''' A job run as the scheduler (002) starts it once the licence check has passed: setupProcess writes
-''' sync/directory for the job and starts DalneNexStartup (007), which snapshots the source through the
-''' shadow stand-ins, runs rsync (stubs/win/rsync), moves the log into logs\ and starts client Log (011);
-''' readProcessID then marks the job Idle and mails the result. Jobs keep Windows paths: C: is the
-''' install folder's link to this machine's /. Mail lands where the SMTP stand-in keeps it (STUB_MAIL).
-''' </summary>
 Module StandIns
     ''' <summary>A folder of the server or SMTP stand-in: its setting, else its place in stubs/.</summary>
     Public Function StandIn(ByVal setting As String, ByVal ParamArray parts() As String) As String
@@ -16,6 +9,13 @@ Module StandIns
     End Function
 End Module
 
+''' <summary>
+''' A job run as the scheduler (002) starts it once the licence check has passed: setupProcess writes
+''' sync/directory for the job and starts DalneNexStartup (007), which snapshots the source through the
+''' shadow stand-ins, runs rsync (stubs/win/rsync), moves the log into logs\ and starts client Log (011);
+''' readProcessID then marks the job Idle and mails the result. Jobs keep Windows paths: C: is the
+''' install folder's link to this machine's /. Mail lands where the SMTP stand-in keeps it (STUB_MAIL).
+''' </summary>
 Public Class SchedulerTests
     Implements IDisposable
 
