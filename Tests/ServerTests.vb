@@ -10,10 +10,6 @@ Public Class ServerTests
     Private ReadOnly Data As String = Path.GetFullPath(Path.Combine(Dir, "..", "..", "stubs", "server", "data"))
     Private ReadOnly Pc As String = "T" & Guid.NewGuid().ToString("N")
 
-    Public Sub New()
-        Net.ServicePointManager.DefaultConnectionLimit = 100 ' one test process makes the requests of many client runs
-    End Sub
-
     Private Sub Config(ByVal company As String)
         WriteLines("admin.config", "AppPW=", "AppUser=", "AppLanguage=English", "CompanyID=" & company, "ComputerID=" & Pc, "AWCServer=cloud.backup.example", "Mode=Cloud")
     End Sub

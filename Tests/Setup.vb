@@ -12,6 +12,9 @@ Module Setup
     ''' program's own folder has; the parts append file names to it directly.
     ''' </summary>
     Private Function InstallFolder() As String
+        ' The parts leave server responses open, as one run of a program may; this one process makes the
+        ' requests of many runs, so every host gets room for them from the first request on.
+        Net.ServicePointManager.DefaultConnectionLimit = 1000
         Dim base As String = AppDomain.CurrentDomain.BaseDirectory
         If Not base.EndsWith(Path.DirectorySeparatorChar) Then
             Dim live As Object = GetType(AppDomain).GetProperty("SetupInformationNoCopy", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(AppDomain.CurrentDomain)

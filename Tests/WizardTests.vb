@@ -14,11 +14,6 @@ Public Class WizardTests
     Private ReadOnly Pc As String = "W" & Guid.NewGuid().ToString("N")
     Private Form As InitialBackup
 
-    Shared Sub New()
-        ' The wizard leaves its two server responses open, as one run may; the tests open many wizards in one process.
-        Net.ServicePointManager.DefaultConnectionLimit = 100
-    End Sub
-
     Public Sub New()
         WriteLines("admin.config", "AppPW=", "Language=English", "x", "CompanyID=DEMO", "ComputerID=" & Pc, "AWCServer=cloud.backup.example", "Mode=Cloud")
         WriteLines("Jobs.txt", "1" & Job)
