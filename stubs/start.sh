@@ -37,6 +37,7 @@ fi
 if ! cmp -s "$tls/ca.crt" /usr/local/share/ca-certificates/dalnenex-stub-ca.crt; then
     cp "$tls/ca.crt" /usr/local/share/ca-certificates/dalnenex-stub-ca.crt
     update-ca-certificates >/dev/null 2>&1
+    rm -f "/usr/share/.mono/new-certs/Trust/$(openssl x509 -subject_hash -noout -in "$tls/ca.crt").0"  # another checkout's CA of the same name
     cert-sync /etc/ssl/certs/ca-certificates.crt >/dev/null 2>&1 || true
 fi
 
