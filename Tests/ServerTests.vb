@@ -22,8 +22,11 @@ Public Class ServerTests
         Return File.ReadAllText(Path.Combine(Data, "DEMO", "computers", Pc, name))
     End Function
 
-    Private Sub RemoveFolder(ByVal name As String)
-        If Directory.Exists(Path.Combine(Dir, name)) Then Directory.Delete(Path.Combine(Dir, name), True)
+    ''' <summary>Empties one of the install folder's own folders; the layout keeps the folder itself.</summary>
+    Private Sub EmptyFolder(ByVal name As String)
+        For Each f As String In Directory.GetFiles(Path.Combine(Dir, name))
+            File.Delete(f)
+        Next
     End Sub
 
     Private Function Plain(ByVal text As String) As String
@@ -35,8 +38,8 @@ Public Class ServerTests
         Config("DEMO")
         File.Delete(Path.Combine(Dir, "Jobs.txt"))
         File.Delete(Path.Combine(Dir, "email.config"))
-        RemoveFolder("etc")
-        RemoveFolder("update")
+        EmptyFolder("etc")
+        EmptyFolder("update")
         For i As Integer = 1 To 3 ' one group a run: 1001 jobs and mail, 1002 password, 1003 rsync
             Client("CHECKUPDATE")
         Next
@@ -90,9 +93,9 @@ Public Class ServerTests
         Config("DEMO")
         Client("VERSIONUPDATE", "9.9.0.0")
         Assert.Equal("9.9.0.0", Held("version.txt"))
-        RemoveFolder("update")
+        EmptyFolder("update")
         Client("VERSION")
-        Assert.False(Directory.Exists(Path.Combine(Dir, "update")))
+        Assert.Empty(Directory.GetFiles(Path.Combine(Dir, "update")))
     End Sub
 
     <Fact>

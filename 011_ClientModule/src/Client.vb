@@ -320,7 +320,6 @@ Public Class Client
 
                 'config file
                 Dim rsyncdConf As String = AppDomain.CurrentDomain.BaseDirectory & "/etc/rsyncd.conf"
-                Directory.CreateDirectory(AppDomain.CurrentDomain.BaseDirectory & "etc")
                 Dim secrets As String = AppDomain.CurrentDomain.BaseDirectory & "/etc/rsyncd.secrets"
                 If responseString <> "" Then
                     Dim arrResponse() As String = Split(responseString, "[000]")
@@ -725,13 +724,12 @@ Public Class Client
 
                     Dim lstFiles() As String
                     lstFiles = Split(response(2), "#")
-                    Directory.CreateDirectory(AppDomain.CurrentDomain.BaseDirectory & "update")
                     For Each file As String In lstFiles
                         DW_Update(file, Update_Location)
                     Next
 
                     'Update VersionUpdate.txt file
-                    Dim File_Name As String = AppDomain.CurrentDomain.BaseDirectory & "update/VersionUpdate.txt"
+                    Dim File_Name As String = AppDomain.CurrentDomain.BaseDirectory & "Update/VersionUpdate.txt"
                     Dim myWriter As StreamWriter
                     myWriter = New StreamWriter(File_Name, False)
                     myWriter.Write(Latest_Version)
@@ -752,7 +750,7 @@ Public Class Client
         Dim myResponse As WebResponse = Nothing
 
         Try
-            Dim updateDir As String = Path.GetFullPath(AppDomain.CurrentDomain.BaseDirectory + "update/")
+            Dim updateDir As String = Path.GetFullPath(AppDomain.CurrentDomain.BaseDirectory + "Update/")
             Dim targetPath As String = Path.GetFullPath(Path.Combine(updateDir, updatefile))
             If Not targetPath.StartsWith(updateDir, StringComparison.OrdinalIgnoreCase) Then
                 Throw New IOException("Update file name is outside the update folder: " & updatefile)
