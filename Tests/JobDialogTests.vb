@@ -51,6 +51,7 @@ Public Class JobDialogTests
     <Fact>
     Public Sub WizardCreatesJobsForEachDestinationAndSchedule()
         Dim w As NewJobWizard = PritaVik.My.MyProject.Forms.NewJobWizard
+        Loaded(Main, {"Documents", "/srv/docs"})
         Dim kinds() As Action = {
             Sub()
                 w.BTN_Step3_LF.PerformClick()
@@ -105,6 +106,12 @@ Public Class JobDialogTests
                       w.BTN_Next.PerformClick()
                       w.BTN_Next.PerformClick()
                       Assert.Equal("New Job Added!", w.Lbl_Message.Text)
+                      Dim limit As Date = Now.AddSeconds(10)     ' the dashboard refreshes on its timer's tick
+                      Do While Main.TimerDashBoard.Enabled And Now < limit
+                          Application.DoEvents()
+                      Loop
+                      Assert.Equal({"Suggested Backup", "Source", "Destination", "Schedule", "Actions"}, Main.DBGrid_Dash_Suggest.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
+                      Assert.Equal("/srv/docs", Main.DBGrid_Dash_Suggest.Rows(0).Cells(1).Value)
                   End Sub)
         Next
         Dim lines() As String = ReadLines("Jobs.txt")
@@ -222,15 +229,17 @@ Public Class JobDialogTests
                   p.RB_Not_Enable.Checked = True
                   p.txt_Not_Sender.Text = "backup@example.org"
                   p.txt_Not_Recipient.Text = "admin.example.org"
-                  p.txt_Not_SMTP.Text = "mail.example.org"
+                  p.txt_Not_SMTP.Text = "mail.contoso.example"
                   p.BTN_Not_Save.PerformClick()
                   Assert.Equal("Invalid recipient address.", p.lbl_Email_Message.Text)
                   p.txt_Not_Recipient.Text = "admin@example.org"
                   p.BTN_Not_Save.PerformClick()
                   Assert.Equal("E-mail notification has been saved.", p.lbl_Email_Message.Text)
+                  p.BTN_Not_TestMail.PerformClick()
+                  Assert.Equal("Test Mail Successfully Sent.", p.lbl_Email_Message.Text)
               End Sub)
         Dim saved As String = Crypto.Decrypt(ReadLines("email.config").Single, Environment.MachineName)
-        Assert.Equal("2D3l1m1t3rbackup@example.orgD3l1m1t3radmin@example.orgD3l1m1t3rmail.example.orgD3l1m1t3r25D3l1m1t3rD3l1m1t3r", saved)
+        Assert.Equal("2D3l1m1t3rbackup@example.orgD3l1m1t3radmin@example.orgD3l1m1t3rmail.contoso.exampleD3l1m1t3r25D3l1m1t3rD3l1m1t3r", saved)
         Drive(p, Sub() Handler(Main, "BTN_JobProp_Click", Nothing),
               Sub()
                   p.Properties_TabControl.SelectedTab = p.TP_Notification
@@ -246,11 +255,7 @@ Public Class JobDialogTests
     <Fact>
     Public Sub DestinationWizardAddsDestinationTheDashboardOffers()
         Directory.CreateDirectory(Usb & "old")
-        Main.DashTable = New DataTable()
-        Main.DashTable.Columns.Add("Suggested Backup")
-        Main.DashTable.Columns.Add("Source")
-        Main.DashTable.Rows.Add("Documents", Dir)
-        Main.UpdateGrid()
+        Loaded(Main, {"Documents", Dir})
         Dim row As DataGridViewRow = Main.DBGrid_Dash_Suggest.Rows(0)
         row.Cells(2).Value = "<Create New>"
         row.Cells(3).Value = "Daily"

@@ -31,6 +31,32 @@ Module MainWindow
         Return w
     End Function
 
+    ''' <summary>
+    ''' Marks the window shown, as it is once past the licence check, without its Load: a button's
+    ''' PerformClick then clicks it when the button and its panels are visible and enabled.
+    ''' </summary>
+    Public Sub Shown(ByVal w As DalneNex)
+        GetType(Control).GetField("is_visible", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(w, True)
+    End Sub
+
+    ''' <summary>
+    ''' The dashboard as its loading thread leaves it: the thread has ended and the suggestions
+    ''' (name, source) are in the grid.
+    ''' </summary>
+    Public Sub Loaded(ByVal w As DalneNex, ByVal ParamArray suggestions()() As String)
+        Dim ended As New Threading.Thread(Sub() Return)
+        ended.Start()
+        ended.Join()
+        GetType(DalneNex).GetField("DBoard", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(w, ended)
+        w.DashTable = New DataTable()
+        w.DashTable.Columns.Add("Suggested Backup")
+        w.DashTable.Columns.Add("Source")
+        For Each suggestion As String() In suggestions
+            w.DashTable.Rows.Add(suggestion)
+        Next
+        w.UpdateGrid()
+    End Sub
+
     ''' <summary>Raises Click on a control or menu item, as a user's click does.</summary>
     Public Sub Click(ByVal target As Object)
         target.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
@@ -93,10 +119,7 @@ Public Class DashboardPanelTests
         Try
             Dim taken As String = Database("Taken"), free As String = Database("Free")
             Dim w As DalneNex = Open(Job("1", "Old", taken, "/backup"))
-            Dim loaded As New Threading.Thread(Sub() Return)
-            loaded.Start()
-            loaded.Join()
-            GetType(DalneNex).GetField("DBoard", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(w, loaded)
+            Loaded(w)
             For refresh As Integer = 1 To 2
                 Click(w.lbl_Dash_Refresh)
                 Dim limit As Date = Now.AddSeconds(60)
@@ -125,11 +148,7 @@ Public Class DashboardPanelTests
     <Fact>
     Public Sub CreateNewOpensTheDestinationWizard()
         Dim w As DalneNex = Open(Job("1", "Old", "/srv", "/backup"))
-        w.DashTable = New DataTable()
-        w.DashTable.Columns.Add("Suggested Backup")
-        w.DashTable.Columns.Add("Source")
-        w.DashTable.Rows.Add("Docs", "/srv/docs")
-        w.UpdateGrid()
+        Loaded(w, {"Docs", "/srv/docs"})
         w.DBGrid_Dash_Suggest.Rows(0).Cells(2).Value = "<Create New>"
         w.DBGrid_Dash_Suggest.Rows(0).Cells(3).Value = "Daily"
         Dim seen = Answer("", Sub() Handler(w, "DBGrid_Dash_Suggest_CellClick", New DataGridViewCellEventArgs(4, 0)))
@@ -194,17 +213,10 @@ Public Class LogsPanelTests
         w.CB_Logs_Filter.SelectedItem = "Failed"
         Click(w.BTN_Logs_ApplyFilter)
         Assert.Equal({"2"}, CType(w.DBGrid_Logs.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
-        w.RB_Logs_Date.Checked = True
-        w.DTPicker_LogSort.Value = New Date(2026, 1, 1)
-        Click(w.BTN_Logs_ApplyFilter)
-        Assert.Equal({"1"}, CType(w.DBGrid_Logs.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
-        Click(w.BTN_Logs_ClearFilter)
-        Assert.Equal(2, w.DBGrid_Logs.Rows.Count)
-
         Directory.CreateDirectory(Dir & "Logs")
         File.WriteAllText(Dir & "Logs/2_02012026.log", "rsync: failed")
         Environment.CurrentDirectory = Dir
-        w.DBGrid_Logs.CurrentCell = w.DBGrid_Logs.Rows(1).Cells(0)
+        w.DBGrid_Logs.CurrentCell = w.DBGrid_Logs.Rows(0).Cells(0)
         Click(w.BTN_Log_View)
         Dim shown As String = Nothing
         For wait As Integer = 1 To 50
@@ -213,6 +225,12 @@ Public Class LogsPanelTests
             Threading.Thread.Sleep(100)
         Next
         Process.GetProcessById(CInt(Path.GetFileName(shown))).Kill()
+        w.RB_Logs_Date.Checked = True
+        w.DTPicker_LogSort.Value = New Date(2026, 1, 1)
+        Click(w.BTN_Logs_ApplyFilter)
+        Assert.Equal({"1"}, CType(w.DBGrid_Logs.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
+        Click(w.BTN_Logs_ClearFilter)
+        Assert.Equal(2, w.DBGrid_Logs.Rows.Count)
     End Sub
 End Class
 
@@ -221,6 +239,7 @@ Public Class SettingsPanelTests
     Public Sub SavesTheDefaultEmailWithoutTouchingTheSelectedJob()
         File.WriteAllText(Dir & "email.config", "")
         Dim w As DalneNex = Open(Job("1", "Docs", "/srv/docs", "/backup"), Job("2", "Mail", "/srv/mail", "/backup"))
+        Shown(w)
         SelectJob(w, 1)
         Click(w.BTN_Set_DefEmail)
         w.RB_Set_defEnable.Checked = True
@@ -235,7 +254,7 @@ Public Class SettingsPanelTests
         Dim saved As New Email()
         saved.readConfig(0)
         Assert.Equal("admin@example.com", saved.readRecipient())
-        Click(w.BTN_Set_defTestMail)
+        w.BTN_Set_defTestMail.PerformClick()
         Assert.Equal("Test Mail Successfully Sent.", w.lbl_Email_Message.Text)
     End Sub
 
@@ -307,6 +326,7 @@ Public Class SettingsAccessTests
     <Fact>
     Public Sub SwitchesRemoteAdminBetweenLocalCloudAndStandalone()
         Dim w As DalneNex = Open(Job("1", "Docs", "/srv/docs", "/backup"))
+        Shown(w)
         Click(w.BTN_Set_RemoteAdmin)
         Assert.Equal("Standalone", w.lbl_RA_Status_Value.Text)
         w.CHK_Set_RemoteAdmin.Checked = True
@@ -322,10 +342,13 @@ Public Class SettingsAccessTests
         Click(w.BTN_Set_RemoteAdmin_Apply)
         Assert.Equal({"CompanyID=ACME", "AWCServer=cloud.remoteadmin.example", "Mode=Cloud"}, {ConfigLine(3), ConfigLine(5), ConfigLine(6)})
         Assert.Equal("Cloud AWC", w.lbl_RA_Status_Value.Text)
+        Click(w.BTN_Set_RemoteAdmin)
+        Assert.False(w.lbl_RA_Message.Visible)
         w.CHK_Set_RemoteAdmin.Checked = False
         Click(w.BTN_Set_RemoteAdmin_Apply)
         Assert.Equal({"CompanyID=", "AWCServer=", "Mode=Standalone"}, {ConfigLine(3), ConfigLine(5), ConfigLine(6)})
         Assert.StartsWith("Remote Admin has been disabled.", w.lbl_RA_Message.Text)
+        Assert.True(w.lbl_RA_Message.Visible)
     End Sub
 
     <Fact>

@@ -123,6 +123,17 @@ Public Class SchedulerTests
         Assert.False(File.Exists(Path.Combine(Dir, "DalneNex1")))
     End Sub
 
+    ''' <summary>rsync ends with code 23 on a source that is not there; its marker tells the parts.</summary>
+    <Fact>
+    Public Sub MissingSourceEndsCompletedWithErrors()
+        Dim mail As String = Run(Job("C:" & Path.Combine(Work, "dst").Replace("/", ""), "Local Folder", "AlphaVSS").Replace("\src|", "" & Mark & "|"))
+        Dim row As DataRow = New ClientModule.DataManager().LogsToDataSet.Tables("Log").Rows(0)
+        Assert.Equal("Completed with errors", row(4).ToString)
+        Dim posted As String = File.ReadAllText(Path.Combine(StandIn("STUB_DATA", "server", "data"), "DEMO", "computers", Pc, "logs.xml"))
+        Assert.Contains("<JobResult>Completed with errors</JobResult>", posted)
+        Assert.Contains("Job #1 DalneNex backup completed with errors on " & Environment.MachineName, mail)
+    End Sub
+
     <Fact>
     Public Sub StartUpRunsItsPartsTicksAndStartsNoJobWithoutLicence()
         Dim fileUpdate As String = Path.Combine(Work, "FileUpdate.exe")
@@ -174,8 +185,8 @@ Public Class UpdateTests
 End Class
 
 ''' <summary>
-''' The service setup (009). Its first step starts Uninstallservice.bat, which no part writes and no .bat
-''' runs here, so it ends in its Catch; the outcome is then judged by a running DalneNexScheduler.
+''' The service setup (009). Its first step starts Uninstallservice.bat, which 009 ships and no .bat runs
+''' here, so it ends in its Catch; the outcome is then judged by a running DalneNexScheduler.
 ''' </summary>
 Public Class SetupTests
     <Fact>

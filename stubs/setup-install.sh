@@ -6,7 +6,9 @@
 # - the Windows programs the code starts by name (stubs/win) sit in the folder;
 # - cygwin rsync at "bin\rsync " (Mono looks for that literal name, then runs "bin/rsync ");
 # - names the code spells in several cases are one (Logs/logs, Update/update, jobs.txt/Jobs.txt);
-# - the drive letter C: maps onto this machine: a link "C:" (made to / unless it exists).
+# - the drive letter C: maps onto this machine: a link "C:" (made to / unless it exists);
+# - the installer's Uninstall entry (DisplayName, DisplayVersion = the built version), which About
+#   shows and DalneNexUpdate updates, through the regedit stand-in into Mono's registry.
 w=$(cd "$(dirname "$0")" && pwd)/win
 cd "$1" || exit 1
 mkdir -p .mono; m=$(readlink -f "$(command -v mono)")
@@ -20,3 +22,6 @@ mkdir -p logs update etc bin var/run
 ln -sfn logs Logs; ln -sfn update Update; ln -sfn Jobs.txt jobs.txt
 ln -sfn "$w/rsync" "bin/rsync "; ln -sfn "bin/rsync " 'bin\rsync '; ln -sfn "rsync " bin/Rsync
 [ -e C: ] || ln -s / C:
+v=$(monodis --assembly PritaVik.exe | sed -n 's/^Version: *//p')
+printf '[HKEY_LOCAL_MACHINE\\SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Uninstall\\{E41972DB-BAE9-4490-BF2D-96C54FFFBFD8}_is1]\n"DisplayName"="PritaVik version %s"\n"DisplayVersion"="%s"\n' "$v" "$v" > .uninstall.reg
+./regedit /S .uninstall.reg; rm -f .uninstall.reg

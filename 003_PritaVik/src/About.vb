@@ -26,13 +26,11 @@ Public NotInheritable Class About
             ' Checked in order integration, server, then client; the first installed entry wins.
             ' If none exists, the version label stays blank.
             If Not Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\" & Bintegrationkey, "DisplayVersion", Nothing) Is Nothing Then
-                ' Registry value names are case-insensitive, so "Displayversion" reads the same
-                ' value as "DisplayVersion".
-                LabelVersion.Text = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\" & Bintegrationkey, "Displayversion", Nothing).ToString()
+                LabelVersion.Text = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\" & Bintegrationkey, "DisplayVersion", Nothing).ToString()
             ElseIf Not Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\" & Binstallationkey, "DisplayVersion", Nothing) Is Nothing Then
-                LabelVersion.Text = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\" & Binstallationkey, "Displayversion", Nothing).ToString()
+                LabelVersion.Text = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\" & Binstallationkey, "DisplayVersion", Nothing).ToString()
             ElseIf Not Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\" & Bclientinstallationkey, "DisplayVersion", Nothing) Is Nothing Then
-                LabelVersion.Text = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\" & Bclientinstallationkey, "Displayversion", Nothing).ToString()
+                LabelVersion.Text = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\" & Bclientinstallationkey, "DisplayVersion", Nothing).ToString()
             End If
             ' Read after the version so that a missing or malformed License.xml only leaves the
             ' caption without the licensee.

@@ -371,6 +371,7 @@ Partial Public Class DalneNex
     Sub UpdateGrid()
         Dim SchCol As New DataGridViewComboBoxColumn 'DataGridView Combobox for the schedule
         Dim btncol As New DataGridViewButtonColumn 'DataGridView Button
+        DBGrid_Dash_Suggest.DataSource = Nothing
         DBGrid_Dash_Suggest.Columns.Clear()
         CBColumn.Items.Clear()
         DBGrid_Dash_Suggest.DataSource = DashTable 'Populate grid (Suggested list of Backup Jobs) with data

@@ -540,7 +540,7 @@ Partial Public Class DalneNex
             Try
                 Dim Path As String
                 Dim RI As Integer = DBGrid_Logs.CurrentRow.Index
-                Path = Loc & LogDS.Tables("Log").Rows.Item(RI).Item(5).ToString
+                Path = Loc & DBGrid_Logs.Rows.Item(RI).Cells(5).Value.ToString
                 ' The path is quoted so names with spaces reach WordPad as one argument.
                 Process.Start("wordpad.exe", """" & Path & """")
             Catch ex As Exception

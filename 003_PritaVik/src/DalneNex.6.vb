@@ -421,8 +421,8 @@ Partial Public Class DalneNex
                         lbl_Email_Message.Text = "Default e-mail notification has been saved."
                     End If
 
-                    BTN_Set_defTestMail.Enabled = False
-                    BTN_Set_defTestMail.BackColor = Color.WhiteSmoke
+                    BTN_Set_defTestMail.Enabled = True
+                    BTN_Set_defTestMail.BackColor = Color.LightGray
                     BTN_Set_defSave.Enabled = True
                     BTN_Set_defSave.BackColor = Color.LightGray
                 End If

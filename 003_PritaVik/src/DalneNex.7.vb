@@ -382,6 +382,7 @@ Partial Public Class DalneNex
                 contents(4) = "ComputerID="
                 contents(5) = "AWCServer="
                 contents(6) = "Mode=Standalone"
+                lbl_RA_Message.Visible = True
                 lbl_RA_Message.Text = "Remote Admin has been disabled."
                 lbl_RA_Status_Value.Text = "Standalone"
                 BTN_UpdateCloud.Enabled = False

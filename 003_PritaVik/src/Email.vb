@@ -207,9 +207,10 @@ Public Class Email
 
     ''' <summary>
     ''' Reads Logs\ plus the given name and returns the text for the exit code found on the first
-    ''' line containing "(code ". The code is the text after "code " inside the first pair of
-    ''' parentheses on that line: "(code 23)" gives "code 23", length 7, so the two characters "23"
-    ''' give 23; "(code 5)" gives "code 5", so "5" gives 5.
+    ''' line containing "(code ". The code is the text after "code " inside the parentheses that
+    ''' open with "(code ", past others such as "(see previous errors)": "(code 23)" gives
+    ''' "code 23", length 7, so the two characters "23" give 23; "(code 5)" gives "code 5", so "5"
+    ''' gives 5.
     ''' </summary>
     Private Function detectError(ByVal file As String) As String
         Dim exitCodeStr As String
@@ -230,8 +231,8 @@ Public Class Email
         Loop
         sr.Close()
 
-        start = InStr(line, "(")
-        fin = InStr(line, ")")
+        start = InStr(line, "(code ")
+        fin = InStr(start, line, ")")
 
         error1 = Mid(line, start + 1, fin - start - 1)
 

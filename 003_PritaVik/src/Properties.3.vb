@@ -549,8 +549,8 @@ Partial Public Class Properties
                     lbl_Email_Message.Visible = True
                     lbl_Email_Message.Text = "E-mail notification has been saved."
                 End If
-                BTN_Not_TestMail.Enabled = False
-                BTN_Not_TestMail.BackColor = System.Drawing.Color.WhiteSmoke
+                BTN_Not_TestMail.Enabled = True
+                BTN_Not_TestMail.BackColor = System.Drawing.Color.LightGray
                 BTN_Not_Save.Enabled = True
                 BTN_Not_Save.BackColor = System.Drawing.Color.LightGray
             Catch EX As Exception

@@ -1,0 +1,2 @@
+net stop DalneNexScheduler
+sc delete DalneNexScheduler
