@@ -106,10 +106,7 @@ Public Class JobDialogTests
                       w.BTN_Next.PerformClick()
                       w.BTN_Next.PerformClick()
                       Assert.Equal("New Job Added!", w.Lbl_Message.Text)
-                      Dim limit As Date = Now.AddSeconds(10)     ' the dashboard refreshes on its timer's tick
-                      Do While Main.TimerDashBoard.Enabled And Now < limit
-                          Application.DoEvents()
-                      Loop
+                      Refreshed(Main)                            ' the dashboard refreshes on its timer's tick
                       Assert.Equal({"Suggested Backup", "Source", "Destination", "Schedule", "Actions"}, Main.DBGrid_Dash_Suggest.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
                       Assert.Equal("/srv/docs", Main.DBGrid_Dash_Suggest.Rows(0).Cells(1).Value)
                   End Sub)

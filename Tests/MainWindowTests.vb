@@ -57,6 +57,15 @@ Module MainWindow
         w.UpdateGrid()
     End Sub
 
+    ''' <summary>Lets the dashboard's timer tick until it stops, which ends a refresh.</summary>
+    Public Sub Refreshed(ByVal w As DalneNex)
+        Dim limit As Date = Now.AddSeconds(60)
+        Do While w.TimerDashBoard.Enabled And Now < limit
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+    End Sub
+
     ''' <summary>Raises Click on a control or menu item, as a user's click does.</summary>
     Public Sub Click(ByVal target As Object)
         target.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
@@ -122,11 +131,7 @@ Public Class DashboardPanelTests
             Loaded(w)
             For refresh As Integer = 1 To 2
                 Click(w.lbl_Dash_Refresh)
-                Dim limit As Date = Now.AddSeconds(60)
-                Do While w.TimerDashBoard.Enabled And Now < limit
-                    Application.DoEvents()
-                    Threading.Thread.Sleep(50)
-                Loop
+                Refreshed(w)
             Next
             Dim sources = w.DashTable.Rows.Cast(Of DataRow).Select(Function(r) r(1).ToString).ToList()
             Assert.Contains(free, sources)
