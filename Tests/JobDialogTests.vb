@@ -184,15 +184,16 @@ Public Class JobDialogTests
                   p.Txt_DesRS_Dir.Text = "mail"
                   p.Txt_DesRS_PW.Text = "new-pw"
                   p.RB_Sch_Weekly.Checked = True
-                  p.CB_Sch_hh.SelectedItem = "22"
-                  p.CB_Sch_mm.SelectedItem = "01"
+                  Main.DTable.Rows(0)(2) = "10:57:00"              ' 23:58 moves past midnight
+                  p.CB_Sch_hh.SelectedItem = "23"
+                  p.CB_Sch_mm.SelectedItem = "58"
                   p.RB_VSSNone.Checked = True
                   p.CHK_Group.Checked = False
                   p.CHK_Owner.Checked = True
                   p.CHK_Permission.Checked = True
                   p.BTN_Apply.PerformClick()
               End Sub)
-        Assert.Equal({"2", "Mail 2", "22:05:00", "01/02/2030", Dir & "notes.txt", "nas\mail", "Weekly"}, ReadLines("Jobs.txt")(1).Split("|"c).Take(7))
+        Assert.Equal({"2", "Mail 2", "00:02:00", "01/02/2030", Dir & "notes.txt", "nas\mail", "Weekly"}, ReadLines("Jobs.txt")(1).Split("|"c).Take(7))
         Assert.Equal({"Rsync Server", "bob", "None", "op"}, {Field(1, 9), Field(1, 10), Field(1, 16), Field(1, 17)})
         Assert.Equal("new-pw", Crypto.Decrypt(Field(1, 11), Environment.MachineName))
     End Sub
@@ -209,9 +210,24 @@ Public Class JobDialogTests
                   Assert.True(p.Panel_DesRD.Visible)
                   Assert.Equal(Usb.Substring(0, 3), p.CB_DesRD_Drive.Text)
                   Assert.Equal(Usb.Substring(3) & "Backup", p.CB_DesRD_Folders.Text)
+                  p.CB_DesRD_Folders.SelectedIndex = -1
+                  p.BTN_Apply.PerformClick()
+                  Assert.Equal("Destination cannot be empty.", p.Lbl_Message.Text)
+                  p.CB_DesRD_Folders.SelectedIndex = 0
                   p.BTN_Apply.PerformClick()
               End Sub)
         Assert.Equal({Usb & "Backup", "Removable Storage"}, {Field(0, 5), Field(0, 9)})
+    End Sub
+
+    <Fact>
+    Public Sub PropertiesReadsPlainUserAndBareHost()
+        Main = Open("1|Share|10:00:00|01/02/2030|" & Dir & "|\\srv\share|Daily|Idle|NA|Network Folder|ann|||Enabled||False|AlphaVSS||",
+                    "2|Nas|10:00:00|01/02/2030|" & Dir & "|nas|Daily|Idle|NA|Rsync Server|bob|||Enabled||False|AlphaVSS||")
+        Dim p As Properties = PritaVik.My.MyProject.Forms.Properties
+        SelectJob(Main, 0)
+        Drive(p, Sub() Handler(Main, "BTN_JobProp_Click", Nothing), Sub() Assert.Equal({"", "ann"}, {p.Txt_DesNF_Domain.Text, p.Txt_DesNF_User.Text}))
+        SelectJob(Main, 1)
+        Drive(p, Sub() Handler(Main, "BTN_JobProp_Click", Nothing), Sub() Assert.Equal({"nas", ""}, {p.Txt_DesRS_Host.Text, p.Txt_DesRS_Dir.Text}))
     End Sub
 
     <Fact>

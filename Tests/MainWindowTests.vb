@@ -165,9 +165,16 @@ End Class
 Public Class BackupPanelTests
     <Fact>
     Public Sub ListsViewsRunsDisablesEnablesAndDeletesJobs()
-        Dim w As DalneNex = Open(Job("1", "Docs", "/srv/docs", "/backup"), Job("2", "Mail", "/srv/mail", "/backup"))
+        Dim w As DalneNex = Open(Job("1", "Docs", "/srv/docs", "/backup"), Job("2", "Mail", "/srv/mail", "/backup"), Job("3", "Policy: P", "/srv", "/backup"), Job("4", "Busy", "/srv", "/backup").Replace("|Idle|", "|Running|"))
         Click(w.LBL_Backup)
-        Assert.Equal(2, w.DBGrid_Jobs.Rows.Count)
+        Assert.Equal(4, w.DBGrid_Jobs.Rows.Count)
+        SelectJob(w, 1)
+        SelectJob(w, 2)                                  ' a policy row offers View only
+        Dim offered As Func(Of Control, Boolean) = Function(b) GetType(Control).GetField("is_visible", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(b)
+        Assert.Equal({False, True, False, False}, {w.BTN_JobRunNow, w.BTN_JobView, w.BTN_JobDel, w.BTN_JobProp}.Select(offered))
+        SelectJob(w, 3)
+        Click(w.BTN_JobRunNow)                           ' a running job: nothing written, the schedule goes on
+        Assert.True(w.TimerBackup.Enabled)
         SelectJob(w, 1)
         Assert.Equal("2", w.JobID)
 
@@ -189,9 +196,13 @@ Public Class BackupPanelTests
 
         SelectJob(w, 0)
         Answer("No", Sub() Click(w.BTN_JobDel))
-        Assert.Equal(2, ReadLines("Jobs.txt").Length)
+        Assert.Equal(4, ReadLines("Jobs.txt").Length)
+        Directory.CreateDirectory(Dir & "Logs")
+        File.WriteAllText(Dir & "Logs/Job #1 01-01-2026.txt", "")
+        File.WriteAllText(Dir & "Logs/Job #12 01-01-2026.txt", "")
         Answer("Yes", Sub() Click(w.BTN_JobDel))
-        Assert.Equal({"2"}, ReadLines("Jobs.txt").Select(Function(l) l.Split("|"c)(0)))
+        Assert.Equal({"2", "3", "4"}, ReadLines("Jobs.txt").Select(Function(l) l.Split("|"c)(0)))
+        Assert.Equal({Dir & "Logs/Job #12 01-01-2026.txt"}, Directory.GetFiles(Dir & "Logs", "Job #1*"))
     End Sub
 End Class
 
@@ -281,6 +292,9 @@ Public Class SettingsPanelTests
         Click(w.BTN_Set_Restore)
         Assert.Equal("Job has been restored.", w.lbl_BR_Message.Text)
         Assert.StartsWith("3|Mail|", ReadLines("Jobs.txt").Last)
+        w.txt_Set_Restore.Text = Path.Combine(folder, "Jobs_20260101120000.txt")   ' gone since it was chosen
+        Click(w.BTN_Set_Restore)
+        Assert.Equal(3, ReadLines("Jobs.txt").Length)
         w.txt_Set_Restore.Text = all
         Click(w.BTN_Set_Restore)
         Assert.Equal("Jobs has been restored.", w.lbl_BR_Message.Text)

@@ -161,6 +161,7 @@ Partial Public Class DalneNex
 
         If LoginRes <> "Successful" Then
             Me.Close()
+            Exit Sub
         End If
 
         Try

@@ -24,7 +24,10 @@ Partial Public Class DalneNex
         JobName = DTable.Rows.Item(RIndex).Item(1).ToString
         ' Policy rows and job ID "0" only get the View button.
         If JobName.Contains("Policy: ") Or JobID = "0" Then
+            BTN_JobRunNow.Visible = False
             BTN_JobView.Visible = True
+            BTN_JobDel.Visible = False
+            BTN_JobProp.Visible = False
         Else
             BTN_JobRunNow.Visible = True
             BTN_JobView.Visible = True
@@ -139,7 +142,7 @@ Partial Public Class DalneNex
             sc = "10"
         Else
             If CInt(mn) = 59 Then
-                hr = (CInt(hr) + 1).ToString("D2")
+                hr = ((CInt(hr) + 1) Mod 24).ToString("D2")
                 mn = "00"
                 sc = "00"
             Else
@@ -168,7 +171,7 @@ Partial Public Class DalneNex
                             ' becomes "02" with the hour raised by one.
                             If CInt(mn) > 59 Then
                                 mn = (CInt(mn) - 60).ToString("D2")
-                                hr = (CInt(hr) + 1).ToString("D2")
+                                hr = ((CInt(hr) + 1) Mod 24).ToString("D2")
                             End If
                         End If
                     Next
@@ -178,6 +181,7 @@ Partial Public Class DalneNex
         End Try
         ' A running job is left as it is, and nothing is written.
         If JobCurStat = "Running" Then
+            TimerBackup.Start()
             Exit Sub
         End If
         ' The date is saved as text in dd/MM/yyyy form.
@@ -212,7 +216,7 @@ Partial Public Class DalneNex
         DBGrid_Jobs.DataSource = DTable
         [Continue] = True
         ' Polls every 2 seconds, with no limit, until txtDB can be opened for read/write before it
-        ' is saved. The UI thread is blocked while waiting.
+        ' is saved; a missing txtDB is written new. The UI thread is blocked while waiting.
         Do
             Try
                 FS = New FileStream(txtDB, FileMode.Open)
@@ -221,7 +225,7 @@ Partial Public Class DalneNex
             Catch ex As Exception
                 Sleep(2000)
             End Try
-        Loop While [Continue] = True
+        Loop While [Continue] = True And File.Exists(txtDB)
         DM.DataTableToTxt(txtDB, DTable)
         MsgBox("Job will run in a few seconds.", MsgBoxStyle.Information, "Run Now")
         BackupRefresh()
@@ -259,7 +263,7 @@ Partial Public Class DalneNex
                 Catch ex
                     Sleep(2000)
                 End Try
-            Loop While [Continue] = True
+            Loop While [Continue] = True And File.Exists(txtDB)
             ' Order: wait for the file, remove the row, save, then delete logs. DeleteLogs still
             ' uses JobID from the last selected row.
             DTable.Rows(RIndex).Delete()
@@ -301,7 +305,7 @@ Partial Public Class DalneNex
             Catch ex
                 System.Threading.Thread.Sleep(2000)
             End Try
-        Loop While [Continue] = True
+        Loop While [Continue] = True And File.Exists(txtDB)
         Try
             DTable.Rows.Item(RIndex).Item(0) = JobID
             DTable.Rows.Item(RIndex).Item(1) = JobName
@@ -359,7 +363,7 @@ Partial Public Class DalneNex
             Catch ex
                 Sleep(2000)
             End Try
-        Loop While [Continue] = True
+        Loop While [Continue] = True And File.Exists(txtDB)
         Try
             DTable.Rows.Item(RIndex).Item(0) = JobID
             DTable.Rows.Item(RIndex).Item(1) = JobName
@@ -386,7 +390,7 @@ Partial Public Class DalneNex
                                 mn = (CInt(mnslc) + 5).ToString("D2")
                                 If CInt(mn) > 59 Then
                                     mn = (CInt(mn) - 60).ToString("D2")
-                                    hr = (CInt(hr) + 1).ToString("D2")
+                                    hr = ((CInt(hr) + 1) Mod 24).ToString("D2")
                                 End If
                                 JobTime = hr & ":" & mn & ":" & sc
                             End If
@@ -497,8 +501,8 @@ Partial Public Class DalneNex
         Dim strFile As String
         Dim NDelete As String
         Try
-            ' Log files are found by their "Job #<id>" name prefix in Loc.
-            strFile = "Job #" & JobID & "*"
+            ' Log files are found by their "Job #<id> " name prefix in Loc.
+            strFile = "Job #" & JobID & " *"
             For Each NDelete In Directory.GetFiles(Loc, strFile)
                 File.Delete(NDelete)
             Next

@@ -302,7 +302,7 @@ Partial Public Class DalneNex
             If Not File.Exists(mailConfig) Then
                 lbl_Email_Message.Visible = True
                 lbl_Email_Message.Text = "E-mail configuration file is corrupted. System will re-create configuration file."
-                File.Create(mailConfig)
+                File.Create(mailConfig).Close()
                 Threading.Thread.Sleep(1500)
                 Dim everyone As String = "Everyone"
                 Dim fileInfo As New FileInfo(mailConfig)
@@ -579,8 +579,8 @@ Partial Public Class DalneNex
 
                 If isDateValid = "True" Then
                     Dim fileNotLocked As Boolean = True
-                    ' Retries every 2 seconds with no limit until txtDB opens. The flag turns
-                    ' False once the open succeeds. The UI thread is blocked while this waits.
+                    ' Retries every 2 seconds with no limit until txtDB opens, or while it is missing.
+                    ' The flag turns False once the open succeeds. The UI thread is blocked while this waits.
                     Do
                         Try
                             Dim checkFileStream As New FileStream(txtDB, FileMode.Open)
@@ -589,16 +589,16 @@ Partial Public Class DalneNex
                         Catch ex As Exception
                             Threading.Thread.Sleep(2000)
                         End Try
-                    Loop While fileNotLocked
+                    Loop While fileNotLocked And File.Exists(txtDB)
 
-                    ' The job file is truncated first, then every line of the backup is appended.
-                    ' Each line written ends with a line break, including the last.
+                    ' The backup is read, the job file truncated, then every line of the backup is
+                    ' appended. Each line written ends with a line break, including the last.
+                    Dim readjobFile() As String
+                    readjobFile = System.IO.File.ReadAllLines(txt_Set_Restore.Text)
+
                     Dim clrStream As StreamWriter = New StreamWriter(txtDB, False)
                     clrStream.Write("")
                     clrStream.Close()
-
-                    Dim readjobFile() As String
-                    readjobFile = System.IO.File.ReadAllLines(txt_Set_Restore.Text)
 
                     Dim fileContent As String
 

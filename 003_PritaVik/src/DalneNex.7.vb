@@ -448,10 +448,10 @@ Partial Public Class DalneNex
                     write.Close()
                 Next
             Catch ex As Exception
-
+                Throw
             End Try
-            ' Errors while writing the file are caught by the inner Try, so the status message and
-            ' SendComputerDetails still run even when the config was not saved.
+            ' Errors while writing the file are passed on to the outer Try, so SendComputerDetails
+            ' runs only once the config is saved.
             TimerMessage.Start()
 
             Dim Manage As New Client

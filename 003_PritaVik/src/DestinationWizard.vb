@@ -129,12 +129,12 @@ Public Class DestinationWizard
     Private Sub CB_USB_Drive_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB_USB_Drive.SelectedIndexChanged
         Try
             ' Only the top-level folders of the selected drive root are listed. Any error leaves
-            ' the list as it was.
+            ' the list empty.
+            CB_USB_Folder.Items.Clear()
             Dim di As New IO.DirectoryInfo(CB_USB_Drive.SelectedItem.ToString)
             Dim diar1 As IO.DirectoryInfo() = di.GetDirectories
             Dim dra As IO.DirectoryInfo
 
-            CB_USB_Folder.Items.Clear()
             For Each dra In diar1
                 CB_USB_Folder.Items.Add(dra)
             Next

@@ -309,7 +309,7 @@ Public Class Email
 
                         ' If no "(code " line exists, or detectError otherwise throws, the catch
                         ' below leaves subject already set for this branch.
-                        body = detectError(logName) & vbNewLine & vbNewLine
+                        body = detectError(IO.Path.GetFileName(absPath)) & vbNewLine & vbNewLine
 
                         If i > 50 Then
                             For j As Integer = 0 To 33
@@ -328,6 +328,7 @@ Public Class Email
                         Exit Sub
                     Else
                         subject = "Job #" & jobNo.ToString & " DalneNex backup completed successfully on " & Environment.MachineName
+                        body = ""
                         Dim logLines() As String = File.ReadAllLines(absPath)
                         Dim i As Integer
                         i = logLines.Length
@@ -353,7 +354,7 @@ Public Class Email
                     Dim i As Integer
                     i = logLines.Length
 
-                    body = detectError(logName) & vbNewLine & vbNewLine
+                    body = detectError(IO.Path.GetFileName(absPath)) & vbNewLine & vbNewLine
 
                     If i > 50 Then
                         For j As Integer = 0 To 33

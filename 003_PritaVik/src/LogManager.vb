@@ -42,6 +42,7 @@ Class LogManager
             TempStreamWriter.Close()
             DS.WriteXml(LogSummaryDB)
         Catch ex As Exception
+            Return False
         End Try
         Return True
     End Function

@@ -480,22 +480,22 @@ Public Class NewJobWizard
     End Sub
 
     Private Sub Txt_Step4_DD_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txt_Step4_DD.KeyPress
-        ' allow numeric only
-        If Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57 Then
+        ' allow numeric only, and Backspace
+        If (Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57) And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End Sub
 
     Private Sub Txt_Step4_MM_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txt_Step4_MM.KeyPress
-        ' allow numeric only
-        If Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57 Then
+        ' allow numeric only, and Backspace
+        If (Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57) And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End Sub
 
     Private Sub Txt_Step4_YYYY_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txt_Step4_YYYY.KeyPress
-        ' allow numeric only
-        If Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57 Then
+        ' allow numeric only, and Backspace
+        If (Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57) And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End Sub
@@ -551,10 +551,10 @@ Public Class NewJobWizard
         Dim FileText As FileStream
         Dim ProcessFlag As Boolean = True
 
-        ' This waits until the job list can be opened, retrying every 2 seconds. The stream is
+        ' This waits until an existing job list can be opened, retrying every 2 seconds. The stream is
         ' closed at once because it only probes the file. The loop runs on the UI thread, so the
         ' form does not respond while it retries.
-        While ProcessFlag
+        While ProcessFlag And IO.File.Exists(DalneNex.txtDB)
             Try
                 FileText = New FileStream(DalneNex.txtDB, FileMode.Open)
                 ProcessFlag = False
@@ -614,7 +614,7 @@ Public Class NewJobWizard
                                     If CInt(_mm) > 59 Then
                                         _i = CInt(_mm) - 60
                                         _mm = _i.ToString("D2")
-                                        _i = CInt(_hh) + 1
+                                        _i = (CInt(_hh) + 1) Mod 24
                                         _hh = _i.ToString("D2")
                                     End If
                                 End If

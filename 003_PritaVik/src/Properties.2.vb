@@ -326,16 +326,15 @@ Partial Public Class Properties
             ' The destination is stored as host and directory. For "host\backup", Host becomes
             ' "host" and Dir becomes "backup". Without a backslash, IndexOf returns -1 and
             ' Substring throws before either box is set. The catch then splits on "/" instead, so
-            ' "host/backup" gives the same result. A value with neither separator throws again
-            ' from inside the catch.
+            ' "host/backup" gives the same result. A value with neither separator is all host.
             If strDesRsyncPath <> "" Then
                Txt_DesRS_Host.Text = strDesRsyncPath.Substring(0, strDesRsyncPath.IndexOf("\"))
                Txt_DesRS_Dir.Text = strDesRsyncPath.Substring(strDesRsyncPath.IndexOf("\") + 1)
             End If
          Catch ex As Exception
             If strDesRsyncPath <> "" Then
-               Txt_DesRS_Host.Text = strDesRsyncPath.Substring(0, strDesRsyncPath.IndexOf("/"))
-               Txt_DesRS_Dir.Text = strDesRsyncPath.Substring(strDesRsyncPath.IndexOf("/") + 1)
+               Txt_DesRS_Host.Text = strDesRsyncPath.Split("/"c)(0)
+               Txt_DesRS_Dir.Text = Mid(strDesRsyncPath, Txt_DesRS_Host.Text.Length + 2)
             End If
          End Try
 
@@ -357,7 +356,7 @@ Partial Public Class Properties
             End If
          Catch ex As Exception
             If strDesNFCredentials <> "" Then
-               Txt_DesNF_Domain.Text = strDesNFCredentials.Substring(0, strDesNFCredentials.IndexOf("/"))
+               Txt_DesNF_Domain.Text = strDesNFCredentials.Substring(0, Math.Max(strDesNFCredentials.IndexOf("/"), 0))
                Txt_DesNF_User.Text = strDesNFCredentials.Substring(strDesNFCredentials.IndexOf("/") + 1)
             End If
          End Try

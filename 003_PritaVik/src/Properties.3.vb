@@ -52,7 +52,7 @@ Partial Public Class Properties
                     GetDes = CB_DesRD_Drive.SelectedItem.ToString & Txt_DesRD_NewFolder.Text
                     RsyncUN = ""
                     RsyncPW = ""
-                Else
+                ElseIf CB_DesRD_Folders.SelectedItem IsNot Nothing Then
                     GetDes = CB_DesRD_Drive.SelectedItem.ToString & CB_DesRD_Folders.SelectedItem.ToString
                     RsyncUN = ""
                     RsyncPW = ""
@@ -89,24 +89,24 @@ Partial Public Class Properties
 
     ' Handle event KeyPress in date text: DD
     Private Sub Txt_Sch_DD_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txt_Sch_DD.KeyPress
-        'Restrict entry to numbers only
-        If (Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57) Then
+        'Restrict entry to numbers and Backspace
+        If (Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57) And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End Sub
 
     ' Handle event KeyPress in date text: MM
     Private Sub Txt_Sch_MM_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txt_Sch_MM.KeyPress
-        'Restrict entry to numbers only
-        If (Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57) Then
+        'Restrict entry to numbers and Backspace
+        If (Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57) And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End Sub
 
     ' Handle event KeyPress in date text: YYYY
     Private Sub Txt_Sch_YYYY_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txt_Sch_YYYY.KeyPress
-        'Restrict entry to numbers only
-        If (Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57) Then
+        'Restrict entry to numbers and Backspace
+        If (Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57) And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End Sub
@@ -215,7 +215,7 @@ Partial Public Class Properties
                             mmm = (CInt(JID) + 5).ToString("D2")
                             If CInt(mmm) > 59 Then
                                 mmm = (CInt(mmm) - 60).ToString("D2")
-                                hhh = (CInt(hhh) + 1).ToString("D2")
+                                hhh = ((CInt(hhh) + 1) Mod 24).ToString("D2")
                             End If
                         End If
                     Next
@@ -695,7 +695,7 @@ Partial Public Class Properties
             Catch ex As Exception
                 Thread.Sleep(2000)
             End Try
-        Loop While AccessFlag
+        Loop While AccessFlag And File.Exists(DalneNex.txtDB)
 
         DM.DataTableToTxt(DalneNex.txtDB, DalneNex.DTable)
 

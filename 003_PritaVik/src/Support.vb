@@ -65,10 +65,11 @@ Public Class Support
             Dim Smtpobj As New SmtpClient
             Smtpobj.Host = "mail.contoso.example"
             ' Send blocks until the server answers. If it or MailAddress throws, the catch below
-            ' takes it and the form stays open.
+            ' shows why and the form stays open.
             Smtpobj.Send(Message)
             Me.Close()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
     End Sub
 End Class

@@ -39,19 +39,19 @@ Public Class XMLManagement
         Dim returnValue As String
         Dim ComputerDetails As String = "<?xml version='1.0' encoding='utf-8'?>" & vbCrLf
         ComputerDetails = ComputerDetails & "<ComputerInfo>" & vbCrLf
-        ComputerDetails = ComputerDetails & "<CompanyID>" & CompanyID & "</CompanyID>" & vbCrLf
-        ComputerDetails = ComputerDetails & "<ComputerID>" & ComputerID & "</ComputerID>" & vbCrLf
-        ComputerDetails = ComputerDetails & "<Computername>" & Computername & "</Computername>" & vbCrLf
-        ComputerDetails = ComputerDetails & "<IP>" & IP & "</IP>" & vbCrLf
-        ComputerDetails = ComputerDetails & "<OS>" & OS & "</OS>" & vbCrLf
-        ComputerDetails = ComputerDetails & "<HardwareType>" & HardwareType & "</HardwareType>" & vbCrLf
-        ComputerDetails = ComputerDetails & "<IsVMHost>" & IsVMHost & "</IsVMHost>" & vbCrLf
+        ComputerDetails = ComputerDetails & "<CompanyID>" & System.Security.SecurityElement.Escape(CompanyID) & "</CompanyID>" & vbCrLf
+        ComputerDetails = ComputerDetails & "<ComputerID>" & System.Security.SecurityElement.Escape(ComputerID) & "</ComputerID>" & vbCrLf
+        ComputerDetails = ComputerDetails & "<Computername>" & System.Security.SecurityElement.Escape(Computername) & "</Computername>" & vbCrLf
+        ComputerDetails = ComputerDetails & "<IP>" & System.Security.SecurityElement.Escape(IP) & "</IP>" & vbCrLf
+        ComputerDetails = ComputerDetails & "<OS>" & System.Security.SecurityElement.Escape(OS) & "</OS>" & vbCrLf
+        ComputerDetails = ComputerDetails & "<HardwareType>" & System.Security.SecurityElement.Escape(HardwareType) & "</HardwareType>" & vbCrLf
+        ComputerDetails = ComputerDetails & "<IsVMHost>" & System.Security.SecurityElement.Escape(IsVMHost) & "</IsVMHost>" & vbCrLf
         ComputerDetails = ComputerDetails & "</ComputerInfo>"
 
 
         Try
             Dim postBytes As Byte() = Encoding.UTF8.GetBytes(ComputerDetails)
-            Dim webRequest As HttpWebRequest = CType(HttpWebRequest.Create("http://localhost:2048/Data/_ComputerDetails.php"), HttpWebRequest)
+            Dim webRequest As HttpWebRequest = CType(HttpWebRequest.Create("http://" & AWC_Host & ":2048/Data/_ComputerDetails.php"), HttpWebRequest)
 
             webRequest.Method = "POST"
             webRequest.ContentLength = postBytes.Length
@@ -62,16 +62,18 @@ Public Class XMLManagement
             End Using
 
             ' Get the Response from the page
-            Dim webResponse As HttpWebResponse = CType(webRequest.GetResponse(), HttpWebResponse)
+            Using webResponse As HttpWebResponse = CType(webRequest.GetResponse(), HttpWebResponse)
             If webResponse.StatusCode <> HttpStatusCode.OK Then
                 Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", webResponse.StatusCode))
             End If
             Dim responseStream As Stream = webResponse.GetResponseStream()
             Dim responseEncoding As Encoding = Encoding.GetEncoding("utf-8")
 
-            Dim srResponseReader As New StreamReader(responseStream)
+            Using srResponseReader As New StreamReader(responseStream)
 
             returnValue = srResponseReader.ReadToEnd.ToString()
+            End Using
+            End Using
 
         Catch lcException As Exception
             returnValue = Nothing
@@ -85,13 +87,13 @@ Public Class XMLManagement
         Dim ComputerDetails As String = "<?xml version='1.0' encoding='utf-8'?>" & vbCrLf
         ComputerDetails = ComputerDetails & "<LogInfo>" & vbCrLf
         ComputerDetails = ComputerDetails & "<LogDetails>" & vbCrLf
-        ComputerDetails = ComputerDetails & "<CompanyID>" & CompanyID & "</CompanyID>" & vbCrLf
-        ComputerDetails = ComputerDetails & "<ComputerID>" & ComputerID & "</ComputerID>" & vbCrLf
-        ComputerDetails = ComputerDetails & "<Start>" & StartTime & "</Start>" & vbCrLf
-        ComputerDetails = ComputerDetails & "<End>" & EndTime & "</End>" & vbCrLf
-        ComputerDetails = ComputerDetails & "<Duration>" & HardwareType & "</Duration>" & vbCrLf
-        ComputerDetails = ComputerDetails & "<Result>" & Result & "</Result>" & vbCrLf
-        ComputerDetails = ComputerDetails & "<LogFile>" & LogFile & "</LogFile>" & vbCrLf
+        ComputerDetails = ComputerDetails & "<CompanyID>" & System.Security.SecurityElement.Escape(CompanyID) & "</CompanyID>" & vbCrLf
+        ComputerDetails = ComputerDetails & "<ComputerID>" & System.Security.SecurityElement.Escape(ComputerID) & "</ComputerID>" & vbCrLf
+        ComputerDetails = ComputerDetails & "<Start>" & System.Security.SecurityElement.Escape(StartTime) & "</Start>" & vbCrLf
+        ComputerDetails = ComputerDetails & "<End>" & System.Security.SecurityElement.Escape(EndTime) & "</End>" & vbCrLf
+        ComputerDetails = ComputerDetails & "<Duration>" & System.Security.SecurityElement.Escape(HardwareType) & "</Duration>" & vbCrLf
+        ComputerDetails = ComputerDetails & "<Result>" & System.Security.SecurityElement.Escape(Result) & "</Result>" & vbCrLf
+        ComputerDetails = ComputerDetails & "<LogFile>" & System.Security.SecurityElement.Escape(LogFile) & "</LogFile>" & vbCrLf
         ComputerDetails = ComputerDetails & "</LogDetails>" & vbCrLf
         ComputerDetails = ComputerDetails & "</LogInfo>"
 
@@ -109,16 +111,18 @@ Public Class XMLManagement
             End Using
 
             ' Get the Response from the page
-            Dim webResponse As HttpWebResponse = CType(webRequest.GetResponse(), HttpWebResponse)
+            Using webResponse As HttpWebResponse = CType(webRequest.GetResponse(), HttpWebResponse)
             If webResponse.StatusCode <> HttpStatusCode.OK Then
                 Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", webResponse.StatusCode))
             End If
             Dim responseStream As Stream = webResponse.GetResponseStream()
             Dim responseEncoding As Encoding = Encoding.GetEncoding("utf-8")
 
-            Dim srResponseReader As New StreamReader(responseStream)
+            Using srResponseReader As New StreamReader(responseStream)
 
             returnValue = srResponseReader.ReadToEnd.ToString()
+            End Using
+            End Using
 
         Catch lcException As Exception
             returnValue = Nothing
