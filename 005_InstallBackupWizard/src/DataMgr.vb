@@ -63,9 +63,8 @@ Public Class DataMgr
             'Add the First Line (first row of the data table)
             DRow = DTable.NewRow
             ' Fields fill columns by position only. A line with 3 fields fills JobID, Name and
-            ' Time and leaves the other 16 columns DBNull. A line with more than 19 fields throws
-            ' and lands in the catch.
-            For j = 0 To fields.Length - 1
+            ' Time and leaves the other 16 columns DBNull. Fields past the 19th are not read.
+            For j = 0 To Math.Min(fields.Length, DTable.Columns.Count) - 1
                 DRow(j) = fields(j).ToString
             Next
             DTable.Rows.Add(DRow)
@@ -75,13 +74,14 @@ Public Class DataMgr
                 Dim Line As String = DataReader.ReadLine
                 fields = Line.Split(Separator)
                 DRow = DTable.NewRow
-                For j = 0 To fields.Length - 1
+                For j = 0 To Math.Min(fields.Length, DTable.Columns.Count) - 1
                     DRow(j) = fields(j).ToString
                 Next
                 DTable.Rows.Add(DRow)
             End While
             DataReader.Close()
         Catch ex As Exception
+            If DataReader IsNot Nothing Then DataReader.Close()
             'Do not have any text file or the Text File cannot be converted
             'Create a datatable with the columns info
             DTable.Columns.Clear()
@@ -197,9 +197,9 @@ Public Class DataMgr
 
             'Add the First Line (first row of the data table)
             DRow = DTable.NewRow
-            ' A line with more than 6 fields throws and ends in the catch. A line with fewer
-            ' leaves the trailing columns DBNull.
-            For j = 0 To fields.Length - 1
+            ' Fields past the 6th are not read. A line with fewer leaves the trailing columns
+            ' DBNull.
+            For j = 0 To Math.Min(fields.Length, DTable.Columns.Count) - 1
                 DRow(j) = fields(j).ToString
             Next
             DTable.Rows.Add(DRow)
@@ -209,13 +209,14 @@ Public Class DataMgr
                 Dim Line As String = DataReader.ReadLine
                 fields = Line.Split(Separator)
                 DRow = DTable.NewRow
-                For j = 0 To fields.Length - 1
+                For j = 0 To Math.Min(fields.Length, DTable.Columns.Count) - 1
                     DRow(j) = fields(j).ToString
                 Next
                 DTable.Rows.Add(DRow)
             End While
 
         Catch ex As Exception
+            If DataReader IsNot Nothing Then DataReader.Close()
             'Do not have any text file or the Text File cannot be converted
             'Create a datatable with the columns info
             DTable.Columns.Clear()
@@ -273,7 +274,7 @@ Public Class DataMgr
         ' A newly created file is empty, and ReadXml throws on a file with no root element, so the
         ' caller gets the "Empty" DataSet.
         If Not IO.File.Exists(SystemSourceXml) Then
-            IO.File.Create(SystemSourceXml)
+            IO.File.Create(SystemSourceXml).Close()
         End If
         Try
             SystemDataSet.ReadXml(SystemSourceXml)
@@ -285,9 +286,9 @@ Public Class DataMgr
     End Function
 
     Public Function DataSetToXml(ByVal DataS As DataSet) As Boolean
-        'This Function transforms the dataset variable to a xml file (System.Source.xml)
+        'This Function transforms the dataset variable to a xml file (SystemSource.xml)
         Dim SystemSourceXml As String = System.AppDomain.CurrentDomain.BaseDirectory() & _
-            "System.Source.xml"
+            "SystemSource.xml"
         Try
             Dim sw As IO.StreamWriter = New IO.StreamWriter(SystemSourceXml, False)
             sw.WriteLine("")

@@ -319,7 +319,7 @@ Public Class InitialBackup
         End If
 
         Dim vdisk As String
-        Dim burl As String = "http://cloud.backupservice.example/Data/_Update_Jobs_V2.php"
+        Dim burl As String = "https://cloud.backupservice.example/Data/_Update_Jobs_V2.php"
         Dim xml As String = "<?xml version='1.0' encoding='utf-8'?>" + vbCr + vbLf
         xml += "<JobData>" + vbCr + vbLf
         xml += "<CompanyID>" & strCompanyID & "</CompanyID>" + vbCr + vbLf
