@@ -135,6 +135,27 @@ Public Class SchedulerTests
     End Sub
 
     <Fact>
+    Public Sub TwoDigitJobsGetDifferentDriveLetters()
+        Assert.NotEqual(Invoke("findFreeLetter", 1, "12"), Invoke("findFreeLetter", 1, "13"))
+    End Sub
+
+    <Fact>
+    Public Sub ServiceJobRunLeavesRsyncdConfItsLength()
+        File.WriteAllLines(Path.Combine(Dir, "etc", "rsyncd.conf"), {"lock file = /var/run/rsync.lock", "log file = /var/log/rsync.log", "[documents]"})
+        Run(Job("C:" & Path.Combine(Work, "dst").Replace("/", "\"), "Service", "AlphaVSS"))
+        Assert.Equal(3, ReadLines("etc/rsyncd.conf").Length)
+    End Sub
+
+    ''' <summary>With the rsync daemon down (no pid file), a disabled Service job is passed over and the job after it still comes to the licence check.</summary>
+    <Fact>
+    Public Sub DisabledServiceJobIsPassedOver()
+        CType(GetType(DalneNexScheduler.DalneNexScheduler).GetField("client", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Scheduler), Process).StartInfo = New ProcessStartInfo("client") With {.UseShellExecute = False} ' as OnStart sets it
+        WriteLines("Jobs.txt", Job("C:\NA", "Service", "AlphaVSS").Replace("|Enabled|", "|Disabled|"), Job("C:\NA", "Local Folder", "AlphaVSS").Replace("1|Docs", "2|Docs"))
+        Invoke("Working")
+        Assert.True(File.Exists(Path.Combine(StandIn("STUB_DATA", "server", "data"), "DEMO", "computers", Pc, "license.xml")))
+    End Sub
+
+    <Fact>
     Public Sub StartUpRunsItsPartsTicksAndStartsNoJobWithoutLicence()
         Dim fileUpdate As String = Path.Combine(Work, "FileUpdate.exe")
         File.Copy(Path.Combine(Dir, "FileUpdate.exe"), fileUpdate)

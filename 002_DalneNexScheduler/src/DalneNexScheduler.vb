@@ -473,12 +473,12 @@ Public Class DalneNexScheduler
         iter = driveLetters.GetEnumerator()
         Do While iter.MoveNext()
 
-            freeLetters.Remove(iter.Current.Substring(1, 1))
+            freeLetters.Remove(iter.Current.Substring(iter.Current.Length - 1))
 
         Loop
 
         'Check if enough letters to use are available
-        If freeLetters.Count > num - 1 Then
+        If freeLetters.Count > num Then
             'if yes, add the selected drive letter to the list to keep a track of the letter in use
             driveLetters.Add(jobNo + freeLetters(num))
             letter = freeLetters(num)
@@ -624,10 +624,12 @@ Public Class DalneNexScheduler
 
     Public Function clearMappings() As Boolean
         Dim iter As Specialized.StringEnumerator
-        iter = driveLetters.GetEnumerator()
+        Dim mapped As New Specialized.StringCollection
+        mapped.AddRange(driveLetters.Cast(Of String).ToArray())
+        iter = mapped.GetEnumerator()
         Do While iter.MoveNext()
 
-            removeMapping(iter.Current.Substring(1, 1), iter.Current.Substring(0, 1))
+            removeMapping(iter.Current.Substring(iter.Current.Length - 1), iter.Current.Substring(0, iter.Current.Length - 1))
 
         Loop
         Return True
@@ -758,7 +760,7 @@ Public Class DalneNexScheduler
 
                 Dim rsyncdwriter As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "etc\rsyncd.conf")
                 Dim j As Integer
-                For j = 0 To count
+                For j = 0 To count - 1
                     rsyncdwriter.WriteLine(array(j))
                 Next j
 
@@ -1420,7 +1422,7 @@ nextstep:
 
                     array1(18) = Left(array1(18), IIf(Len(array1(18)) - 2 >= 0, Len(array1(18)) - 2, 0)) 'Remove the Enter character that is invisible
 
-                    If LCase(array1(13)) = "disabled" And array1(9) = "Service" Then
+                    If LCase(array1(13)) = "disabled" And array1(9) = "Service" And File.Exists(AppDomain.CurrentDomain.BaseDirectory & "var/run/rsyncd.pid") Then
                         'kill rsync process
 
                         Dim portReader As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & "var/run/rsyncd.pid")
@@ -1438,6 +1440,8 @@ nextstep:
                                 GoTo skip1
                             End If
                         Next
+                        k = k + 1
+                        Continue While
 
                     ElseIf LCase(array1(13)) = "disabled" Then
 
