@@ -121,6 +121,23 @@ Public Class ServerTests
         Assert.Equal("Exist", New JalreZa.Client().VerifyCompanyID())
     End Sub
 
+    ''' <summary>The library client (001) starts without admin.config or with a short one, keeps the jobs when the server holds a short one, and records a run whose log is missing.</summary>
+    <Fact>
+    Public Sub LibraryClientCopesWithNoConfigShortJobAndMissingLog()
+        File.Delete(Path.Combine(Dir, "admin.config"))
+        Dim unused As New JalreZa.Client()
+        WriteLines("admin.config", "AppPW=", "ComputerID=")
+        unused = New JalreZa.Client()
+        Config("DEMO")
+        Dim job As String = "1|Docs|09:05:00|01/02/2026|C:\Docs|D:\Backup|Daily|Idle|NA|Local Folder|||ok|Enabled||False|AlphaVSS||"
+        Call New Net.WebClient().UploadString("http://cloud.backup.example/Data/_Update_Jobs_V2.php", "<JobData><CompanyID>DEMO</CompanyID><ComputerID>" & Pc & "</ComputerID><Jobs>2|Short[#]" & job & "</Jobs></JobData>")
+        Dim agent As New JalreZa.Client()
+        agent.CheckForUpdate()
+        Assert.Equal({job}, ReadLines("Jobs.txt"))
+        agent.SendLogDetails("1", "s", "e", "d", "", "none.txt")
+        Assert.Equal("1|s|e|d||none.txt", ReadLines("LogSummary.txt")(0))
+    End Sub
+
     <Fact>
     Public Sub TestMailIsDeliveredToTheMailHost()
         Dim mail As String = Path.GetFullPath(Path.Combine(Dir, "..", "..", "stubs", "smtp", "mail"))

@@ -50,25 +50,27 @@ Public Class Client
 
         ' A missing ComputerID line leaves this field Nothing, and VB treats Nothing =
         ' String.Empty as True, so both cases lead here. The rewrite assumes the file has at least
-        ' five lines and that ComputerID is the fifth.
+        ' five lines and that ComputerID is the fifth; a missing or shorter file is left as it is.
         If strComputerID = String.Empty Then
-            Dim cLines() As String = File.ReadAllLines(ConfigFile)
-            Dim si As New ComputerInfo
-            strComputerID = si.MachineID
-            cLines(4) = "ComputerID=" & strComputerID
-            ' The file is truncated first, then every line is appended with CRLF, so the rest of
-            ' the file keeps its line order.
-            Dim sw1 As New StreamWriter(ConfigFile, False)
-            sw1.Write("")
-            sw1.Close()
+            Try
+                Dim cLines() As String = File.ReadAllLines(ConfigFile)
+                Dim si As New ComputerInfo
+                strComputerID = si.MachineID
+                cLines(4) = "ComputerID=" & strComputerID
+                ' The file is truncated first, then every line is appended with CRLF, so the rest of
+                ' the file keeps its line order.
+                Dim sw1 As New StreamWriter(ConfigFile, False)
+                sw1.Write("")
+                sw1.Close()
 
-            For Each Line As String In cLines
-                Dim sw As New StreamWriter(ConfigFile, True)
-                sw.Write(Line & vbCrLf)
-                sw.Close()
-            Next
+                For Each Line As String In cLines
+                    Dim sw As New StreamWriter(ConfigFile, True)
+                    sw.Write(Line & vbCrLf)
+                    sw.Close()
+                Next
+            Catch ex As Exception
 
-
+            End Try
         End If
     End Sub
 
@@ -247,7 +249,7 @@ Public Class Client
             ' The Result passed in is always replaced by the verdict read from the log file.
             ' Without server settings the run is still recorded locally.
             Result = GetLastRunResult(LogFilename)
-            UpdateLogfile(JobID.ToString, StartTime.ToString, EndTime.ToString, Duration.ToString, Result.ToString, LogFilename.ToString)
+            UpdateLogfile(JobID.ToString, StartTime.ToString, EndTime.ToString, Duration.ToString, Result, LogFilename.ToString)
 
             Return Nothing
         End If
@@ -262,7 +264,7 @@ Public Class Client
         DataToSend &= "<JobStart>" & StartTime.ToString & "</JobStart>" & vbCrLf
         DataToSend &= "<JobEnd>" & EndTime.ToString & "</JobEnd>" & vbCrLf
         DataToSend &= "<Duration>" & Duration.ToString & "</Duration>" & vbCrLf
-        DataToSend &= "<JobResult>" & Result.ToString & "</JobResult>" & vbCrLf
+        DataToSend &= "<JobResult>" & Result & "</JobResult>" & vbCrLf
         DataToSend &= "<LogFile>" & LogFilename.ToString & "</LogFile>" & vbCrLf
         DataToSend &= "</Logs>" & vbCrLf
 
@@ -270,7 +272,7 @@ Public Class Client
 
         ' The local summary is written before the POST, so a run is recorded even when sending
         ' fails.
-        UpdateLogfile(JobID.ToString, StartTime.ToString, EndTime.ToString, Duration.ToString, Result.ToString, LogFilename.ToString)
+        UpdateLogfile(JobID.ToString, StartTime.ToString, EndTime.ToString, Duration.ToString, Result, LogFilename.ToString)
 
         Try
             Dim buffer() As Byte = Encoding.UTF8.GetBytes(DataToSend)
@@ -485,7 +487,9 @@ Public Class Client
             For Each Line As String In sLines
                 Dim Lines() As String = Split(Line, "|")
 
-                ' Any job with fewer than ten fields throws here, which ends the rewrite.
+                ' A job with fewer than ten fields, such as the empty one after a trailing "#", is
+                ' not written.
+                If Lines.Length < 10 Then Continue For
                 If Lines(9).ToString = "Rsync Server" Then
                     ' For "Rsync Server" jobs, field 11 is encrypted with the machine name as key
                     ' before it is stored.
