@@ -95,9 +95,28 @@ Public Class SchedulerTests
     <Theory>
     <InlineData("AlphaVSS")>
     <InlineData("MicrosoftVSS")>
+    <InlineData("None")>
     Public Sub LocalFolderJobBacksUpLogsAndMails(ByVal vss As String)
         Dim mail As String = Run(Job("C:" & Path.Combine(Work, "dst").Replace("/", "\"), "Local Folder", vss))
         AssertRan(mail, Path.Combine(Work, "dst", "src"))
+    End Sub
+
+    ''' <summary>Paths written with slashes, as Windows takes them too, to a folder named with "rsync".</summary>
+    <Fact>
+    Public Sub FolderNamedRsyncIsBackedUp()
+        Directory.CreateDirectory(Path.Combine(Work, "rsync-dst"))
+        AssertRan(Run(Job("C:" & Path.Combine(Work, "rsync-dst"), "Local Folder", "AlphaVSS").Replace("\", "/")), Path.Combine(Work, "rsync-dst", "src"))
+    End Sub
+
+    ''' <summary>rsync refuses an extra option, so it writes no log and the job fails after its snapshot was made.</summary>
+    <Theory>
+    <InlineData("AlphaVSS")>
+    <InlineData("MicrosoftVSS")>
+    Public Sub FailedJobLeavesNoSnapshot(ByVal vss As String)
+        Dim snapshots As String = Directory.CreateDirectory(Path.Combine(Dir, ".shadows")).FullName
+        Dim before As Integer = Directory.GetFiles(snapshots).Length
+        Run(Job("C:" & Path.Combine(Work, "dst").Replace("/", "\"), "Local Folder", vss & "|--no-such-option"))
+        Assert.Equal(before, Directory.GetFiles(snapshots).Length)
     End Sub
 
     ''' <summary>

@@ -277,7 +277,9 @@ Module DalneNexStartup
 
                 'check if folder exist or not/rsync script empty has something in
                 If (checkFolderExist(srcpNew, dstpNew)) And ((InStr(rsyncDestination, "rsync", CompareMethod.Binary)) <> 0) Then
-                    My.Computer.FileSystem.DeleteFile((AppDomain.CurrentDomain.BaseDirectory & "sync" & sha))
+                    If (My.Computer.FileSystem.FileExists(AppDomain.CurrentDomain.BaseDirectory & "sync" & sha)) Then
+                        My.Computer.FileSystem.DeleteFile((AppDomain.CurrentDomain.BaseDirectory & "sync" & sha))
+                    End If
                     ' When the third argument isn't the job ID, a file with that name is written
                     ' and removed in the base directory, and the run stops.
                     If (dstp <> sha) Then
@@ -323,6 +325,9 @@ Module DalneNexStartup
                     ' Cygwin form of the mount folder: "C:\Sync\shadow7" becomes
                     ' "/cygdrive/C/Sync/shadow7". The letter keeps its case.
                     shadowResult = ("/cygdrive/" & shadowDrive.Substring(0, 1) & convertSlash(shadowDrive.Substring(Path.GetPathRoot(shadowDrive).Length - 1)))
+                    ' With neither VSS choice nothing is mounted there, so rsync reads the source
+                    ' drive itself: "C:\data" becomes "/cygdrive/C/data".
+                    If (shadowDeviceChoice <> "MicrosoftVSS") And (shadowDeviceChoice <> "AlphaVSS") Then shadowResult = "/cygdrive/" & clientSpace.Substring(0, 1)
 
                     shadowResponse = New Process
                     OSver = Environment.OSVersion
@@ -350,6 +355,8 @@ Module DalneNexStartup
                         shadowResponse.StartInfo.UseShellExecute = False
                         shadowResponse.StartInfo.RedirectStandardOutput = True
                         shadowResponse.Start()
+                        ' rsync's output is read to the end first, so it cannot fill the pipe.
+                        shadowOutput = shadowResponse.StandardOutput.ReadToEnd()
                         shadowResponse.WaitForExit()
                         If (My.Computer.FileSystem.FileExists(AppDomain.CurrentDomain.BaseDirectory & "vsha" & sha & ".CMD")) Then
                             My.Computer.FileSystem.DeleteFile((AppDomain.CurrentDomain.BaseDirectory & "vsha" & sha & ".CMD"))
@@ -374,6 +381,8 @@ Module DalneNexStartup
                         shadowResponse.StartInfo.UseShellExecute = False
                         shadowResponse.StartInfo.RedirectStandardOutput = True
                         shadowResponse.Start()
+                        ' rsync's output is read to the end first, so it cannot fill the pipe.
+                        shadowOutput = shadowResponse.StandardOutput.ReadToEnd()
                         shadowResponse.WaitForExit()
                         If (My.Computer.FileSystem.FileExists(AppDomain.CurrentDomain.BaseDirectory & "vsha" & sha & ".CMD")) Then
                             My.Computer.FileSystem.DeleteFile((AppDomain.CurrentDomain.BaseDirectory & "vsha" & sha & ".CMD"))
@@ -441,7 +450,8 @@ Module DalneNexStartup
                         End If
                     End If
 
-                    startExitTimeProcess = New Process
+                    ' This run's own process: its start is the job's start when no snapshot is made.
+                    startExitTimeProcess = Process.GetCurrentProcess()
                     rsyncProcess = New Process
                     shadowRemoveText = ""
 
@@ -460,9 +470,10 @@ Module DalneNexStartup
                         shadowOutput = rsyncProcess.StandardOutput.ReadToEnd()
                         rsyncProcess.WaitForExit()
                         ' Gives "dd/MM/yyyy HH:mm:ss|duration", taken from rsync's exit time. The
-                        ' duration runs from the snapshot process start to rsync's exit and is a
-                        ' TimeSpan string, e.g. 01:30:15, plus fractional seconds when present.
-                        shadowRemoveText = ((rsyncProcess.ExitTime.Day.ToString("00") & "/" & rsyncProcess.ExitTime.Month.ToString("00") & "/" & rsyncProcess.ExitTime.Year.ToString() & " " & rsyncProcess.ExitTime.Hour.ToString("00") & ":" & rsyncProcess.ExitTime.Minute.ToString("00") & ":" & rsyncProcess.ExitTime.Second.ToString("00") & "|" & rsyncProcess.ExitTime.Subtract(shadowResponse.StartTime).ToString()))
+                        ' duration runs from the snapshot process start (this run's start with no
+                        ' VSS choice) to rsync's exit and is a TimeSpan string, e.g. 01:30:15, plus
+                        ' fractional seconds when present.
+                        shadowRemoveText = ((rsyncProcess.ExitTime.Day.ToString("00") & "/" & rsyncProcess.ExitTime.Month.ToString("00") & "/" & rsyncProcess.ExitTime.Year.ToString() & " " & rsyncProcess.ExitTime.Hour.ToString("00") & ":" & rsyncProcess.ExitTime.Minute.ToString("00") & ":" & rsyncProcess.ExitTime.Second.ToString("00") & "|" & rsyncProcess.ExitTime.Subtract(If((shadowDeviceChoice = "AlphaVSS") Or (shadowDeviceChoice = "MicrosoftVSS"), shadowResponse, startExitTimeProcess).StartTime).ToString()))
                         rsyncProcess.Close()
 
                     End If
@@ -552,8 +563,18 @@ Module DalneNexStartup
                     shadowResponse.Close()
                 End If
             Catch ex As Exception
-                ' Any failure in the job ends here. Only the mount folder and the last named
-                ' script file are removed.
+                ' Any failure in the job ends here: it is reported, the run exits with code 1, a
+                ' snapshot already made is deleted, and the mount folder and the last named script
+                ' file are removed.
+                Console.Error.WriteLine(ex.Message)
+                Environment.ExitCode = 1
+                If (shadowDeviceChoice = "AlphaVSS") And (shadowID <> "") Then
+                    Process.Start(New ProcessStartInfo("alphashadow", "delete /sid:" & shadowID) With {.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory, .UseShellExecute = False}).WaitForExit()
+                ElseIf (shadowDeviceChoice = "MicrosoftVSS") And (perAnumber = 0) And (shadowDrive <> "") Then
+                    shadowScriptText = "shadowcopyRemove" & sha
+                    System.IO.File.WriteAllText((AppDomain.CurrentDomain.BaseDirectory & shadowScriptText & ".txt"), "delete shadows exposed """ & shadowDrive & """")
+                    Process.Start(New ProcessStartInfo(volumeShadowName, "-s " & shadowScriptText & ".txt") With {.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory, .UseShellExecute = False}).WaitForExit()
+                End If
                 If (My.Computer.FileSystem.DirectoryExists(shadowDrive)) Then
                     My.Computer.FileSystem.DeleteDirectory(shadowDrive, FileIO.DeleteDirectoryOption.DeleteAllContents)
                 End If
