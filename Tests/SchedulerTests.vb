@@ -222,6 +222,29 @@ Public Class UpdateTests
         Assert.Empty(Directory.GetFiles(update))
         Assert.Equal("9.8.7.6", File.ReadAllText(Path.Combine(StandIn("STUB_DATA", "server", "data"), "DEMO", "computers", pc, "version.txt")))
     End Sub
+
+    ''' <summary>
+    ''' Started from another folder, as a service starts it; Windows finds regedit and client beside it (PATH
+    ''' here). A scheduler exe arrives while its service is not running (no service runs here).
+    ''' </summary>
+    <Fact>
+    Public Sub UpdateFromAnotherFolderSwapsSchedulerAndSetsRegistry()
+        Dim path0 As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", Dir & Path.PathSeparator & path0)
+        Environment.CurrentDirectory = Path.GetTempPath()
+        File.WriteAllText(Path.Combine(Dir, "update", "VMScheduler.exe"), "vm")
+        File.WriteAllText(Path.Combine(Dir, "update", "VersionUpdate.txt"), "9.8.7.5")
+        Try
+            DalneNexUpdate.DalneNexUpdate.Main({"update"})
+            Assert.Equal("vm", File.ReadAllText(Path.Combine(Dir, "VMScheduler.exe")))
+            ' Read from Mono's registry files: this process keeps the values it read before regedit ran.
+            Dim key As String = Path.Combine(If(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH"), "/etc/mono/registry"), "LocalMachine/software/microsoft/windows/currentversion/uninstall")
+            Assert.Contains("""DisplayVersion"" type=""string"">9.8.7.5<", File.ReadAllText(Path.Combine(key, "{e41972db-bae9-4490-bf2d-96c54fffbfd8}_is1", "values.xml")))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path0)
+            File.Delete(Path.Combine(Dir, "VMScheduler.exe"))
+        End Try
+    End Sub
 End Class
 
 ''' <summary>

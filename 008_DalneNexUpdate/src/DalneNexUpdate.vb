@@ -53,8 +53,13 @@ Module DalneNexUpdate
                                 End If
                                 ' The service is stopped before its exe is overwritten, because
                                 ' Windows refuses to replace an exe that a running process holds.
-                                ' The fixed 5 second wait gives it time to exit.
-                                controller.Stop()
+                                ' The fixed 5 second wait gives it time to exit. A service that is
+                                ' not running cannot be stopped; the copy then goes ahead, and an exe
+                                ' still held fails it with an IOException, which keeps the file.
+                                Try
+                                    controller.Stop()
+                                Catch ex As Exception
+                                End Try
                                 Thread.Sleep(5000)
                                 File.Copy(System.AppDomain.CurrentDomain.BaseDirectory() + "update\" + fi(i).Name, System.AppDomain.CurrentDomain.BaseDirectory() + fi(i).Name, True)
                             End If
@@ -119,27 +124,31 @@ Module DalneNexUpdate
                             productUpd = "DalneNex Virtual version " + versionupd
                         End If
 
-                        '------------------------update registry
-                        Dim strContents(5) As String
-                        strContents(0) = "Windows Registry Editor Version 5.00"
-                        strContents(1) = ""
-                        strContents(2) = "[HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\" + keyName + "]"
-                        strContents(3) = """DisplayName""=""" + RegEscape(productUpd) + """"
-                        strContents(4) = """DisplayVersion""=""" + RegEscape(versionupd) + """"
-                        IO.File.WriteAllLines(System.AppDomain.CurrentDomain.BaseDirectory() + "updateVersion.reg", strContents)
+                        ' With no uninstall key found there is no entry to update.
+                        If keyName <> "" Then
+                            '------------------------update registry
+                            Dim strContents(5) As String
+                            strContents(0) = "Windows Registry Editor Version 5.00"
+                            strContents(1) = ""
+                            strContents(2) = "[HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\" + keyName + "]"
+                            strContents(3) = """DisplayName""=""" + RegEscape(productUpd) + """"
+                            strContents(4) = """DisplayVersion""=""" + RegEscape(versionupd) + """"
+                            IO.File.WriteAllLines(System.AppDomain.CurrentDomain.BaseDirectory() + "updateVersion.reg", strContents)
 
-                        Dim p As New System.Diagnostics.Process()
-                        Dim psi As New System.Diagnostics.ProcessStartInfo()
-                        psi.FileName = "regedit"
-                        psi.Arguments = "/S updateVersion.reg"
-                        'hide window
-                        psi.WindowStyle = ProcessWindowStyle.Hidden
-                        p.StartInfo = psi
-                        p.Start()
+                            Dim p As New System.Diagnostics.Process()
+                            Dim psi As New System.Diagnostics.ProcessStartInfo()
+                            psi.FileName = "regedit"
+                            psi.Arguments = "/S updateVersion.reg"
+                            psi.WorkingDirectory = System.AppDomain.CurrentDomain.BaseDirectory()
+                            'hide window
+                            psi.WindowStyle = ProcessWindowStyle.Hidden
+                            p.StartInfo = psi
+                            p.Start()
 
-                        ' The wait keeps the .reg file from being deleted below before regedit has
-                        ' read it.
-                        p.WaitForExit()
+                            ' The wait keeps the .reg file from being deleted below before regedit has
+                            ' read it.
+                            p.WaitForExit()
+                        End If
 
                         Dim myProcess As New System.Diagnostics.Process
 
