@@ -86,6 +86,8 @@ Public Class ServerTests
         Assert.Contains("<Duration>00:01:00</Duration>", sent)
         Assert.Contains("<JobResult>Successful</JobResult>", sent)
         Assert.Contains("<LogResults>3{0}2{0}0{0}2{0}1,024 bytes{0}1,024 bytes</LogResults>", sent)
+        Client("LOG", "8|15/12/2026 03:00:00|15/12/2026 03:00:01|00:00:01|job8.log") ' the run wrote no log
+        Assert.Contains("<JobResult>Failed</JobResult>", Held("logs.xml"))
     End Sub
 
     <Fact>

@@ -408,9 +408,9 @@ Public Class Client
                 GoTo 10
             End If
         Catch ex As Exception
-            ' Returns Nothing when the log cannot be read. Every other path jumps to label 10 with
-            ' a verdict set.
-            lRes = Nothing
+            ' A log that cannot be read is a run that did not finish: "Failed". Every other path
+            ' jumps to label 10 with a verdict set.
+            lRes = "Failed"
         End Try
 
 10:

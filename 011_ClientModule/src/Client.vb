@@ -446,6 +446,7 @@ Public Class Client
             Dim AWCStream As Stream = AWCResp.GetResponseStream()
             Dim htmlEncoding As Encoding = Encoding.GetEncoding("utf-8")
             Dim sr As StreamReader = New StreamReader(AWCStream)
+            AWCResp.Close()
         Catch ex As Exception
         End Try
     End Sub
@@ -531,7 +532,8 @@ Public Class Client
                 Result = "Failed"
             End If
         Catch ex As Exception
-            Result = Nothing
+            ' A log that cannot be read is a run that did not finish.
+            Result = "Failed"
         End Try
 
         Return Result
@@ -831,6 +833,7 @@ Public Class Client
                 Dim AWCStream As Stream = AWCResp.GetResponseStream()
                 Dim htmlEncoding As Encoding = Encoding.GetEncoding("utf-8")
                 Dim sr As StreamReader = New StreamReader(AWCStream)
+                AWCResp.Close()
             Catch ex As Exception
                 Console.WriteLine(ex.ToString)
             End Try

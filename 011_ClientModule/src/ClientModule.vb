@@ -46,7 +46,7 @@ Module ClientModule
                         Dim newversion As String = cmdArgs(1)
                         awc.UpdateVersion(newversion)
                     Catch ex As Exception
-
+                        Console.WriteLine(ex.ToString)
                     End Try
                 Case "LICENSE"
                     awc.License()

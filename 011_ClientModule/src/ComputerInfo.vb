@@ -187,18 +187,19 @@ Public Class ComputerInfo
         Dim Builder As New StringBuilder()
         For iItem As Integer = 0 To wmiMachineInfo.GetLength(0) - 1
 
-            Dim searcher As New ManagementObjectSearcher(String.Format(strWmiSelect, wmiMachineInfo(iItem, 0), wmiMachineInfo(iItem, 1)))
+            Using searcher As New ManagementObjectSearcher(String.Format(strWmiSelect, wmiMachineInfo(iItem, 0), wmiMachineInfo(iItem, 1))), found As ManagementObjectCollection = searcher.Get
 
-            For Each queryObj As ManagementObject In searcher.Get
-                strWmiValue = TryCast(queryObj(wmiMachineInfo(iItem, 1)), [String])
-                If strWmiValue Is Nothing Then
+                For Each queryObj As ManagementObject In found
+                    strWmiValue = TryCast(queryObj(wmiMachineInfo(iItem, 1)), [String])
+                    If strWmiValue Is Nothing Then
+                        Exit For
+                    End If
+
+                    Builder.AppendLine(strWmiValue)
+
                     Exit For
-                End If
-
-                Builder.AppendLine(strWmiValue)
-
-                Exit For
-            Next
+                Next
+            End Using
         Next
 
         Dim md5 As New MD5CryptoServiceProvider()
