@@ -71,15 +71,15 @@ namespace Search
             {
                 string myQuery = "Select * from Win32_Product";
 
-                ManagementObjectSearcher searcher = new ManagementObjectSearcher(myQuery);
-                ManagementObjectCollection queryCollection = searcher.Get();
-
-                foreach (ManagementObject envVar in queryCollection)
+                using (ManagementObjectSearcher searcher = new ManagementObjectSearcher(myQuery))
+                using (ManagementObjectCollection queryCollection = searcher.Get())
                 {
-                    // Any product with a null Name or InstallLocation throws here and ends the
-                    // listing, returning what was collected so far.
-                    string result = envVar["Name"].ToString() + "|" + envVar["InstallLocation"].ToString();
-                    ProductsInstalled.Add(result);
+                    foreach (ManagementObject envVar in queryCollection)
+                    {
+                        // A null Name or InstallLocation, common for the latter, becomes "".
+                        string result = envVar["Name"] + "|" + envVar["InstallLocation"];
+                        ProductsInstalled.Add(result);
+                    }
                 }
             }
             catch (Exception ex)
@@ -190,11 +190,12 @@ namespace Search
                 string End = StringData.Substring(SyncSummary + 9, 19);
 
                 System.DateTime dtStart;
-                // A failed parse leaves DateTime.MinValue, so start, end and duration are then
-                // printed from that value instead of raising an error.
-                DateTime.TryParseExact(Start, new string[] { "yyyy/MM/dd HH:mm:ss" }, null, System.Globalization.DateTimeStyles.None, out dtStart);
+                // The stamps are read with the invariant culture, whose separators are "/" and
+                // ":" as in the log. A failed parse leaves DateTime.MinValue, so start, end and
+                // duration are then printed from that value instead of raising an error.
+                DateTime.TryParseExact(Start, new string[] { "yyyy/MM/dd HH:mm:ss" }, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, out dtStart);
                 System.DateTime dtFinish;
-                DateTime.TryParseExact(End, new string[] { "yyyy/MM/dd HH:mm:ss" }, null, System.Globalization.DateTimeStyles.None, out dtFinish);
+                DateTime.TryParseExact(End, new string[] { "yyyy/MM/dd HH:mm:ss" }, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, out dtFinish);
 
                 // One second is added so a job that starts and ends within the same second reports
                 // 00:00:01 rather than zero.
