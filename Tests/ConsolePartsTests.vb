@@ -23,6 +23,17 @@ Public Class AWConnectTests
     End Sub
 
     <Fact>
+    Public Sub LockedFileEndsWithFailureCode()
+        WriteConfig(7)
+        Using locked As New FileStream(Path.Combine(Dir, "admin.config"), FileMode.Open, FileAccess.Read, FileShare.Read)
+            Run("ACME", "NA")
+        End Using
+        Dim code As Integer = Environment.ExitCode
+        Environment.ExitCode = 0
+        Assert.Equal(1, code)
+    End Sub
+
+    <Fact>
     Public Sub ShortFileStaysUnchanged()
         WriteConfig(5)
         Dim before As String = File.ReadAllText(Path.Combine(Dir, "admin.config"))

@@ -3,12 +3,12 @@ Imports System.IO
 Module Module1
 
     Sub Main(ByVal cmdArgs() As String)
-        ' Both arguments are required and are read before the Try.
-        Dim company_id As String = cmdArgs(0)
-        Dim server As String = cmdArgs(1)
-        Dim awcConfigFile As String = AppDomain.CurrentDomain.BaseDirectory & "admin.config"
-        Dim list_of_lines() As String = File.ReadAllLines(awcConfigFile)
+        ' Both arguments are required; a missing one, or a missing config file, ends in the Catch.
         Try
+            Dim company_id As String = cmdArgs(0)
+            Dim server As String = cmdArgs(1)
+            Dim awcConfigFile As String = AppDomain.CurrentDomain.BaseDirectory & "admin.config"
+            Dim list_of_lines() As String = File.ReadAllLines(awcConfigFile)
             ' Server takes priority: any server other than "NA" selects local mode even when a
             ' company id is given.
             If company_id = "NA" And server = "NA" Then
@@ -38,6 +38,9 @@ Module Module1
                 sw2.Close()
             Next
         Catch ex As Exception
+            ' Any failure is reported and the run exits with code 1.
+            Console.Error.WriteLine(ex.Message)
+            Environment.ExitCode = 1
         End Try
     End Sub
 End Module
