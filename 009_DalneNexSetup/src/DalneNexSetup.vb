@@ -15,6 +15,7 @@ Module DalneNexSetup
             Dim remRegProc As New Process
             Dim remRegPsi As New ProcessStartInfo
             remRegPsi.FileName = "Uninstallservice.bat"
+            remRegPsi.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
             remRegPsi.Arguments = ""
             remRegPsi.WindowStyle = ProcessWindowStyle.Hidden
             remRegProc.StartInfo = remRegPsi
@@ -30,6 +31,7 @@ Module DalneNexSetup
             Dim regProcess As New Process
             Dim installPsi As New ProcessStartInfo
             installPsi.FileName = "Installservice.bat"
+            installPsi.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
             installPsi.Arguments = ""
             installPsi.WindowStyle = ProcessWindowStyle.Hidden
             regProcess.StartInfo = installPsi
@@ -43,6 +45,7 @@ Module DalneNexSetup
 
             regPsi.FileName = "regedit"
             regPsi.Arguments = "/S setupServiceCredential.reg"
+            regPsi.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
             regPsi.WindowStyle = ProcessWindowStyle.Hidden
             regP.StartInfo = regPsi
             regP.Start()
@@ -72,6 +75,7 @@ Module DalneNexSetup
             Dim serviceProcess As New Process
             Dim psiStart As New ProcessStartInfo
             psiStart.FileName = "Installservice2.bat"
+            psiStart.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
             psiStart.Arguments = ""
             psiStart.WindowStyle = ProcessWindowStyle.Hidden
             serviceProcess.StartInfo = psiStart
@@ -105,10 +109,12 @@ Module DalneNexSetup
             End If
 
             check = True
-            message = "There is a problem with the login credential." & vbCrLf & "Please run the Manager and update the credential."
+            message = "There is a problem with the login credential." & vbCrLf & "Please run the Manager and update the credential." & vbCrLf & ex.Message
+            ' A failed step is not judged by a scheduler process that may still run from before.
+            Return check
         End Try
-        ' The outcome is judged by whether a DalneNexScheduler process is running. This check runs
-        ' after the Catch, so it overrides the Catch message when the process is found.
+        ' When every step ran, the outcome is judged by whether a DalneNexScheduler process is
+        ' running.
         Dim processList() As Process = Process.GetProcessesByName("DalneNexScheduler")
 
         If processList.Length = 0 Then
@@ -142,6 +148,8 @@ Module DalneNexSetup
                 Else
                     If user(0) <> "." Then
                         userAlt = extractUser(user) & "@" & extractDomain(user)
+                    Else
+                        userAlt = user 'a local account given as .\name is tried again as given
                     End If
                 End If
 
