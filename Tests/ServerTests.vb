@@ -137,7 +137,7 @@ Public Class ServerTests
         agent.CheckForUpdate()
         Assert.Equal({job}, ReadLines("Jobs.txt"))
         agent.SendLogDetails("1", "s", "e", "d", "", "none.txt")
-        Assert.Equal("1|s|e|d||none.txt", ReadLines("LogSummary.txt")(0))
+        Assert.Equal("1|s|e|d|Failed|none.txt", ReadLines("LogSummary.txt")(0))
     End Sub
 
     <Fact>

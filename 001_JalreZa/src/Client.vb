@@ -249,7 +249,7 @@ Public Class Client
             ' The Result passed in is always replaced by the verdict read from the log file.
             ' Without server settings the run is still recorded locally.
             Result = GetLastRunResult(LogFilename)
-            UpdateLogfile(JobID.ToString, StartTime.ToString, EndTime.ToString, Duration.ToString, Result, LogFilename.ToString)
+            UpdateLogfile(JobID.ToString, StartTime.ToString, EndTime.ToString, Duration.ToString, Result.ToString, LogFilename.ToString)
 
             Return Nothing
         End If
@@ -264,7 +264,7 @@ Public Class Client
         DataToSend &= "<JobStart>" & StartTime.ToString & "</JobStart>" & vbCrLf
         DataToSend &= "<JobEnd>" & EndTime.ToString & "</JobEnd>" & vbCrLf
         DataToSend &= "<Duration>" & Duration.ToString & "</Duration>" & vbCrLf
-        DataToSend &= "<JobResult>" & Result & "</JobResult>" & vbCrLf
+        DataToSend &= "<JobResult>" & Result.ToString & "</JobResult>" & vbCrLf
         DataToSend &= "<LogFile>" & LogFilename.ToString & "</LogFile>" & vbCrLf
         DataToSend &= "</Logs>" & vbCrLf
 
@@ -272,7 +272,7 @@ Public Class Client
 
         ' The local summary is written before the POST, so a run is recorded even when sending
         ' fails.
-        UpdateLogfile(JobID.ToString, StartTime.ToString, EndTime.ToString, Duration.ToString, Result, LogFilename.ToString)
+        UpdateLogfile(JobID.ToString, StartTime.ToString, EndTime.ToString, Duration.ToString, Result.ToString, LogFilename.ToString)
 
         Try
             Dim buffer() As Byte = Encoding.UTF8.GetBytes(DataToSend)
