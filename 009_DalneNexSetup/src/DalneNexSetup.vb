@@ -26,7 +26,7 @@ Module DalneNexSetup
             IO.File.WriteAllLines(AppDomain.CurrentDomain.BaseDirectory & "setupServiceCredential.reg",
                                   New String() {
                                   "Windows Registry Editor Version 5.00",
-                                  "", "[HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\DalneNexScheduler]", """ObjectName""=""" & currentPath(checkSlash(user)) & """", """Type""=dword:00000010", ""
+                                  "", "[HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\DalneNexScheduler]", """ObjectName""=""" & doubleBackslashes(checkSlash(user)) & """", """Type""=dword:00000010", ""
                                   })
             Dim regProcess As New Process
             Dim installPsi As New ProcessStartInfo
@@ -207,7 +207,7 @@ Module DalneNexSetup
         Return parts(0)
     End Function
 
-    Public Function currentPath(ByVal line As String) As String
+    Public Function doubleBackslashes(ByVal line As String) As String
         Dim parts() As String = Split(line, "\")
         ' This doubles each backslash for .reg escaping. For example, .\bob becomes .\\bob.
         Return Join(parts, "\\")
