@@ -28,17 +28,17 @@ Module DalneNexSetup
                                   "Windows Registry Editor Version 5.00",
                                   "", "[HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\DalneNexScheduler]", """ObjectName""=""" & doubleBackslashes(checkSlash(user)) & """", """Type""=dword:00000010", ""
                                   })
-            Dim regProcess As New Process
+            Dim installProcess As New Process
             Dim installPsi As New ProcessStartInfo
             installPsi.FileName = "Installservice.bat"
             installPsi.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
             installPsi.Arguments = ""
             installPsi.WindowStyle = ProcessWindowStyle.Hidden
-            regProcess.StartInfo = installPsi
-            regProcess.Start()
+            installProcess.StartInfo = installPsi
+            installProcess.Start()
             ' The .reg values are imported only after the install batch has run, so they are
             ' written to the newly created service key.
-            regProcess.WaitForExit()
+            installProcess.WaitForExit()
 
             Dim regP As New Process
             Dim regPsi As New ProcessStartInfo
