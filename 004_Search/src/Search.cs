@@ -74,10 +74,10 @@ namespace Search
                 using (ManagementObjectSearcher searcher = new ManagementObjectSearcher(myQuery))
                 using (ManagementObjectCollection queryCollection = searcher.Get())
                 {
-                    foreach (ManagementObject envVar in queryCollection)
+                    foreach (ManagementObject product in queryCollection)
                     {
                         // A null Name or InstallLocation, common for the latter, becomes "".
-                        string result = envVar["Name"] + "|" + envVar["InstallLocation"];
+                        string result = product["Name"] + "|" + product["InstallLocation"];
                         ProductsInstalled.Add(result);
                     }
                 }
@@ -131,19 +131,19 @@ namespace Search
             List<string> logfile = new List<string>();
             try
             {
-                DirectoryInfo FileInFolder1 = new DirectoryInfo(Location);
-                FileInfo[] FileInFolder2 = FileInFolder1.GetFiles("Job #*", SearchOption.TopDirectoryOnly);
+                DirectoryInfo LogFolder = new DirectoryInfo(Location);
+                FileInfo[] LogFiles = LogFolder.GetFiles("Job #*", SearchOption.TopDirectoryOnly);
                 // CompareFileInfo sorts oldest first; inserting each at index 0 below reverses
                 // this into newest first.
-                Array.Sort(FileInFolder2, new CompareFileInfo());
-                if (FileInFolder2.Length < 1)
+                Array.Sort(LogFiles, new CompareFileInfo());
+                if (LogFiles.Length < 1)
                 {
                     logfile.Clear();
                     return logfile;
                 }
                 logfile.Clear();
-                foreach (FileInfo in_loopVariable in FileInFolder2)
-                    logfile.Insert(0, in_loopVariable.ToString());
+                foreach (FileInfo file in LogFiles)
+                    logfile.Insert(0, file.ToString());
             }
             catch (Exception ex)
             {
@@ -161,7 +161,7 @@ namespace Search
             // separator.
             string StringData = File.ReadAllText(Location + Filename);
             int SyncSuccess = Strings.InStr(StringData, "bytes  received", Constants.vbTextCompare);
-            int SyncFailure = Strings.InStr(StringData, "total size is", Constants.vbTextCompare);
+            int SyncTotalSize = Strings.InStr(StringData, "total size is", Constants.vbTextCompare);
             int SyncErrors = Strings.InStr(StringData, "[sender=3.0.9]", Constants.vbTextCompare);
             int SyncSummary = Strings.InStr(StringData, "bytes/sec", Constants.vbTextCompare);
 
@@ -171,7 +171,7 @@ namespace Search
             string LogStatus = "";
             // Both markers must appear for start and end to be read; otherwise the status is
             // "Failed" and the date fields stay empty.
-            if (SyncSuccess > 0 & SyncFailure > 0)
+            if (SyncSuccess > 0 & SyncTotalSize > 0)
             {
                 if (SyncErrors > 0)
                 {
