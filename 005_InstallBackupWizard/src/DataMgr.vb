@@ -12,8 +12,8 @@ Public Class DataMgr
         Dim j As Integer
         Dim JobIDColumn As String = "JobID"
         Dim JobNameColumn As String = "Name"
-        Dim JobDateColumn As String = "Time"
-        Dim JobTimeColumn As String = "Date"
+        Dim JobTimeColumn As String = "Time"
+        Dim JobDateColumn As String = "Date"
         Dim JobSourceColumn As String = "Source"
         Dim JobDestColumn As String = "Destination"
         Dim JobOccurenceColumn As String = "Occurence"
@@ -42,8 +42,8 @@ Public Class DataMgr
             'Add columns
             DTable.Columns.Add(New DataColumn(JobIDColumn))
             DTable.Columns.Add(New DataColumn(JobNameColumn))
-            DTable.Columns.Add(New DataColumn(JobDateColumn))
             DTable.Columns.Add(New DataColumn(JobTimeColumn))
+            DTable.Columns.Add(New DataColumn(JobDateColumn))
             DTable.Columns.Add(New DataColumn(JobSourceColumn))
             DTable.Columns.Add(New DataColumn(JobDestColumn))
             DTable.Columns.Add(New DataColumn(JobOccurenceColumn))
@@ -89,8 +89,8 @@ Public Class DataMgr
             'Add columns
             DTable.Columns.Add(New DataColumn(JobIDColumn))
             DTable.Columns.Add(New DataColumn(JobNameColumn))
-            DTable.Columns.Add(New DataColumn(JobDateColumn))
             DTable.Columns.Add(New DataColumn(JobTimeColumn))
+            DTable.Columns.Add(New DataColumn(JobDateColumn))
             DTable.Columns.Add(New DataColumn(JobSourceColumn))
             DTable.Columns.Add(New DataColumn(JobDestColumn))
             DTable.Columns.Add(New DataColumn(JobOccurenceColumn))
