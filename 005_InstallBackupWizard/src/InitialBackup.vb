@@ -130,9 +130,7 @@ Public Class InitialBackup
         Dim selprofile As RadioButton = GroupBox1.Controls.OfType(Of RadioButton).FirstOrDefault(Function(r) r.Checked = "True")
         Dim spath() As String = Split(selprofile.Text, "|")
 
-        Dim SelDestPointer As String
         Dim SelDestString() As String
-        Dim DBServer As String
         Dim dtype As String
         Dim bdrive As String
         Dim bfolder As String
@@ -196,7 +194,7 @@ Public Class InitialBackup
         End If
         Dim jname As String = "User Profile Backup"
         Dim ptime As String = (Date.Now.Hour).ToString("D2") & ":" & (Date.Now.Minute).ToString("D2") & ":00"
-        Dim pdate As String = CType((Today.Day).ToString("D2") & "/" & (Today.Month).ToString("D2") & "/" & (Today.Year).ToString("D4"), String)
+        Dim pdate As String = (Today.Day).ToString("D2") & "/" & (Today.Month).ToString("D2") & "/" & (Today.Year).ToString("D4")
         Dim pdata As String = Trim(spath(1))
         Dim pdest As String = bfolder
         Dim pfreq As String = "Hourly"
@@ -287,7 +285,6 @@ Public Class InitialBackup
             End If
 
             Dim responseStream As Stream = response.GetResponseStream()
-            Dim encode As Encoding = System.Text.Encoding.GetEncoding("utf-8")
             Dim streamReader As New StreamReader(responseStream)
             rdata = streamReader.ReadToEnd.ToString
             If rdata = "" Or rdata = String.Empty Then
@@ -345,7 +342,6 @@ Public Class InitialBackup
             End If
 
             Dim responseStream As Stream = response.GetResponseStream()
-            Dim encode As Encoding = System.Text.Encoding.GetEncoding("utf-8")
             Dim streamReader As New StreamReader(responseStream)
             vdisk = streamReader.ReadToEnd.ToString
         Catch ex As Exception
