@@ -13,12 +13,12 @@ Public Class ComputerInfo
     Public Sub New()
         m_strSystemDriveLetter = Mid(Environment.SystemDirectory, 1, 1)
 
-        Dim Search As New System.Management.ManagementObjectSearcher("SELECT * FROM Win32_OperatingSystem")
-        Dim Search1 As New System.Management.ManagementObjectSearcher("SELECT * FROM Win32_ComputerSystem")
+        Dim OSSearch As New System.Management.ManagementObjectSearcher("SELECT * FROM Win32_OperatingSystem")
+        Dim SystemSearch As New System.Management.ManagementObjectSearcher("SELECT * FROM Win32_ComputerSystem")
         Dim objItem As ManagementObject
         Dim fullOSName As String()
 
-        For Each objItem In Search.Get()
+        For Each objItem In OSSearch.Get()
             fullOSName = Split(objItem("name").ToString(), "|")
             m_strOSName = fullOSName(0)
             m_strOSVersion = objItem("version").ToString()
@@ -26,7 +26,7 @@ Public Class ComputerInfo
             m_strWindowsDir = objItem("windowsdirectory").ToString()
         Next
 
-        For Each objItem In Search1.Get()
+        For Each objItem In SystemSearch.Get()
             m_strManufacturer = objItem("manufacturer").ToString()
             m_strModel = objItem("model").ToString
             m_strSystemType = objItem("systemtype").ToString
@@ -167,13 +167,13 @@ Public Class ComputerInfo
         data(8, 1) = "SerialNumber"
 
         Dim result As StringBuilder = New StringBuilder
-        Dim managementClass As String = "SELECT {1} FROM {0}"
+        Dim queryFormat As String = "SELECT {1} FROM {0}"
         Dim traceData As String = String.Empty
 
         For dataItem As Integer = 0 To data.GetLength(0) - 1
 
             Dim moSearch As ManagementObjectSearcher = New ManagementObjectSearcher( _
-                    String.Format(managementClass, data(dataItem, 0), data(dataItem, 1)))
+                    String.Format(queryFormat, data(dataItem, 0), data(dataItem, 1)))
 
             For Each mgmtObject As ManagementObject In moSearch.Get()
 
