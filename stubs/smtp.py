@@ -1,6 +1,6 @@
 #!/usr/bin/env python3
 """Stand-in for the SMTP servers the code mails through (Email.vb in 003, used by the scheduler too;
-port 25 from Properties.3.vb; any host, mail.contoso.example included, that /etc/hosts points here).
+port 25 from Properties.Apply.vb; any host, mail.contoso.example included, that /etc/hosts points here).
 Accepts every message, with or without AUTH (PLAIN or LOGIN, any credentials), and keeps each one as
 a file: STUB_MAIL, default stubs/smtp/mail/, one <time>-<n>.eml a message, headed by the envelope
 (X-Envelope-From / X-Envelope-To / X-Helo) and then the message as sent.
