@@ -3,7 +3,7 @@ Public NotInheritable Class About
 
 #Region "Load event"
 
-    Private Sub AboutBox1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub About_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Set the title of the form.
         Dim applicationTitle As String
         ' An empty assembly title falls back to the assembly name, so the caption never reads just

@@ -29,7 +29,7 @@ Public Class NewJobWizard
     End Sub
 
     'INIT FORM
-    Private Sub Properties_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub NewJobWizard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         InitializePanels()
         ' Clear must run before the prefill below, or it would blank the name and source that the
         ' caller set.
