@@ -565,10 +565,10 @@ Public Class NewJobWizard
             End Try
         End While
 
-        Dim _JobID, _Name, _STime, _SDate, _Source, _Des, _Occur, _Status, _LastTime, _DesType As String
-        Dim _RsyncUN, _RsyncPW, _State, _StartTime, _LastFile, _Disable, _Error As String
-        Dim _EnFS As String
-        Dim _Type As String
+        Dim _JobID, _Name, _STime, _SDate, _Source, _Des, _Occur, _CurStat, _LastRunStat, _DesType As String
+        Dim _RsyncUN, _RsyncPW, _Duration, _Completion, _RsyncCom, _JobStatus, _VHDOpt As String
+        Dim _StatMonitor As String
+        Dim _VSS As String
         Dim newrecord As String
         Dim tF As StreamWriter
         Dim tF2 As StreamWriter
@@ -637,18 +637,18 @@ Public Class NewJobWizard
         _Source = Txt_Step5_Src.Text
         _Des = Txt_Step5_Des.Text
         _Occur = Txt_Step5_Occur.Text
-        _Status = "Idle"
-        _LastTime = "NA"
+        _CurStat = "Idle"
+        _LastRunStat = "NA"
         _DesType = Txt_Step5_DesType.Text
         _RsyncUN = RsyncUN
         _RsyncPW = RsyncPW
-        _State = ""
-        _Disable = "Enabled"
-        _StartTime = ""
-        _EnFS = "False"
-        _Type = "MicrosoftVSS"
-        _LastFile = ""
-        _Error = ""
+        _Duration = ""
+        _JobStatus = "Enabled"
+        _Completion = ""
+        _StatMonitor = "False"
+        _VSS = "MicrosoftVSS"
+        _RsyncCom = ""
+        _VHDOpt = ""
 
         Try
             'CREATE FOLDER IF NOT EXISTS - RDRIVE
@@ -664,7 +664,7 @@ Public Class NewJobWizard
         End Try
 
         'save to db
-        newrecord = JobID & "|" & _Name & "|" & _STime & "|" & _SDate & "|" & _Source & "|" & _Des & "|" & _Occur & "|" & _Status & "|" & _LastTime & "|" & _DesType & "|" & _RsyncUN & "|" & _RsyncPW & "|" & _State & "|" & _Disable & "|" & _StartTime & "|" & _EnFS & "|" & _Type & "|" & _LastFile & "|" & _Error
+        newrecord = JobID & "|" & _Name & "|" & _STime & "|" & _SDate & "|" & _Source & "|" & _Des & "|" & _Occur & "|" & _CurStat & "|" & _LastRunStat & "|" & _DesType & "|" & _RsyncUN & "|" & _RsyncPW & "|" & _Duration & "|" & _JobStatus & "|" & _Completion & "|" & _StatMonitor & "|" & _VSS & "|" & _RsyncCom & "|" & _VHDOpt
 
         ' An existing list is appended to. Otherwise a new file is written.
         If IO.File.Exists(DalneNex.txtDB) Then

@@ -644,7 +644,7 @@ Partial Public Class Properties
 
         Dim NJobDuration As String = DalneNex.JobDuration
         Dim NJobStatus As String = DalneNex.JobStatus
-        Dim NJobExitCode As String = ""
+        Dim NJobCompletion As String = ""
         Dim NJobStatMonitor As String = DalneNex.JobStatMonitor
         Dim NJobVSS As String = GetVSS()
         Dim NJobRsyncCom As String = GetRsyncCommands()
@@ -671,7 +671,7 @@ Partial Public Class Properties
         DalneNex.DTable.Rows(Rpid).Item(11) = NRsyncPW
         DalneNex.DTable.Rows(Rpid).Item(12) = NJobDuration
         DalneNex.DTable.Rows(Rpid).Item(13) = NJobStatus
-        DalneNex.DTable.Rows(Rpid).Item(14) = NJobExitCode
+        DalneNex.DTable.Rows(Rpid).Item(14) = NJobCompletion
         DalneNex.DTable.Rows(Rpid).Item(15) = NJobStatMonitor
         DalneNex.DTable.Rows(Rpid).Item(16) = NJobVSS
         DalneNex.DTable.Rows(Rpid).Item(17) = NJobRsyncCom
