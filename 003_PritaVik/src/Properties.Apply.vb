@@ -198,21 +198,21 @@ Partial Public Class Properties
         Dim Ds_Time As String
         Dim mmm As String = CB_Sch_mm.SelectedItem.ToString
         Dim hhh As String = CB_Sch_hh.SelectedItem.ToString
-        Dim A As Integer
-        Dim JID As String
-        Dim KK As Integer
-        Dim PP As Integer
+        Dim RowCount As Integer
+        Dim JobMM As String
+        Dim Pass As Integer
+        Dim Row As Integer
         Dim EX As Exception
         Try
-            A = DalneNex.DTable.Rows.Count
-            If A > 0 Then
-                For KK = 1 To 12 ' Scan thru entire Dtable
-                    For PP = 0 To A - 1
-                        JID = Mid(DalneNex.DTable.Rows(PP).Item(2).ToString, 4, 2)
-                        If JobID = DalneNex.DTable.Rows(PP).Item(0).ToString Then Continue For
-                        If DalneNex.DTable.Rows(PP).Item(13).ToString = "Disabled" Then Continue For
-                        If Math.Abs(CInt(mmm) - CInt(JID)) < 5 Then
-                            mmm = (CInt(JID) + 5).ToString("D2")
+            RowCount = DalneNex.DTable.Rows.Count
+            If RowCount > 0 Then
+                For Pass = 1 To 12 ' Scan thru entire Dtable
+                    For Row = 0 To RowCount - 1
+                        JobMM = Mid(DalneNex.DTable.Rows(Row).Item(2).ToString, 4, 2)
+                        If JobID = DalneNex.DTable.Rows(Row).Item(0).ToString Then Continue For
+                        If DalneNex.DTable.Rows(Row).Item(13).ToString = "Disabled" Then Continue For
+                        If Math.Abs(CInt(mmm) - CInt(JobMM)) < 5 Then
+                            mmm = (CInt(JobMM) + 5).ToString("D2")
                             If CInt(mmm) > 59 Then
                                 mmm = (CInt(mmm) - 60).ToString("D2")
                                 hhh = ((CInt(hhh) + 1) Mod 24).ToString("D2")
