@@ -235,7 +235,7 @@ Partial Public Class DalneNex
     '//View Props
     '//////////////
     Private Sub BTN_JobView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTN_JobView.Click
-        Properties.Def = "Summary"
+        Properties.Mode = "Summary"
         Properties.Properties_TabControl.TabPages.Clear()
         Properties.Location = New Point(Me.Location.X + 310, Me.Location.Y + 147)
         Properties.ShowDialog()
@@ -284,7 +284,7 @@ Partial Public Class DalneNex
             MsgBox("Job is currently running.", MsgBoxStyle.Critical, "Error")
             Exit Sub
         End If
-        Properties.Def = "Properties"
+        Properties.Mode = "Properties"
         Properties.Properties_TabControl.TabPages.Clear()
         Properties.Location = New Point(Me.Location.X + 310, Me.Location.Y + 147)
         Properties.ShowDialog()

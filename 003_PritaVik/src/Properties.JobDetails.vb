@@ -36,11 +36,11 @@ Partial Public Class Properties
 #Region "Load Functions"
    Private Sub Properties_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-      ' Def picks the mode. Any value other than "Summary" or "Properties" adds no tab pages.
-      If Def = "Summary" Then
+      ' Mode picks the tab pages. Any value other than "Summary" or "Properties" adds no tab pages.
+      If Mode = "Summary" Then
          Properties_TabControl.TabPages.Add(TP_Summary)
          FillSummary()
-      ElseIf Def = "Properties" Then
+      ElseIf Mode = "Properties" Then
          Properties_TabControl.TabPages.Add(TP_JobName)
          Properties_TabControl.TabPages.Add(TP_Source)
          Properties_TabControl.TabPages.Add(TP_Des)

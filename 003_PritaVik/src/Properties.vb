@@ -48,7 +48,7 @@ Partial Public Class Properties
     ''' This is the only Public field here, so code outside the form can read or set it at any time,
     ''' including before the dialog is shown.
     ''' </summary>
-    Public Def As String 'Default String
+    Public Mode As String 'Summary or Properties
     Dim JobID As String 'Job ID of the job that needs update properties
     Dim SrcPanel As String 'Source panel type
     Dim DesPanel As String 'Destination panel type
