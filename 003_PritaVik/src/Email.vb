@@ -50,7 +50,7 @@ Public Class Email
         Dim buffer(100) As String
         Dim i As Integer = 0
         Dim config As String
-        Dim jobIndicator As Integer = -1
+        Dim jobIndicatorLine As Integer = -1
 
         Dim sr As New StreamReader(AppDomain.CurrentDomain.BaseDirectory & "email.config")
         Dim sw As StreamWriter
@@ -60,7 +60,7 @@ Public Class Email
             ' Val reads only the leading number, so a first field that is not numeric compares as
             ' 0.
             If Val(line(0)) = jobNo Then
-                jobIndicator = i
+                jobIndicatorLine = i
                 buffer(i) = ""
             End If
             i = i + 1
@@ -70,7 +70,7 @@ Public Class Email
         config = jobNo & delimiter & sender & delimiter & recipient & delimiter & smtpServer & delimiter & smtpPort & delimiter & serverUserName & delimiter & serverPassword
         ' A new job is appended; an existing job's line is rewritten in place, keeping the order
         ' of the other lines.
-        If jobIndicator = -1 Then
+        If jobIndicatorLine = -1 Then
             sw = New StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "email.config", True)
             sw.WriteLine(Crypto.Encrypt(config, Environment.MachineName))
         Else
@@ -80,9 +80,9 @@ Public Class Email
             sw.Close()
             sw = New StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "email.config", True)
             For j As Integer = 0 To i - 1
-                If j <> jobIndicator Then
+                If j <> jobIndicatorLine Then
                     sw.WriteLine(Crypto.Encrypt(buffer(j), Environment.MachineName))
-                ElseIf j = jobIndicator Then
+                ElseIf j = jobIndicatorLine Then
                     sw.WriteLine(Crypto.Encrypt(config, Environment.MachineName))
                 End If
             Next
@@ -215,8 +215,8 @@ Public Class Email
     Private Function detectError(ByVal file As String) As String
         Dim exitCodeStr As String
         Dim start, fin As Integer
-        Dim error1 As String
-        Dim error1IntTester As Boolean
+        Dim codeText As String
+        Dim twoDigitCode As Boolean
         Dim exitCodeInt As Integer
 
         Dim sr As New StreamReader(AppDomain.CurrentDomain.BaseDirectory & "Logs\" & file)
@@ -234,18 +234,18 @@ Public Class Email
         start = InStr(line, "(code ")
         fin = InStr(start, line, ")")
 
-        error1 = Mid(line, start + 1, fin - start - 1)
+        codeText = Mid(line, start + 1, fin - start - 1)
 
-        error1IntTester = False
+        twoDigitCode = False
 
-        If error1.Length = 7 Then
-            error1IntTester = True
+        If codeText.Length = 7 Then
+            twoDigitCode = True
         End If
 
-        If error1IntTester = True Then
-            exitCodeInt = CInt(Mid(error1, 6, 2))
+        If twoDigitCode = True Then
+            exitCodeInt = CInt(Mid(codeText, 6, 2))
         Else
-            exitCodeInt = CInt(Mid(error1, 6, 1))
+            exitCodeInt = CInt(Mid(codeText, 6, 1))
         End If
 
         ' Indexed by exit code, 0 to 36. Codes with no entry hold vbNullString, which joins as an
@@ -287,20 +287,20 @@ Public Class Email
                 Next
 
                 Dim logFile, absPath As String
-                Dim start, fin, notEmpty As Integer
+                Dim start, fin, rsyncError As Integer
                 absPath = lBox.Items.Item(0).ToString
 
                 logFile = File.ReadAllText(absPath)
 
                 start = InStr(logFile, "bytes  received", CompareMethod.Text)
                 fin = InStr(logFile, "total size is", CompareMethod.Text)
-                notEmpty = InStr(logFile, "[sender=3.1.0]", CompareMethod.Text)
+                rsyncError = InStr(logFile, "[sender=3.1.0]", CompareMethod.Text)
 
                 ' Both summary markers present means the run reached its end; otherwise it is
                 ' reported as failed. Among finished runs, the "[sender=3.1.0]" marker picks the
                 ' "completed with errors" subject.
                 If start > 0 And fin > 0 Then
-                    If notEmpty > 0 Then
+                    If rsyncError > 0 Then
                         subject = "Job #" & jobNo.ToString & " DalneNex backup completed with errors on " & Environment.MachineName
 
                         Dim logLines() As String = File.ReadAllLines(absPath)
