@@ -162,14 +162,13 @@ Public Class Email
                     message.[To].Add(recipients(i))
                 Next
             End If
-            Dim removal As String = ""
             ' Plain text, so log lines and their line breaks arrive as written.
             message.IsBodyHtml = False
             message.Priority = MailPriority.[Normal]
             Dim smtp As SmtpClient = New SmtpClient(smtpServer, smtpPort)
             ' Credentials are set only when both user name and password are non-empty; the
             ' five-argument constructor leaves them empty.
-            If (serverUserName <> removal And serverPassword <> removal) Then smtp.Credentials = New System.Net.NetworkCredential(serverUserName, serverPassword)
+            If (serverUserName <> "" And serverPassword <> "") Then smtp.Credentials = New System.Net.NetworkCredential(serverUserName, serverPassword)
             smtp.Send(message)
             Return True
         Catch ex As Exception
@@ -213,7 +212,6 @@ Public Class Email
     ''' gives 5.
     ''' </summary>
     Private Function detectError(ByVal file As String) As String
-        Dim exitCodeStr As String
         Dim start, fin As Integer
         Dim codeText As String
         Dim twoDigitCode As Boolean

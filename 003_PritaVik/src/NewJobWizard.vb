@@ -565,7 +565,7 @@ Public Class NewJobWizard
             End Try
         End While
 
-        Dim _JobID, _Name, _STime, _SDate, _Source, _Des, _Occur, _CurStat, _LastRunStat, _DesType As String
+        Dim _Name, _STime, _SDate, _Source, _Des, _Occur, _CurStat, _LastRunStat, _DesType As String
         Dim _RsyncUN, _RsyncPW, _Duration, _Completion, _RsyncCom, _JobStatus, _VHDOpt As String
         Dim _StatMonitor As String
         Dim _VSS As String

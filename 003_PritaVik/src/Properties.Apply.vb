@@ -195,7 +195,6 @@ Partial Public Class Properties
     ' Get the job time
     Public Function GetSTime() As String
 
-        Dim Ds_Time As String
         Dim mmm As String = CB_Sch_mm.SelectedItem.ToString
         Dim hhh As String = CB_Sch_hh.SelectedItem.ToString
         Dim RowCount As Integer
@@ -224,8 +223,7 @@ Partial Public Class Properties
         Catch EX
         End Try
         ' Set Job Time
-        Ds_Time = hhh + ":" + mmm + ":00"
-        GetSTime = Ds_Time
+        GetSTime = hhh + ":" + mmm + ":00"
 
     End Function
 

@@ -20,7 +20,6 @@ Public Class TripleDES
     ' Gets or sets the Key
     Public Property Password() As String
         Get
-            Dim oUE As New UTF8Encoding()
             Return sPassword
         End Get
         Set(ByVal value As String)

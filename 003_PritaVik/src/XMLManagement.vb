@@ -67,7 +67,6 @@ Public Class XMLManagement
                 Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", webResponse.StatusCode))
             End If
             Dim responseStream As Stream = webResponse.GetResponseStream()
-            Dim responseEncoding As Encoding = Encoding.GetEncoding("utf-8")
 
             Using srResponseReader As New StreamReader(responseStream)
 
@@ -116,7 +115,6 @@ Public Class XMLManagement
                 Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", webResponse.StatusCode))
             End If
             Dim responseStream As Stream = webResponse.GetResponseStream()
-            Dim responseEncoding As Encoding = Encoding.GetEncoding("utf-8")
 
             Using srResponseReader As New StreamReader(responseStream)
 
