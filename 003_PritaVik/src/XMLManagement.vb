@@ -81,7 +81,7 @@ Public Class XMLManagement
 
     End Function
 
-    Public Function SendLogDetails(ByVal CompanyID As String, ByVal ComputerID As String, ByVal StartTime As String, ByVal EndTime As String, ByVal HardwareType As String, Result As String, LogFile As String) As String
+    Public Function SendLogDetails(ByVal CompanyID As String, ByVal ComputerID As String, ByVal StartTime As String, ByVal EndTime As String, ByVal Duration As String, Result As String, LogFile As String) As String
         Dim returnValue As String
         Dim ComputerDetails As String = "<?xml version='1.0' encoding='utf-8'?>" & vbCrLf
         ComputerDetails = ComputerDetails & "<LogInfo>" & vbCrLf
@@ -90,7 +90,7 @@ Public Class XMLManagement
         ComputerDetails = ComputerDetails & "<ComputerID>" & System.Security.SecurityElement.Escape(ComputerID) & "</ComputerID>" & vbCrLf
         ComputerDetails = ComputerDetails & "<Start>" & System.Security.SecurityElement.Escape(StartTime) & "</Start>" & vbCrLf
         ComputerDetails = ComputerDetails & "<End>" & System.Security.SecurityElement.Escape(EndTime) & "</End>" & vbCrLf
-        ComputerDetails = ComputerDetails & "<Duration>" & System.Security.SecurityElement.Escape(HardwareType) & "</Duration>" & vbCrLf
+        ComputerDetails = ComputerDetails & "<Duration>" & System.Security.SecurityElement.Escape(Duration) & "</Duration>" & vbCrLf
         ComputerDetails = ComputerDetails & "<Result>" & System.Security.SecurityElement.Escape(Result) & "</Result>" & vbCrLf
         ComputerDetails = ComputerDetails & "<LogFile>" & System.Security.SecurityElement.Escape(LogFile) & "</LogFile>" & vbCrLf
         ComputerDetails = ComputerDetails & "</LogDetails>" & vbCrLf
