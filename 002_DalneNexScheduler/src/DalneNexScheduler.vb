@@ -1455,8 +1455,8 @@ nextstep:
                     Dim sourceTime, sourceDate As String
 
 
-                    sourceDate = array1(2)
-                    sourceTime = array1(3)
+                    sourceTime = array1(2)
+                    sourceDate = array1(3)
 
 
                     Dim sTime As String
@@ -1465,8 +1465,8 @@ nextstep:
                     Dim jDate(2) As String
                     Dim jTime(3) As String
 
-                    jDate = arrayDate(sourceTime)
-                    jTime = arrayTime(sourceDate)
+                    jDate = arrayDate(sourceDate)
+                    jTime = arrayTime(sourceTime)
 
                     Dim copy As Boolean
                     copy = copyOrNot(jDate, jTime)
