@@ -712,7 +712,7 @@ Public Class DalneNexScheduler
 
         Dim option3 As String = job(18)
         Dim sourceSync As String
-        Dim sourceDuration As String
+        Dim destination As String
 
         Dim origPath As String
         Dim newPath As String
@@ -721,19 +721,19 @@ Public Class DalneNexScheduler
         Dim freeLetter As String
 
         sourceSync = convertSlash(Environment.ExpandEnvironmentVariables(job(4)))
-        sourceDuration = convertSlash(job(5))
+        destination = convertSlash(job(5))
         Dim copyProcess As Process = New Process()
 
         option1 = "" 'Default for source rsync folder
         origPath = sourceSync
-        newPath = "/cygdrive/" & sourceDuration.Substring(0, 1) & "/" & sourceDuration.Substring(3)
+        newPath = "/cygdrive/" & destination.Substring(0, 1) & "/" & destination.Substring(3)
         txtFile1 = "" 'Default password file name for duration rsync folder
         freeLetter = "NA"
 
         findFreeLetter(2, job(0))
 
         Dim writeFstab As New IO.StreamWriter((AppDomain.CurrentDomain.BaseDirectory & "etc\fstab"), True)
-        writeFstab.WriteLine(convertSpaces(sourceDuration) & " /filepath" & job(0) & " cygdrive ntfs noacl,posix=0 0 0")
+        writeFstab.WriteLine(convertSpaces(destination) & " /filepath" & job(0) & " cygdrive ntfs noacl,posix=0 0 0")
         writeFstab.Close()
 
         Select Case job(9)
@@ -766,7 +766,7 @@ Public Class DalneNexScheduler
 
                 rsyncdwriter.Close()
             Case "Rsync Server"
-                newPath = """rsync://" & job(10) & "@" & sourceDuration & """"
+                newPath = """rsync://" & job(10) & "@" & destination & """"
 
                 txtFile1 = "DalneNex"
                 'Create Credential File
@@ -780,7 +780,7 @@ Public Class DalneNexScheduler
                 'Network share with no credentials or that does not needs password input
                 ' No mapping is required so the network path is assigned to rsync destination
                 If job(10) = "" Then
-                    newPath = """" & sourceDuration & """"
+                    newPath = """" & destination & """"
                 Else
                     'Network share with credentials require mapping before it can be accessed
                     freeLetter = findFreeLetter(1, job(0))
