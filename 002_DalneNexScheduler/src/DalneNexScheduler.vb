@@ -405,38 +405,38 @@ Public Class DalneNexScheduler
     Private Function copyOrNot(ByVal jobDateArray As String(), ByVal jobTimeArray As String()) As Boolean
         'Comparing the start date and time of a job with the current time
         'The function returns with true if the job is to be started
-        If CDbl(Val(jobDateArray(2))) <> Year(Now) Then
-            If CDbl(Val(jobDateArray(2))) < Year(Now) Then
+        If Val(jobDateArray(2)) <> Year(Now) Then
+            If Val(jobDateArray(2)) < Year(Now) Then
                 copyOrNot = True
             Else
                 copyOrNot = False
             End If
-        ElseIf CDbl(Val(jobDateArray(1))) <> Month(Now) Then
-            If CDbl(Val(jobDateArray(1))) < Month(Now) Then
+        ElseIf Val(jobDateArray(1)) <> Month(Now) Then
+            If Val(jobDateArray(1)) < Month(Now) Then
                 copyOrNot = True
             Else
                 copyOrNot = False
             End If
-        ElseIf CDbl(Val(jobDateArray(0))) <> Day(Now) Then
-            If CDbl(Val(jobDateArray(0))) < Day(Now) Then
+        ElseIf Val(jobDateArray(0)) <> Day(Now) Then
+            If Val(jobDateArray(0)) < Day(Now) Then
                 copyOrNot = True
             Else
                 copyOrNot = False
             End If
-        ElseIf CDbl(Val(jobTimeArray(0))) <> Hour(Now) Then
+        ElseIf Val(jobTimeArray(0)) <> Hour(Now) Then
 
-            If CDbl(Val(jobTimeArray(0))) < Hour(Now) Then
+            If Val(jobTimeArray(0)) < Hour(Now) Then
                 copyOrNot = True
             Else
                 copyOrNot = False
             End If
-        ElseIf CDbl(Val(jobTimeArray(1))) <> Minute(Now) Then
-            If CDbl(Val(jobTimeArray(1))) < Minute(Now) Then
+        ElseIf Val(jobTimeArray(1)) <> Minute(Now) Then
+            If Val(jobTimeArray(1)) < Minute(Now) Then
                 copyOrNot = True
             Else
                 copyOrNot = False
             End If
-        ElseIf CDbl(Val(jobTimeArray(2))) <= Second(Now) Then
+        ElseIf Val(jobTimeArray(2)) <= Second(Now) Then
             copyOrNot = True
         Else
             copyOrNot = False
