@@ -190,7 +190,7 @@ Module DalneNexStartup
     '*************************************************************************************************
     Sub Main(ByVal cmdArgs As String())
         Dim startExitTimeProcess As Process
-        Dim clientSpace As String
+        Dim clientSource As String
         Dim cmdArray() As String
         Dim args As String
 
@@ -208,13 +208,13 @@ Module DalneNexStartup
             Dim dstp As String = cmdArgs(2)
 
             Dim shadowResponse As Process
-            Dim shadowTime As Process
+            Dim rsyncDaemon As Process
             Dim rsyncProcess As Process
 
             Dim shadowTextFile As System.IO.StreamReader
-            Dim shadowText As String
+            Dim logFileName As String
             Dim shadowScriptText As String
-            Dim shadowRemoveText As String
+            Dim endAndDuration As String
             Dim shadowID As String
             Dim shadowLine As String
             Dim shadowOutput As Object
@@ -223,7 +223,7 @@ Module DalneNexStartup
 
             Dim OSver As OperatingSystem
             Dim OSString As String
-            Dim perAnumber As Integer
+            Dim osKind As Integer
 
             Dim response As String
             Dim rsync As String
@@ -250,9 +250,9 @@ Module DalneNexStartup
                 readRsync = New StreamReader(AppDomain.CurrentDomain.BaseDirectory & "sync" & sha)
 
                 rsyncOptions = readRsync.ReadLine()
-                clientSpace = readRsync.ReadLine()
+                clientSource = readRsync.ReadLine()
                 rsyncDestination = readRsync.ReadLine()
-                shadowText = readRsync.ReadLine()
+                logFileName = readRsync.ReadLine()
                 shadowDeviceChoice = readRsync.ReadLine()
                 readRsync.Close()
 
@@ -291,26 +291,26 @@ Module DalneNexStartup
                     End If
                 End If
 
-                ' "NA" in both client space and destination means server mode. The rsync daemon
+                ' "NA" in both client source and destination means server mode. The rsync daemon
                 ' starts and Main returns without a backup.
-                If (clientSpace = "NA" And rsyncDestination = "NA") Then
+                If (clientSource = "NA" And rsyncDestination = "NA") Then
                     System.IO.File.WriteAllText((AppDomain.CurrentDomain.BaseDirectory & "RsyncServerService.CMD"), "bin\Rsync --daemon")
                     ' Any rsyncd.pid left in var\run is removed before the daemon starts.
                     If (My.Computer.FileSystem.FileExists(AppDomain.CurrentDomain.BaseDirectory & "var\run\rsyncd.pid")) Then
                         My.Computer.FileSystem.DeleteFile((AppDomain.CurrentDomain.BaseDirectory & "var\run\rsyncd.pid"))
                     End If
-                    shadowTime = New Process
-                    shadowTime.StartInfo.FileName = "RsyncServerService.CMD"
-                    shadowTime.StartInfo.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
-                    shadowTime.StartInfo.Arguments = ""
-                    shadowTime.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
-                    shadowTime.StartInfo.UseShellExecute = False
-                    shadowTime.StartInfo.RedirectStandardOutput = True
-                    shadowTime.Start()
+                    rsyncDaemon = New Process
+                    rsyncDaemon.StartInfo.FileName = "RsyncServerService.CMD"
+                    rsyncDaemon.StartInfo.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
+                    rsyncDaemon.StartInfo.Arguments = ""
+                    rsyncDaemon.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
+                    rsyncDaemon.StartInfo.UseShellExecute = False
+                    rsyncDaemon.StartInfo.RedirectStandardOutput = True
+                    rsyncDaemon.Start()
                     ' Output is read to the end before WaitForExit. Waiting first can hang once
                     ' the child fills the redirected pipe.
-                    response = shadowTime.StandardOutput.ReadToEnd()
-                    shadowTime.WaitForExit()
+                    response = rsyncDaemon.StandardOutput.ReadToEnd()
+                    rsyncDaemon.WaitForExit()
                     If (My.Computer.FileSystem.FileExists(AppDomain.CurrentDomain.BaseDirectory & "RsyncServerService.CMD")) Then
                         My.Computer.FileSystem.DeleteFile((AppDomain.CurrentDomain.BaseDirectory & "RsyncServerService.CMD"))
                     End If
@@ -327,24 +327,24 @@ Module DalneNexStartup
                     shadowResult = ("/cygdrive/" & shadowDrive.Substring(0, 1) & convertSlash(shadowDrive.Substring(Path.GetPathRoot(shadowDrive).Length - 1)))
                     ' With neither VSS choice nothing is mounted there, so rsync reads the source
                     ' drive itself: "C:\data" becomes "/cygdrive/C/data".
-                    If (shadowDeviceChoice <> "MicrosoftVSS") And (shadowDeviceChoice <> "AlphaVSS") Then shadowResult = "/cygdrive/" & clientSpace.Substring(0, 1)
+                    If (shadowDeviceChoice <> "MicrosoftVSS") And (shadowDeviceChoice <> "AlphaVSS") Then shadowResult = "/cygdrive/" & clientSource.Substring(0, 1)
 
                     shadowResponse = New Process
                     OSver = Environment.OSVersion
-                    perAnumber = checkOSver((OSver.Version.ToString).Substring(0, 3))
+                    osKind = checkOSver((OSver.Version.ToString).Substring(0, 3))
 
                     rsync = "bin\rsync "
 
                     shadowID = ""
                     ' checkOSver gives 2 for 2003 or Vista. A single batch run creates a
                     ' persistent snapshot of the source drive, exposes it at shadowDrive, runs
-                    ' rsync from there and deletes the snapshot set. With clientSpace "C:\data",
+                    ' rsync from there and deletes the snapshot set. With clientSource "C:\data",
                     ' the snapshot is of "C:" and rsync reads shadowResult & "/data".
-                    If ((shadowDeviceChoice = "MicrosoftVSS") And (perAnumber = 2)) Then
+                    If ((shadowDeviceChoice = "MicrosoftVSS") And (osKind = 2)) Then
 
                         response = ("vshadow -p -nw -script=setvar" _
-                                & sha & ".cmd " & clientSpace.Substring(0, 2) & vbCrLf & "call setvar" & sha & ".cmd" & vbCrLf & "vshadow ""-el=%SHADOW_ID_1%," & shadowDrive & """" & vbCrLf _
-                        & rsync & rsyncOptions & """" & shadowResult & "/" & clientSpace.Substring(3) & """ """ & rsyncDestination & """" & vbCrLf & "vshadow -dx=%SHADOW_SET_ID%")
+                                & sha & ".cmd " & clientSource.Substring(0, 2) & vbCrLf & "call setvar" & sha & ".cmd" & vbCrLf & "vshadow ""-el=%SHADOW_ID_1%," & shadowDrive & """" & vbCrLf _
+                        & rsync & rsyncOptions & """" & shadowResult & "/" & clientSource.Substring(3) & """ """ & rsyncDestination & """" & vbCrLf & "vshadow -dx=%SHADOW_SET_ID%")
 
                         System.IO.File.WriteAllText((AppDomain.CurrentDomain.BaseDirectory & "vsha" & sha & ".CMD"), response)
                         args = ("")
@@ -364,16 +364,16 @@ Module DalneNexStartup
                         If (My.Computer.FileSystem.FileExists(AppDomain.CurrentDomain.BaseDirectory & "setvar" & sha & ".cmd")) Then
                             My.Computer.FileSystem.DeleteFile((AppDomain.CurrentDomain.BaseDirectory & "setvar" & sha & ".cmd"))
                         End If
-                    ElseIf ((shadowDeviceChoice = "MicrosoftVSS") And (perAnumber = 1)) Then
+                    ElseIf ((shadowDeviceChoice = "MicrosoftVSS") And (osKind = 1)) Then
                         ' Index 1 is the second free letter, not the first.
                         driveLetterChange = findFreeLetter(1)
                         response = ("call setvar" & sha & ".cmd" & vbCrLf & _
                                         "dosdev " & driveLetterChange & ": %SHADOW_DEVICE_1%" & vbCrLf & _
-                                        rsync & rsyncOptions & """" & "/cygdrive/" & driveLetterChange & "/" & clientSpace.Substring(3) & """ """ & rsyncDestination & """" & vbCrLf & _
+                                        rsync & rsyncOptions & """" & "/cygdrive/" & driveLetterChange & "/" & clientSource.Substring(3) & """ """ & rsyncDestination & """" & vbCrLf & _
                                         "dosdev -r -d " & driveLetterChange & ":")
 
                         System.IO.File.WriteAllText((AppDomain.CurrentDomain.BaseDirectory & "vsha" & sha & ".CMD"), response)
-                        args = (" -script=setvar" & sha & ".cmd -exec=vsha" & sha & ".cmd " & clientSpace.Substring(0, 2))
+                        args = (" -script=setvar" & sha & ".cmd -exec=vsha" & sha & ".cmd " & clientSource.Substring(0, 2))
                         shadowResponse.StartInfo.FileName = ("vshadow")
                         shadowResponse.StartInfo.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
                         shadowResponse.StartInfo.Arguments = args
@@ -391,7 +391,7 @@ Module DalneNexStartup
                             My.Computer.FileSystem.DeleteFile((AppDomain.CurrentDomain.BaseDirectory & "setvar" & sha & ".cmd"))
                         End If
                     ElseIf (shadowDeviceChoice = "AlphaVSS") Then
-                        args = ("create " & clientSpace.Substring(0, 2) & " -p")
+                        args = ("create " & clientSource.Substring(0, 2) & " -p")
                         shadowResponse.StartInfo.FileName = ("alphashadow")
                         shadowResponse.StartInfo.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
                         shadowResponse.StartInfo.Arguments = args
@@ -431,7 +431,7 @@ Module DalneNexStartup
                                     "reset" & vbCrLf & _
                                     "set context persistent nowriters" & vbCrLf & _
                                     "set metadata " & shadowScriptText & ".cab" & vbCrLf & _
-                                    "add volume " & clientSpace.Substring(0, 1) & ": alias shadowcopy" & sha & vbCrLf & vbCrLf & _
+                                    "add volume " & clientSource.Substring(0, 1) & ": alias shadowcopy" & sha & vbCrLf & vbCrLf & _
                                     "create" & vbCrLf & vbCrLf & _
                                     "expose %shadowcopy" & sha & "% """ & shadowDrive & """" & vbCrLf & _
                                     "#End of script")
@@ -453,16 +453,16 @@ Module DalneNexStartup
                     ' This run's own process: its start is the job's start when no snapshot is made.
                     startExitTimeProcess = Process.GetCurrentProcess()
                     rsyncProcess = New Process
-                    shadowRemoveText = ""
+                    endAndDuration = ""
 
                     ' For MicrosoftVSS on XP, 2003 or Vista, the generated script already ran
                     ' rsync. So rsync only runs here in the other cases, and it reads from
                     ' shadowResult.
-                    If (shadowDeviceChoice = "MicrosoftVSS") And perAnumber <> 0 Then
+                    If (shadowDeviceChoice = "MicrosoftVSS") And osKind <> 0 Then
                     Else
                         rsyncProcess.StartInfo.FileName = rsync
                         rsyncProcess.StartInfo.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
-                        rsyncProcess.StartInfo.Arguments = rsyncOptions & """" & shadowResult & "/" & clientSpace.Substring(3) & """ """ & rsyncDestination & """"
+                        rsyncProcess.StartInfo.Arguments = rsyncOptions & """" & shadowResult & "/" & clientSource.Substring(3) & """ """ & rsyncDestination & """"
                         rsyncProcess.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
                         rsyncProcess.StartInfo.UseShellExecute = False
                         rsyncProcess.StartInfo.RedirectStandardOutput = True
@@ -473,7 +473,7 @@ Module DalneNexStartup
                         ' duration runs from the snapshot process start (this run's start with no
                         ' VSS choice) to rsync's exit and is a TimeSpan string, e.g. 01:30:15, plus
                         ' fractional seconds when present.
-                        shadowRemoveText = ((rsyncProcess.ExitTime.Day.ToString("00") & "/" & rsyncProcess.ExitTime.Month.ToString("00") & "/" & rsyncProcess.ExitTime.Year.ToString() & " " & rsyncProcess.ExitTime.Hour.ToString("00") & ":" & rsyncProcess.ExitTime.Minute.ToString("00") & ":" & rsyncProcess.ExitTime.Second.ToString("00") & "|" & rsyncProcess.ExitTime.Subtract(If((shadowDeviceChoice = "AlphaVSS") Or (shadowDeviceChoice = "MicrosoftVSS"), shadowResponse, startExitTimeProcess).StartTime).ToString()))
+                        endAndDuration = ((rsyncProcess.ExitTime.Day.ToString("00") & "/" & rsyncProcess.ExitTime.Month.ToString("00") & "/" & rsyncProcess.ExitTime.Year.ToString() & " " & rsyncProcess.ExitTime.Hour.ToString("00") & ":" & rsyncProcess.ExitTime.Minute.ToString("00") & ":" & rsyncProcess.ExitTime.Second.ToString("00") & "|" & rsyncProcess.ExitTime.Subtract(If((shadowDeviceChoice = "AlphaVSS") Or (shadowDeviceChoice = "MicrosoftVSS"), shadowResponse, startExitTimeProcess).StartTime).ToString()))
                         rsyncProcess.Close()
 
                     End If
@@ -481,7 +481,7 @@ Module DalneNexStartup
 
                     ' Moves the job log named on line four into logs\. If logs\ already has that
                     ' name, MoveFile throws and control goes to the Catch.
-                    My.Computer.FileSystem.MoveFile((AppDomain.CurrentDomain.BaseDirectory & shadowText), (AppDomain.CurrentDomain.BaseDirectory & "logs\" & shadowText))
+                    My.Computer.FileSystem.MoveFile((AppDomain.CurrentDomain.BaseDirectory & logFileName), (AppDomain.CurrentDomain.BaseDirectory & "logs\" & logFileName))
 
 
                     ' Has its own Try, so a failure here doesn't skip the log report and snapshot
@@ -497,33 +497,33 @@ Module DalneNexStartup
                         End Try
                     End If
 
-                    Dim cygY As New Process
-                    cygY.StartInfo.FileName = ("client")
-                    cygY.StartInfo.WorkingDirectory = (AppDomain.CurrentDomain.BaseDirectory)
-                    cygY.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
-                    cygY.StartInfo.UseShellExecute = False
-                    If (shadowDeviceChoice = "MicrosoftVSS") And perAnumber <> 0 Then
+                    Dim clientLog As New Process
+                    clientLog.StartInfo.FileName = ("client")
+                    clientLog.StartInfo.WorkingDirectory = (AppDomain.CurrentDomain.BaseDirectory)
+                    clientLog.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
+                    clientLog.StartInfo.UseShellExecute = False
+                    If (shadowDeviceChoice = "MicrosoftVSS") And osKind <> 0 Then
                         ' client gets one quoted argument: job ID, start, end, duration and log
                         ' file name, separated by "|". Here all times come from the vshadow run,
                         ' which also covered rsync.
-                        cygY.StartInfo.Arguments = ("Log """ & sha & "|" & shadowResponse.StartTime.Day.ToString("00") & "/" & shadowResponse.StartTime.Month.ToString("00") & "/" & shadowResponse.StartTime.Year.ToString() & " " & shadowResponse.StartTime.Hour.ToString("00") & ":" & shadowResponse.StartTime.Minute.ToString("00") & ":" & shadowResponse.StartTime.Second.ToString("00") & "|" & shadowResponse.ExitTime.Day.ToString("00") & "/" & shadowResponse.ExitTime.Month.ToString("00") & "/" & shadowResponse.ExitTime.Year.ToString() & " " & shadowResponse.ExitTime.Hour.ToString("00") & ":" & shadowResponse.ExitTime.Minute.ToString("00") & ":" & shadowResponse.ExitTime.Second.ToString("00") & "|" & shadowResponse.ExitTime.Subtract(shadowResponse.StartTime).ToString() & "|" & shadowText & """")
+                        clientLog.StartInfo.Arguments = ("Log """ & sha & "|" & shadowResponse.StartTime.Day.ToString("00") & "/" & shadowResponse.StartTime.Month.ToString("00") & "/" & shadowResponse.StartTime.Year.ToString() & " " & shadowResponse.StartTime.Hour.ToString("00") & ":" & shadowResponse.StartTime.Minute.ToString("00") & ":" & shadowResponse.StartTime.Second.ToString("00") & "|" & shadowResponse.ExitTime.Day.ToString("00") & "/" & shadowResponse.ExitTime.Month.ToString("00") & "/" & shadowResponse.ExitTime.Year.ToString() & " " & shadowResponse.ExitTime.Hour.ToString("00") & ":" & shadowResponse.ExitTime.Minute.ToString("00") & ":" & shadowResponse.ExitTime.Second.ToString("00") & "|" & shadowResponse.ExitTime.Subtract(shadowResponse.StartTime).ToString() & "|" & logFileName & """")
                     ElseIf (shadowDeviceChoice = "AlphaVSS") Or (shadowDeviceChoice = "MicrosoftVSS") Then
                         ' Start is the snapshot process start. End and duration come from
-                        ' shadowRemoveText.
-                        cygY.StartInfo.Arguments = ("Log """ & sha & "|" & shadowResponse.StartTime.Day.ToString("00") & "/" & shadowResponse.StartTime.Month.ToString("00") & "/" & shadowResponse.StartTime.Year.ToString() & " " & shadowResponse.StartTime.Hour.ToString("00") & ":" & shadowResponse.StartTime.Minute.ToString("00") & ":" & shadowResponse.StartTime.Second.ToString("00") & "|" & shadowRemoveText & "|" & shadowText & """")
+                        ' endAndDuration.
+                        clientLog.StartInfo.Arguments = ("Log """ & sha & "|" & shadowResponse.StartTime.Day.ToString("00") & "/" & shadowResponse.StartTime.Month.ToString("00") & "/" & shadowResponse.StartTime.Year.ToString() & " " & shadowResponse.StartTime.Hour.ToString("00") & ":" & shadowResponse.StartTime.Minute.ToString("00") & ":" & shadowResponse.StartTime.Second.ToString("00") & "|" & endAndDuration & "|" & logFileName & """")
                     Else
-                        cygY.StartInfo.Arguments = ("Log """ & sha & "|" & startExitTimeProcess.StartTime.Day.ToString("00") & "/" & startExitTimeProcess.StartTime.Month.ToString("00") & "/" & startExitTimeProcess.StartTime.Year.ToString() & " " & startExitTimeProcess.StartTime.Hour.ToString("00") & ":" & startExitTimeProcess.StartTime.Minute.ToString("00") & ":" & startExitTimeProcess.StartTime.Second.ToString("00") & "|" & shadowRemoveText & "|" & shadowText & """")
+                        clientLog.StartInfo.Arguments = ("Log """ & sha & "|" & startExitTimeProcess.StartTime.Day.ToString("00") & "/" & startExitTimeProcess.StartTime.Month.ToString("00") & "/" & startExitTimeProcess.StartTime.Year.ToString() & " " & startExitTimeProcess.StartTime.Hour.ToString("00") & ":" & startExitTimeProcess.StartTime.Minute.ToString("00") & ":" & startExitTimeProcess.StartTime.Second.ToString("00") & "|" & endAndDuration & "|" & logFileName & """")
                     End If
                     ' client is not waited for. Close only drops the handle and the process keeps
                     ' running.
-                    cygY.Start()
-                    cygY.Close()
+                    clientLog.Start()
+                    clientLog.Close()
                     shadowResponse.Close()
                     startExitTimeProcess.Close()
 
                     ' No removal step here for these cases. The 2003/Vista script ends with
                     ' vshadow -dx itself.
-                    If (shadowDeviceChoice = "MicrosoftVSS") And perAnumber <> 0 Then
+                    If (shadowDeviceChoice = "MicrosoftVSS") And osKind <> 0 Then
 
                     ElseIf (shadowDeviceChoice = "AlphaVSS") Then
                         args = ("delete /sid:" & shadowID)
@@ -570,7 +570,7 @@ Module DalneNexStartup
                 Environment.ExitCode = 1
                 If (shadowDeviceChoice = "AlphaVSS") And (shadowID <> "") Then
                     Process.Start(New ProcessStartInfo("alphashadow", "delete /sid:" & shadowID) With {.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory, .UseShellExecute = False}).WaitForExit()
-                ElseIf (shadowDeviceChoice = "MicrosoftVSS") And (perAnumber = 0) And (shadowDrive <> "") Then
+                ElseIf (shadowDeviceChoice = "MicrosoftVSS") And (osKind = 0) And (shadowDrive <> "") Then
                     shadowScriptText = "shadowcopyRemove" & sha
                     System.IO.File.WriteAllText((AppDomain.CurrentDomain.BaseDirectory & shadowScriptText & ".txt"), "delete shadows exposed """ & shadowDrive & """")
                     Process.Start(New ProcessStartInfo(volumeShadowName, "-s " & shadowScriptText & ".txt") With {.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory, .UseShellExecute = False}).WaitForExit()
