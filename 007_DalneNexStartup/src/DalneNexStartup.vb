@@ -82,7 +82,7 @@ Module DalneNexStartup
             ' arrayIndex ends equal to the number of "?" found, which is the last filled slot.
             For posA = 0 To (sourceA.Length - 1)
                 If (String.Compare(sourceA.Substring(posA, 1), "?") = 0) Then
-                    formatArray(arrayIndex) = sourceA.Substring(formatSourceStart, posA + (-formatSourceStart))
+                    formatArray(arrayIndex) = sourceA.Substring(formatSourceStart, posA - formatSourceStart)
                     arrayIndex = arrayIndex + 1
                     formatSourceStart = posA + 1
                 End If
@@ -217,7 +217,7 @@ Module DalneNexStartup
             Dim endAndDuration As String
             Dim shadowID As String
             Dim shadowLine As String
-            Dim shadowOutput As Object
+            Dim shadowOutput As String
 
             Dim drivePosition As Integer
 
@@ -403,7 +403,7 @@ Module DalneNexStartup
                         shadowResponse.WaitForExit()
                         ' The create output goes through shadow<sha>.txt and is scanned line by
                         ' line for the snapshot ID.
-                        System.IO.File.WriteAllText((AppDomain.CurrentDomain.BaseDirectory & "shadow" & sha & ".txt"), CStr(shadowOutput))
+                        System.IO.File.WriteAllText((AppDomain.CurrentDomain.BaseDirectory & "shadow" & sha & ".txt"), shadowOutput)
                         shadowTextFile = New StreamReader(AppDomain.CurrentDomain.BaseDirectory & "shadow" & sha & ".txt")
                         Do While shadowTextFile.Peek() <> -1
                             shadowLine = shadowTextFile.ReadLine()
