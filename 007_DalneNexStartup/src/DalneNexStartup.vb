@@ -1,7 +1,4 @@
 Imports System.IO
-Imports System.IO.Stream
-Imports System.IO.StreamReader
-Imports System.IO.StreamWriter
 Imports System.Runtime.InteropServices
 Imports System.Security.Permissions
 
