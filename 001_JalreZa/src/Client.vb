@@ -375,28 +375,28 @@ Public Class Client
     Private Function GetLastRunResult(ByVal Filename As String) As String
         Dim lRes As String = ""
 
-        Dim doc As String = AppDomain.CurrentDomain.BaseDirectory & "Logs\" & Filename
+        Dim FullFileName As String = AppDomain.CurrentDomain.BaseDirectory & "Logs\" & Filename
         Try
             Dim logtext As String
-            Dim NumOne, NumTwo, NumThree, NumFour As Integer
-            logtext = File.ReadAllText(doc)
+            Dim ByteReceived, TotalSize, RSync310Error, RSync309Error As Integer
+            logtext = File.ReadAllText(FullFileName)
 
             ' InStr is 1-based and returns 0 when the text is not found. CompareMethod.Text makes
             ' the match case-insensitive. The first pattern has two spaces.
-            NumOne = InStr(logtext, "bytes  received", CompareMethod.Text)
-            NumTwo = InStr(logtext, "total size is", CompareMethod.Text)
+            ByteReceived = InStr(logtext, "bytes  received", CompareMethod.Text)
+            TotalSize = InStr(logtext, "total size is", CompareMethod.Text)
 
-            NumThree = InStr(logtext, "[sender=3.1.0]", CompareMethod.Text)
-            NumFour = InStr(logtext, "[sender=3.0.9]", CompareMethod.Text)
+            RSync310Error = InStr(logtext, "[sender=3.1.0]", CompareMethod.Text)
+            RSync309Error = InStr(logtext, "[sender=3.0.9]", CompareMethod.Text)
 
 
             ' Both summary markers are needed for a run to count as finished. Either sender marker
             ' then downgrades it to "Completed with errors".
-            If NumOne > 0 And NumTwo > 0 Then
-                If NumThree > 0 Then
+            If ByteReceived > 0 And TotalSize > 0 Then
+                If RSync310Error > 0 Then
                     lRes = "Completed with errors"
                     GoTo 10
-                ElseIf NumFour > 0 Then
+                ElseIf RSync309Error > 0 Then
                     lRes = "Completed with errors"
                     GoTo 10
                 Else
