@@ -71,19 +71,19 @@ Public Class ComputerInfo
     End Function
 
     Private Function GetAppType() As String
-        Dim key1 As String = "{E41972DB-BAE9-4490-BF2D-96C54FFFBFD8}_is1"
-        Dim key2 As String = "{F5138246-AACA-4475-8A0F-85A9C5476FE8}_is1"
-        Dim key3 As String = "{B71CBC60-2552-461D-B4FF-3FF7D743BE6E}_is1"
+        Dim Bus_Uninstaller As String = "{E41972DB-BAE9-4490-BF2D-96C54FFFBFD8}_is1"
+        Dim Ent_Uninstaller As String = "{F5138246-AACA-4475-8A0F-85A9C5476FE8}_is1"
+        Dim Real_Time_Backup_Uninstaller As String = "{B71CBC60-2552-461D-B4FF-3FF7D743BE6E}_is1"
 
         Dim strAppType As String = ""
 
-        If Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\" & key3, "DisplayVersion", Nothing) IsNot Nothing Then
+        If Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\" & Real_Time_Backup_Uninstaller, "DisplayVersion", Nothing) IsNot Nothing Then
             strAppType = "VirtualHost"
         Else
-            If Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\" & key2, "DisplayVersion", Nothing) IsNot Nothing Then
+            If Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\" & Ent_Uninstaller, "DisplayVersion", Nothing) IsNot Nothing Then
                 strAppType = "Enterprise"
             Else
-                If Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\" & key1, "DisplayVersion", Nothing) IsNot Nothing Then
+                If Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\" & Bus_Uninstaller, "DisplayVersion", Nothing) IsNot Nothing Then
                     strAppType = "Business"
                 End If
             End If
