@@ -605,13 +605,13 @@ Public Class Client
         Dim startOfError As Integer = InStr(result, "(")
         Dim endOfError As Integer = InStr(result, ")")
         Dim errorCode As String = Mid(result, startOfError + 1, endOfError - startOfError - 1)
-        Dim isDo6 As Boolean = False
+        Dim isTwoDigitCode As Boolean = False
         If errorCode.Length = 7 Then
-            isDo6 = True
+            isTwoDigitCode = True
         End If
 
         Dim errorNo As Integer
-        If isDo6 Then
+        If isTwoDigitCode Then
             errorNo = Mid(errorCode, 6, 2)
         Else
             errorNo = Mid(errorCode, 6, 1)
@@ -644,10 +644,10 @@ Public Class Client
 
     Private Sub UpdateLogfile(ByVal JobID As String, ByVal StartTime As String, ByVal EndTime As String, ByVal Duration As String, ByVal Result As String, ByVal LogFile As String)
         Dim LogDS As New DataSet
-        Dim RunDM2 As New DataManager
+        Dim RunDM As New DataManager
         Dim tb As New DataTable
         Try
-            LogDS = RunDM2.LogsToDataSet
+            LogDS = RunDM.LogsToDataSet
             tb = LogDS.Tables("Log")
             Dim rowNew As DataRow
             rowNew = tb.NewRow()
@@ -660,31 +660,31 @@ Public Class Client
             tb.Rows.InsertAt(rowNew, 0)
             LogDS.Tables.Clear()
             LogDS.Tables.Add(tb)
-            RunDM2.DataSetToLogFile(LogDS)
+            RunDM.DataSetToLogFile(LogDS)
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
         End Try
     End Sub
 
     Private Sub LogSumCleanup()
-        Dim LogDS0 As New DataSet
-        Dim RunDM0 As New DataManager
+        Dim LogDS As New DataSet
+        Dim RunDM As New DataManager
         Dim reccount As Integer = 0
         Try
-            LogDS0 = RunDM0.LogsToDataSet
+            LogDS = RunDM.LogsToDataSet
             Dim LastLogTime As DateTime
             Dim NowTime As DateTime
-            For i As Integer = LogDS0.Tables("Log").Rows.Count - 1 To 0 Step -1
-                If LogDS0.Tables("Log").Rows(i)(1).ToString <> "" Then
+            For i As Integer = LogDS.Tables("Log").Rows.Count - 1 To 0 Step -1
+                If LogDS.Tables("Log").Rows(i)(1).ToString <> "" Then
                     DateTime.TryParseExact(Now(), New String() {"dd/MM/yyyy HH:mm:ss"}, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, NowTime)
-                    DateTime.TryParseExact(LogDS0.Tables("Log").Rows(i)(1).ToString, New String() {"dd/MM/yyyy HH:mm:ss"}, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, LastLogTime)
+                    DateTime.TryParseExact(LogDS.Tables("Log").Rows(i)(1).ToString, New String() {"dd/MM/yyyy HH:mm:ss"}, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, LastLogTime)
                     If (Date.Now() - LastLogTime).Days > 30 Then
-                        LogDS0.Tables("Log").Rows(i).Delete()
+                        LogDS.Tables("Log").Rows(i).Delete()
                         reccount = reccount + 1
                     End If
                 End If
             Next
-            RunDM0.DataSetToLogFile(LogDS0)
+            RunDM.DataSetToLogFile(LogDS)
         Catch ex As Exception
         End Try
     End Sub
