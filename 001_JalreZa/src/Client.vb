@@ -476,7 +476,7 @@ Public Class Client
             Dim FileText As String = readStream.ReadToEnd.ToString
 
             ' Jobs are separated by "#" and fields by "|".
-            Dim sLines() As String = Split(FileText, "#")
+            Dim jobs() As String = Split(FileText, "#")
             ' Jobs.txt is emptied before the new list is written. An exception after this point is
             ' swallowed by the catch below.
             Dim sw1 As New StreamWriter(JobFile, False)
@@ -484,23 +484,23 @@ Public Class Client
             sw1.Close()
 
             Dim sw As New StreamWriter(JobFile, True)
-            For Each Line As String In sLines
-                Dim Lines() As String = Split(Line, "|")
+            For Each job As String In jobs
+                Dim fields() As String = Split(job, "|")
 
                 ' A job with fewer than ten fields, such as the empty one after a trailing "#", is
                 ' not written.
-                If Lines.Length < 10 Then Continue For
-                If Lines(9).ToString = "Rsync Server" Then
+                If fields.Length < 10 Then Continue For
+                If fields(9).ToString = "Rsync Server" Then
                     ' For "Rsync Server" jobs, field 11 is encrypted with the machine name as key
                     ' before it is stored.
-                    Lines(11) = Crypto.Encrypt(Lines(11), System.Environment.MachineName)
+                    fields(11) = Crypto.Encrypt(fields(11), System.Environment.MachineName)
                 End If
 
-                Dim WriteString As String = Lines(0)
+                Dim WriteString As String = fields(0)
                 ' The loop stops at Length - 2, so the last field is never written. With 13
                 ' fields, indexes 0 to 11 are kept and 12 is dropped.
-                For i = 1 To Lines.Length - 2
-                    WriteString &= "|" & Lines(i)
+                For i = 1 To fields.Length - 2
+                    WriteString &= "|" & fields(i)
                 Next
 
                 sw.WriteLine(WriteString)

@@ -141,8 +141,8 @@ Public Class Client
                     myWriter.Write(" ")
                     myWriter.Close()
                 Else
-                    Dim str() As String
-                    str = Split(responseString, "[#]")
+                    Dim jobs() As String
+                    jobs = Split(responseString, "[#]")
 
                     Dim myWriter As New StreamWriter(JobFile, False)
                     myWriter.Write("")
@@ -150,27 +150,27 @@ Public Class Client
 
                     myWriter = New StreamWriter(JobFile, True)
                     Try
-                        For Each obj2 As String In str
-                            Dim arr2() As String
-                            arr2 = Split(obj2, "|")
+                        For Each job As String In jobs
+                            Dim fields() As String
+                            fields = Split(job, "|")
 
                             Dim data As String
 
-                            If arr2(9).ToString = "Rsync Server" Or arr2(9).ToString = "Network Folder" Then
+                            If fields(9).ToString = "Rsync Server" Or fields(9).ToString = "Network Folder" Then
                                 Try
-                                    If Crypto.Decrypt(arr2(11), Environment.MachineName) = "" Then
-                                        arr2(11) = Crypto.Encrypt(arr2(11), Environment.MachineName)
+                                    If Crypto.Decrypt(fields(11), Environment.MachineName) = "" Then
+                                        fields(11) = Crypto.Encrypt(fields(11), Environment.MachineName)
                                     End If
                                 Catch ex As Exception
-                                    arr2(11) = Crypto.Encrypt(arr2(11), Environment.MachineName)
+                                    fields(11) = Crypto.Encrypt(fields(11), Environment.MachineName)
                                 End Try
-                            ElseIf arr2(9).ToString = "Service" Then
+                            ElseIf fields(9).ToString = "Service" Then
 
                             End If
 
-                            data = arr2(0)
-                            For i = 1 To arr2.Length - 2
-                                data = data & "|" & arr2(i)
+                            data = fields(0)
+                            For i = 1 To fields.Length - 2
+                                data = data & "|" & fields(i)
                             Next
 
                             myWriter.WriteLine(data)
