@@ -105,7 +105,6 @@ Public Class Client
             End If
 
             Dim responseStream As Stream = response.GetResponseStream()
-            Dim encode As Encoding = Encoding.GetEncoding("utf-8")
             Dim readStream As New StreamReader(responseStream)
             FileText = readStream.ReadToEnd.ToString
 
@@ -167,7 +166,6 @@ Public Class Client
             End If
 
             Dim responseStream As Stream = response.GetResponseStream()
-            Dim encode As Encoding = Encoding.GetEncoding("utf-8")
             Dim readStream As New StreamReader(responseStream)
             FileText = readStream.ReadToEnd.ToString
 
@@ -232,7 +230,6 @@ Public Class Client
             End If
 
             Dim responseStream As Stream = response.GetResponseStream()
-            Dim encode As Encoding = Encoding.GetEncoding("utf-8")
             Dim readStream As New StreamReader(responseStream)
             FileText = readStream.ReadToEnd.ToString
 
@@ -292,7 +289,6 @@ Public Class Client
             End If
 
             Dim responseStream As Stream = response.GetResponseStream()
-            Dim encode As Encoding = Encoding.GetEncoding("utf-8")
             Dim readStream As New StreamReader(responseStream)
             FileText = readStream.ReadToEnd.ToString
 
@@ -343,7 +339,6 @@ Public Class Client
             End If
 
             Dim responseStream As Stream = response.GetResponseStream()
-            Dim encode As Encoding = Encoding.GetEncoding("utf-8")
             Dim readStream As New StreamReader(responseStream)
             FileText = readStream.ReadToEnd.ToString
 
@@ -471,7 +466,6 @@ Public Class Client
             End If
 
             Dim responseStream As Stream = response.GetResponseStream()
-            Dim encode As Encoding = Encoding.GetEncoding("utf-8")
             Dim readStream As New StreamReader(responseStream)
             Dim FileText As String = readStream.ReadToEnd.ToString
 
@@ -539,7 +533,6 @@ Public Class Client
             End If
 
             Dim responseStream As Stream = response.GetResponseStream()
-            Dim encode As Encoding = Encoding.GetEncoding("utf-8")
             Dim readStream As New StreamReader(responseStream)
             Dim FileText As String = readStream.ReadToEnd.ToString
 

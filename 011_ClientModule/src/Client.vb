@@ -84,7 +84,6 @@ Public Class Client
                     Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", AWCResp.StatusCode))
                 End If
                 Dim AWCStream As Stream = AWCResp.GetResponseStream()
-                Dim htmlEncoding As Encoding = Encoding.GetEncoding("utf-8")
                 Dim responseString As String = (New StreamReader(AWCStream).ReadToEnd()).ToString
 
                 If responseString = "0000" Then
@@ -133,7 +132,6 @@ Public Class Client
                     Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", AWCResp.StatusCode))
                 End If
                 Dim AWCStream As Stream = AWCResp.GetResponseStream()
-                Dim htmlEncoding As Encoding = Encoding.GetEncoding("utf-8")
                 Dim responseString As String = (New StreamReader(AWCStream).ReadToEnd()).ToString
 
                 If responseString = "" Or responseString = String.Empty Then
@@ -210,7 +208,6 @@ Public Class Client
                     Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", AWCResp.StatusCode))
                 End If
                 Dim AWCStream As Stream = AWCResp.GetResponseStream()
-                Dim htmlEncoding As Encoding = Encoding.GetEncoding("utf-8")
                 Dim responseString As String = (New StreamReader(AWCStream).ReadToEnd()).ToString
 
                 Dim strlines() As String = File.ReadAllLines(ConfigFile)
@@ -260,7 +257,6 @@ Public Class Client
                     Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", AWCResp.StatusCode))
                 End If
                 Dim AWCStream As Stream = AWCResp.GetResponseStream()
-                Dim htmlEncoding As Encoding = Encoding.GetEncoding("utf-8")
                 Dim responseString As String = (New StreamReader(AWCStream).ReadToEnd()).ToString
 
                 If Trim(responseString) = "" Or Trim(responseString) = String.Empty Then
@@ -313,7 +309,6 @@ Public Class Client
                     Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", AWCResp.StatusCode))
                 End If
                 Dim AWCStream As Stream = AWCResp.GetResponseStream()
-                Dim htmlEncoding As Encoding = Encoding.GetEncoding("utf-8")
                 Dim responseString As String = (New StreamReader(AWCStream).ReadToEnd()).ToString
 
                 Dim myWriter As StreamWriter
@@ -443,9 +438,6 @@ Public Class Client
             If (AWCResp.StatusCode <> HttpStatusCode.OK) Then
                 Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", AWCResp.StatusCode))
             End If
-            Dim AWCStream As Stream = AWCResp.GetResponseStream()
-            Dim htmlEncoding As Encoding = Encoding.GetEncoding("utf-8")
-            Dim sr As StreamReader = New StreamReader(AWCStream)
             AWCResp.Close()
         Catch ex As Exception
         End Try
@@ -499,7 +491,6 @@ Public Class Client
                     Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", AWCResp.StatusCode))
                 End If
                 Dim AWCStream As Stream = AWCResp.GetResponseStream()
-                Dim htmlEncoding As Encoding = Encoding.GetEncoding("utf-8")
                 Dim sr As StreamReader = New StreamReader(AWCStream)
                 LogSumCleanup()
                 Return sr.ReadToEnd.ToString
@@ -715,7 +706,6 @@ Public Class Client
                     Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", AWCResp.StatusCode))
                 End If
                 Dim AWCStream As Stream = AWCResp.GetResponseStream()
-                Dim htmlEncoding As Encoding = Encoding.GetEncoding("utf-8")
                 Dim responseString As String = (New StreamReader(AWCStream).ReadToEnd()).ToString
 
                 If responseString <> String.Empty Then
@@ -830,9 +820,6 @@ Public Class Client
                 If (AWCResp.StatusCode <> HttpStatusCode.OK) Then
                     Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", AWCResp.StatusCode))
                 End If
-                Dim AWCStream As Stream = AWCResp.GetResponseStream()
-                Dim htmlEncoding As Encoding = Encoding.GetEncoding("utf-8")
-                Dim sr As StreamReader = New StreamReader(AWCStream)
                 AWCResp.Close()
             Catch ex As Exception
                 Console.WriteLine(ex.ToString)
@@ -880,7 +867,6 @@ Public Class Client
                 Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", AWCResp.StatusCode))
             End If
             Dim AWCStream As Stream = AWCResp.GetResponseStream()
-            Dim htmlEncoding As Encoding = Encoding.GetEncoding("utf-8")
             Dim responseString As String = (New StreamReader(AWCStream).ReadToEnd()).ToString
             Return responseString
         Catch ex As Exception

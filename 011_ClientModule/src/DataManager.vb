@@ -28,7 +28,6 @@ Public Class DataManager
 
             Return DS
         Catch ex As Exception
-            Dim DS1 As New DataSet
 
             Return CreateLogSchema()
         End Try
