@@ -106,7 +106,7 @@ Public Class Client
 
             Dim responseStream As Stream = response.GetResponseStream()
             Dim readStream As New StreamReader(responseStream)
-            FileText = readStream.ReadToEnd.ToString
+            FileText = readStream.ReadToEnd
 
             ' Any reply not listed here, including an error page, is ignored. Request and parse
             ' errors are swallowed, so callers never learn that the check failed.
@@ -167,7 +167,7 @@ Public Class Client
 
             Dim responseStream As Stream = response.GetResponseStream()
             Dim readStream As New StreamReader(responseStream)
-            FileText = readStream.ReadToEnd.ToString
+            FileText = readStream.ReadToEnd
 
 
         Catch ex As Exception
@@ -231,7 +231,7 @@ Public Class Client
 
             Dim responseStream As Stream = response.GetResponseStream()
             Dim readStream As New StreamReader(responseStream)
-            FileText = readStream.ReadToEnd.ToString
+            FileText = readStream.ReadToEnd
 
         Catch ex As Exception
             ' Callers get the exception text behind an "error:" prefix instead of an exception.
@@ -290,7 +290,7 @@ Public Class Client
 
             Dim responseStream As Stream = response.GetResponseStream()
             Dim readStream As New StreamReader(responseStream)
-            FileText = readStream.ReadToEnd.ToString
+            FileText = readStream.ReadToEnd
 
 
         Catch ex As Exception
@@ -340,7 +340,7 @@ Public Class Client
 
             Dim responseStream As Stream = response.GetResponseStream()
             Dim readStream As New StreamReader(responseStream)
-            FileText = readStream.ReadToEnd.ToString
+            FileText = readStream.ReadToEnd
 
 
         Catch ex As Exception
@@ -467,7 +467,7 @@ Public Class Client
 
             Dim responseStream As Stream = response.GetResponseStream()
             Dim readStream As New StreamReader(responseStream)
-            Dim FileText As String = readStream.ReadToEnd.ToString
+            Dim FileText As String = readStream.ReadToEnd
 
             ' Jobs are separated by "#" and fields by "|".
             Dim jobs() As String = Split(FileText, "#")
@@ -484,7 +484,7 @@ Public Class Client
                 ' A job with fewer than ten fields, such as the empty one after a trailing "#", is
                 ' not written.
                 If fields.Length < 10 Then Continue For
-                If fields(9).ToString = "Rsync Server" Then
+                If fields(9) = "Rsync Server" Then
                     ' For "Rsync Server" jobs, field 11 is encrypted with the machine name as key
                     ' before it is stored.
                     fields(11) = Crypto.Encrypt(fields(11), System.Environment.MachineName)
@@ -534,7 +534,7 @@ Public Class Client
 
             Dim responseStream As Stream = response.GetResponseStream()
             Dim readStream As New StreamReader(responseStream)
-            Dim FileText As String = readStream.ReadToEnd.ToString
+            Dim FileText As String = readStream.ReadToEnd
 
             'Update the Pass on the system 
             Dim cLines() As String = File.ReadAllLines(ConfigFile)

@@ -84,7 +84,7 @@ Public Class Client
                     Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", AWCResp.StatusCode))
                 End If
                 Dim AWCStream As Stream = AWCResp.GetResponseStream()
-                Dim responseString As String = (New StreamReader(AWCStream).ReadToEnd()).ToString
+                Dim responseString As String = New StreamReader(AWCStream).ReadToEnd()
 
                 If responseString = "0000" Then
                 ElseIf responseString = "1001" Then
@@ -132,7 +132,7 @@ Public Class Client
                     Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", AWCResp.StatusCode))
                 End If
                 Dim AWCStream As Stream = AWCResp.GetResponseStream()
-                Dim responseString As String = (New StreamReader(AWCStream).ReadToEnd()).ToString
+                Dim responseString As String = New StreamReader(AWCStream).ReadToEnd()
 
                 If responseString = "" Or responseString = String.Empty Then
                     Dim myWriter As New StreamWriter(JobFile, False)
@@ -154,7 +154,7 @@ Public Class Client
 
                             Dim data As String
 
-                            If fields(9).ToString = "Rsync Server" Or fields(9).ToString = "Network Folder" Then
+                            If fields(9) = "Rsync Server" Or fields(9) = "Network Folder" Then
                                 Try
                                     If Crypto.Decrypt(fields(11), Environment.MachineName) = "" Then
                                         fields(11) = Crypto.Encrypt(fields(11), Environment.MachineName)
@@ -162,7 +162,7 @@ Public Class Client
                                 Catch ex As Exception
                                     fields(11) = Crypto.Encrypt(fields(11), Environment.MachineName)
                                 End Try
-                            ElseIf fields(9).ToString = "Service" Then
+                            ElseIf fields(9) = "Service" Then
 
                             End If
 
@@ -208,7 +208,7 @@ Public Class Client
                     Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", AWCResp.StatusCode))
                 End If
                 Dim AWCStream As Stream = AWCResp.GetResponseStream()
-                Dim responseString As String = (New StreamReader(AWCStream).ReadToEnd()).ToString
+                Dim responseString As String = New StreamReader(AWCStream).ReadToEnd()
 
                 Dim strlines() As String = File.ReadAllLines(ConfigFile)
 
@@ -257,7 +257,7 @@ Public Class Client
                     Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", AWCResp.StatusCode))
                 End If
                 Dim AWCStream As Stream = AWCResp.GetResponseStream()
-                Dim responseString As String = (New StreamReader(AWCStream).ReadToEnd()).ToString
+                Dim responseString As String = New StreamReader(AWCStream).ReadToEnd()
 
                 If Trim(responseString) = "" Or Trim(responseString) = String.Empty Then
                     Dim myWriter As New StreamWriter(EmailConfig, False)
@@ -309,7 +309,7 @@ Public Class Client
                     Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", AWCResp.StatusCode))
                 End If
                 Dim AWCStream As Stream = AWCResp.GetResponseStream()
-                Dim responseString As String = (New StreamReader(AWCStream).ReadToEnd()).ToString
+                Dim responseString As String = New StreamReader(AWCStream).ReadToEnd()
 
                 Dim myWriter As StreamWriter
 
@@ -334,20 +334,20 @@ Public Class Client
                     For Each idx As String In arrResponse
                         Dim arrIdx() As String = Split(idx, "[*RFF*]")
 
-                        myWriter.WriteLine("[" & arrIdx(0).ToString & "]")
+                        myWriter.WriteLine("[" & arrIdx(0) & "]")
 
-                        myWriter.WriteLine("    path = " & arrIdx(2).ToString) 'path
-                        myWriter.WriteLine("    comment = " & arrIdx(1).ToString) 'comment
+                        myWriter.WriteLine("    path = " & arrIdx(2)) 'path
+                        myWriter.WriteLine("    comment = " & arrIdx(1)) 'comment
 
                         myWriter.WriteLine("    read only = false")
 
                         myWriter.WriteLine("    list = yes")
 
-                        If arrIdx(3).ToString <> "" Then
-                            myWriter.WriteLine("    auth users = " & arrIdx(3).ToString) 'username
+                        If arrIdx(3) <> "" Then
+                            myWriter.WriteLine("    auth users = " & arrIdx(3)) 'username
                             myWriter.WriteLine("    secrets file = /etc/rsyncd.secrets")
 
-                            myWriter2.WriteLine(arrIdx(3).ToString & ":" & arrIdx(4).ToString) 'password
+                            myWriter2.WriteLine(arrIdx(3) & ":" & arrIdx(4)) 'password
                         End If
 
                         myWriter.WriteLine("    transfer logging = yes")
@@ -493,7 +493,7 @@ Public Class Client
                 Dim AWCStream As Stream = AWCResp.GetResponseStream()
                 Dim sr As StreamReader = New StreamReader(AWCStream)
                 LogSumCleanup()
-                Return sr.ReadToEnd.ToString
+                Return sr.ReadToEnd
             Catch ex As Exception
                 Console.WriteLine(ex.ToString)
                 Return ex.ToString
@@ -706,13 +706,13 @@ Public Class Client
                     Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", AWCResp.StatusCode))
                 End If
                 Dim AWCStream As Stream = AWCResp.GetResponseStream()
-                Dim responseString As String = (New StreamReader(AWCStream).ReadToEnd()).ToString
+                Dim responseString As String = New StreamReader(AWCStream).ReadToEnd()
 
                 If responseString <> String.Empty Then
                     Dim response() As String = Split(responseString, "|")
 
-                    Dim Latest_Version As String = response(0).ToString
-                    Dim Update_Location As String = response(1).ToString
+                    Dim Latest_Version As String = response(0)
+                    Dim Update_Location As String = response(1)
 
                     Dim lstFiles() As String
                     lstFiles = Split(response(2), "#")
@@ -867,7 +867,7 @@ Public Class Client
                 Throw New ApplicationException(String.Format("POST failed. Received HTTP {0}", AWCResp.StatusCode))
             End If
             Dim AWCStream As Stream = AWCResp.GetResponseStream()
-            Dim responseString As String = (New StreamReader(AWCStream).ReadToEnd()).ToString
+            Dim responseString As String = New StreamReader(AWCStream).ReadToEnd()
             Return responseString
         Catch ex As Exception
             If Trim(strAWCServer) = "" Then
