@@ -59,8 +59,8 @@ Class Crypto
                 ' Now decrypt the previously encrypted message using the
                 ' decryptor obtained in the above step.
                 '
-                Dim encryptedport As Byte() = Convert.FromBase64String(encryptedString)
-                Dim bytesDecrypted As Byte() = decryptor.TransformFinalBlock(encryptedport, 0, encryptedport.Length)
+                Dim encryptedBytes As Byte() = Convert.FromBase64String(encryptedString)
+                Dim bytesDecrypted As Byte() = decryptor.TransformFinalBlock(encryptedBytes, 0, encryptedBytes.Length)
 
                 Return System.Text.Encoding.UTF8.GetString(bytesDecrypted)
             End Using
