@@ -32,8 +32,8 @@ Partial Public Class DalneNex
     ''' </summary>
     Private Sub BTN_Set_Lang_Change_Click(ByVal sender As System.Object, _
                                       ByVal e As System.EventArgs) Handles BTN_Set_Lang_Change.Click
-        Const Mxyz As String = "Language has been changed."
-        Const Mxyz2 As String = "Application will restart to apply new setting."
+        Const languageChangedMessage As String = "Language has been changed."
+        Const restartMessage As String = "Application will restart to apply new setting."
 
         Try
 
@@ -64,7 +64,7 @@ Partial Public Class DalneNex
             Next
 
             lbl_Language_Message.Visible = True
-            lbl_Language_Message.Text = Mxyz & vbNewLine & Mxyz2
+            lbl_Language_Message.Text = languageChangedMessage & vbNewLine & restartMessage
 
 
             ' Restart begins shutting down this instance, so the message set just above may never

@@ -532,13 +532,13 @@ Partial Public Class DalneNex
     End Sub
 
     Private Sub BTN_Set_RestoreBrowse_Click(sender As System.Object, e As System.EventArgs) Handles BTN_Set_RestoreBrowse.Click
-        Dim findFilter As OpenFileDialog = New OpenFileDialog()
-        findFilter.Title = "Select backup file"
-        findFilter.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
-        findFilter.Filter = "Text Files(*.txt)|*.txt"
+        Dim restoreFileDialog As OpenFileDialog = New OpenFileDialog()
+        restoreFileDialog.Title = "Select backup file"
+        restoreFileDialog.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+        restoreFileDialog.Filter = "Text Files(*.txt)|*.txt"
 
-        If findFilter.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            txt_Set_Restore.Text = findFilter.FileName
+        If restoreFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            txt_Set_Restore.Text = restoreFileDialog.FileName
             BTN_Set_Restore.Enabled = True
         End If
     End Sub

@@ -399,28 +399,28 @@ Partial Public Class DalneNex
 
         'To populate the combo/picklist with existing sources in our db and make it possible to repopulate the grid when we add or till after refresh
         For X As Integer = 0 To DTable.Rows.Count - 1
-            Dim yxz As String = ""
+            Dim destinationItem As String = ""
             ' Only Rsync Server destinations carry the user and password from columns 10 and 11 in
             ' the picklist text.
             If DTable.Rows.Item(X).Item(9).ToString = "Rsync Server" Then
-                yxz = DTable.Rows.Item(X).Item(9).ToString & "|" & DTable.Rows.Item(X).Item(5).ToString & "|" & DTable.Rows.Item(X).Item(10).ToString & "|" & DTable.Rows.Item(X).Item(11).ToString
+                destinationItem = DTable.Rows.Item(X).Item(9).ToString & "|" & DTable.Rows.Item(X).Item(5).ToString & "|" & DTable.Rows.Item(X).Item(10).ToString & "|" & DTable.Rows.Item(X).Item(11).ToString
             Else
-                yxz = DTable.Rows.Item(X).Item(9).ToString & "|" & DTable.Rows.Item(X).Item(5).ToString
+                destinationItem = DTable.Rows.Item(X).Item(9).ToString & "|" & DTable.Rows.Item(X).Item(5).ToString
             End If
             If CBColumn.Items.Count >= 1 Then
                 For Each Item As String In CBColumn.Items
-                    If Item = yxz Then
-                        yxz = ""
-                        ' Leaves the For Each at the first duplicate; the cleared yxz then skips
+                    If Item = destinationItem Then
+                        destinationItem = ""
+                        ' Leaves the For Each at the first duplicate; the cleared destinationItem then skips
                         ' the Add.
                         GoTo PassMe
                     End If
                 Next
             End If
 PassMe:
-            If yxz = "" Then
+            If destinationItem = "" Then
             Else
-                CBColumn.Items.Add(yxz)
+                CBColumn.Items.Add(destinationItem)
             End If
         Next
 
@@ -511,15 +511,15 @@ PassMe:
                     ' Splits the picklist text built in UpdateGrid. It is "type|path", or
                     ' "type|path|user|password" for Rsync Server, so none of these parts may
                     ' contain a pipe.
-                    Dim YYZ() As String = Split(DBGrid_Dash_Suggest.Rows.Item(e.RowIndex).Cells(2).Value.ToString, "|")
-                    If YYZ(0) = "Rsync Server" Then
-                        newdrow.Item(9) = YYZ(0)
-                        newdrow.Item(5) = YYZ(1)
-                        newdrow.Item(10) = YYZ(2)
-                        newdrow.Item(11) = YYZ(3)
+                    Dim destinationParts() As String = Split(DBGrid_Dash_Suggest.Rows.Item(e.RowIndex).Cells(2).Value.ToString, "|")
+                    If destinationParts(0) = "Rsync Server" Then
+                        newdrow.Item(9) = destinationParts(0)
+                        newdrow.Item(5) = destinationParts(1)
+                        newdrow.Item(10) = destinationParts(2)
+                        newdrow.Item(11) = destinationParts(3)
                     Else
-                        newdrow.Item(9) = YYZ(0)
-                        newdrow.Item(5) = YYZ(1)
+                        newdrow.Item(9) = destinationParts(0)
+                        newdrow.Item(5) = destinationParts(1)
                         newdrow.Item(10) = "" 'Svr user
                         newdrow.Item(11) = "" 'svr password
                     End If

@@ -184,7 +184,7 @@ Partial Public Class DalneNex
     ''' call reads the Logs folder next to the executable. Moving this line above either of them
     ''' would leave Src as Nothing, and construction would fail.
     ''' </summary>
-    Private test As List(Of String) = Src.CreateLogSummary(Loc)
+    Private logFileNames As List(Of String) = Src.CreateLogSummary(Loc)
     Private LogDS As New DataSet
     Private DefMailID As Integer
     ''' <summary>
