@@ -490,7 +490,7 @@ Partial Public Class DalneNex
         Try
             ' The confirmation appears only if UpdateJobs returns a reply. Failures show nothing.
             If C.UpdateJobs() Is Nothing Then Exit Sub
-            MsgBox("Updates has been sent to the cloud.", MsgBoxStyle.OkOnly + MsgBoxStyle.OkOnly)
+            MsgBox("Updates has been sent to the cloud.", MsgBoxStyle.OkOnly)
         Catch ex As Exception
         End Try
     End Sub

@@ -29,9 +29,7 @@ Class LogManager
             table.ReadXml(LogSummaryDB)
             LogsToDataSet = table
         Catch ex As Exception
-            Dim table_with_schema As New DataSet
-            table_with_schema = CreateLogSchema()
-            LogsToDataSet = table_with_schema
+            LogsToDataSet = CreateLogSchema()
         End Try
     End Function
 
