@@ -270,21 +270,21 @@ Partial Public Class DalneNex
                 lbl_Credential_Message.Text = "System has initiated the request.."
 
 
-                Dim runScript As New Process()
+                Dim setupProcess As New Process()
 
-                runScript.StartInfo.CreateNoWindow = True
-                runScript.StartInfo.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
-                runScript.StartInfo.FileName = "DalneNexSetup.exe"
+                setupProcess.StartInfo.CreateNoWindow = True
+                setupProcess.StartInfo.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
+                setupProcess.StartInfo.FileName = "DalneNexSetup.exe"
                 ' Each value is quoted separately, so spaces, quotes and backslashes in a username
                 ' or password reach the helper as one argument each.
-                runScript.StartInfo.Arguments = " " & QuoteArgument(txt_Set_ServiceUN.Text) & " " & QuoteArgument(txt_Set_ServicePW.Text)
+                setupProcess.StartInfo.Arguments = " " & QuoteArgument(txt_Set_ServiceUN.Text) & " " & QuoteArgument(txt_Set_ServicePW.Text)
                 ' Arguments already holds the built string, so clearing the boxes here does not
                 ' change what is passed.
                 txt_Set_ServiceUN.Text = ""
                 txt_Set_ServicePW.Text = ""
                 ' Any failure to start the process, not only a permission failure, shows the
                 ' Administrator message in the catch.
-                runScript.Start()
+                setupProcess.Start()
 
                 TimerMessage.Start()
             End If

@@ -501,9 +501,9 @@ Partial Public Class DalneNex
         Dim strFile As String
         Dim NDelete As String
         Try
-            ' Log files are found by their "Job #<id> " name prefix in Loc.
+            ' Log files are found by their "Job #<id> " name prefix in LogsFolder.
             strFile = "Job #" & JobID & " *"
-            For Each NDelete In Directory.GetFiles(Loc, strFile)
+            For Each NDelete In Directory.GetFiles(LogsFolder, strFile)
                 File.Delete(NDelete)
             Next
             ' Column 0 of the Log table holds the job ID. The file is rewritten only when the
@@ -529,7 +529,7 @@ Partial Public Class DalneNex
             LogDS = LM.LogsToDataSet()
             DBGrid_Logs.DataSource = LogDS.Tables("Log")
             DBGrid_Logs.Columns(0).Width = 40
-            ' Column 5 holds the log file name relative to Loc. It is hidden here but used by
+            ' Column 5 holds the log file name relative to LogsFolder. It is hidden here but used by
             ' View.
             DBGrid_Logs.Columns(5).Visible = False
             DBGrid_Logs.Refresh()
@@ -544,7 +544,7 @@ Partial Public Class DalneNex
             Try
                 Dim Path As String
                 Dim RI As Integer = DBGrid_Logs.CurrentRow.Index
-                Path = Loc & DBGrid_Logs.Rows.Item(RI).Cells(5).Value.ToString
+                Path = LogsFolder & DBGrid_Logs.Rows.Item(RI).Cells(5).Value.ToString
                 ' The path is quoted so names with spaces reach WordPad as one argument.
                 Process.Start("wordpad.exe", """" & Path & """")
             Catch ex As Exception

@@ -201,16 +201,16 @@ Partial Public Class DalneNex
 
         txt_Set_ServiceUN.Text = ""
         txt_Set_ServicePW.Text = ""
-        Dim credLines() As String
-        Dim credLine As String
+        Dim remoteAdminLines() As String
+        Dim remoteAdminLine As String
         Try
-            credLines = System.IO.File.ReadAllLines(adminConfig)
-            For Each credLine In credLines
-                If credLine.Contains("Mode=") Then
+            remoteAdminLines = System.IO.File.ReadAllLines(adminConfig)
+            For Each remoteAdminLine In remoteAdminLines
+                If remoteAdminLine.Contains("Mode=") Then
                     ' Position 6 is right after the 5-character "Mode=". A value of one character
                     ' or less leaves the status label unchanged.
-                    If Mid(credLine, 6).Length > 1 Then
-                        If Mid(credLine, 6) = "Local" Then
+                    If Mid(remoteAdminLine, 6).Length > 1 Then
+                        If Mid(remoteAdminLine, 6) = "Local" Then
                             lbl_RA_Status_Value.Text = "Local AWC"
                             CHK_Set_RemoteAdmin.Checked = True
                             RB_Set_RemoteAdmin_Local.Checked = True
@@ -220,19 +220,19 @@ Partial Public Class DalneNex
                             ' first 10 characters, as host:port. Without a colon, the whole value
                             ' becomes the host and the port box is left as is. Fewer lines throw,
                             ' and the rest of this block is skipped.
-                            Dim LocalSetting = Split(Mid(credLines(5), 11), ":")
+                            Dim LocalSetting = Split(Mid(remoteAdminLines(5), 11), ":")
                             If LocalSetting.Count > 1 Then
                                 txt_Set_RA_Local.Text = LocalSetting(0)
                                 txt_Set_RA_LocalPort.Text = LocalSetting(1)
                             Else
-                                txt_Set_RA_Local.Text = Mid(credLines(5), 11)
+                                txt_Set_RA_Local.Text = Mid(remoteAdminLines(5), 11)
                             End If
 
-                        ElseIf Mid(credLine, 6) = "Cloud" Then
+                        ElseIf Mid(remoteAdminLine, 6) = "Cloud" Then
                             lbl_RA_Status_Value.Text = "Cloud AWC"
                             ' The cloud address comes from line index 3, after its first 10
                             ' characters.
-                            txt_Set_RA_Cloud.Text = Mid(credLines(3), 11)
+                            txt_Set_RA_Cloud.Text = Mid(remoteAdminLines(3), 11)
                             CHK_Set_RemoteAdmin.Checked = True
                             RB_Set_RemoteAdmin_Cloud.Checked = True
                             BTN_UpdateCloud.Enabled = True

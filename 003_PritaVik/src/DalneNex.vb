@@ -177,14 +177,14 @@ Partial Public Class DalneNex
     'Backup Timer Count
     Private TmrBUCtr As Integer = 0
     'email
-    Private Loc As String = System.AppDomain.CurrentDomain.BaseDirectory() & "Logs\"
+    Private LogsFolder As String = System.AppDomain.CurrentDomain.BaseDirectory() & "Logs\"
     ''' <summary>
     ''' Field initializers run in declaration order, before the constructor body and
-    ''' InitializeComponent. Src and Loc are declared above, so both already hold values when this
+    ''' InitializeComponent. Src and LogsFolder are declared above, so both already hold values when this
     ''' call reads the Logs folder next to the executable. Moving this line above either of them
     ''' would leave Src as Nothing, and construction would fail.
     ''' </summary>
-    Private logFileNames As List(Of String) = Src.CreateLogSummary(Loc)
+    Private logFileNames As List(Of String) = Src.CreateLogSummary(LogsFolder)
     Private LogDS As New DataSet
     Private DefMailID As Integer
     ''' <summary>

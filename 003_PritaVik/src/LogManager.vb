@@ -25,9 +25,9 @@ Class LogManager
     Public Function LogsToDataSet() As DataSet
 
         Try
-            Dim table As New DataSet
-            table.ReadXml(LogSummaryDB)
-            LogsToDataSet = table
+            Dim summarySet As New DataSet
+            summarySet.ReadXml(LogSummaryDB)
+            LogsToDataSet = summarySet
         Catch ex As Exception
             LogsToDataSet = CreateLogSchema()
         End Try
